@@ -1,0 +1,5 @@
+Public Enum FtpDirectoryFormat
+    Unix
+    Windows
+    Unknown
+End Enum

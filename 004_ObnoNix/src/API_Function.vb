@@ -1,0 +1,47 @@
+Imports System.Runtime.InteropServices
+
+''' <summary>
+''' This mirrors the Win32 DEVMODE layout, so field order and sizes must not change. Both names
+''' are fixed 32-character inline buffers. Set dmSize from Marshal.SizeOf before passing it,
+''' because Windows uses it to find the extra driver data.
+''' </summary>
+Public Structure DEVMODE
+    <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=32)> _
+    Public dmDeviceName As String
+    Public dmSpecVersion As Short
+    Public dmDriverVersion As Short
+    Public dmSize As Short
+    Public dmDriverExtra As Short
+    Public dmFields As Integer
+    Public dmPositionX As Integer
+    Public dmPositionY As Integer
+    Public dmDisplayOrientation As Integer
+    Public dmDisplayFixedOutput As Integer
+    Public dmColor As Short
+    Public dmDuplex As Short
+    Public dmYResolution As Short
+    Public dmTTOption As Short
+    Public dmCollate As Short
+    <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=32)> _
+    Public dmFormName As String
+    Public dmLogPixels As Short
+    Public dmBitsPerPel As Short
+    Public dmPelsWidth As Integer
+    Public dmPelsHeight As Integer
+    Public dmDisplayFlags As Integer
+    Public dmDisplayFrequency As Integer
+    Public dmICMMethod As Integer
+    Public dmICMIntent As Integer
+    Public dmMediaType As Integer
+    Public dmDitherType As Integer
+    Public dmReserved1 As Integer
+    Public dmReserved2 As Integer
+    Public dmPanningWidth As Integer
+    Public dmPanningHeight As Integer
+
+End Structure
+
+''' <summary>
+''' Raised with the latest GPS sample.
+''' </summary>
+Public Delegate Sub GpsDataChangedEventHandler(ByVal ActualData As GpsData)

@@ -1,0 +1,51 @@
+Partial Class F_AuftragTransp
+    Inherits DevExpress.XtraBars.Ribbon.RibbonForm
+
+    Friend WithEvents rcLieferschein As DevExpress.XtraBars.Ribbon.RibbonControl
+    Friend WithEvents rpMainMenu As DevExpress.XtraBars.Ribbon.RibbonPage
+    Friend WithEvents rpgAktionen As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents RibbonStatusBar As DevExpress.XtraBars.Ribbon.RibbonStatusBar
+    Friend WithEvents bbiBearbeiten As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiSpeichern As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiAbbrechen As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiClose As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents rpgClose As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents gcTransport As DevExpress.XtraGrid.GridControl
+    Friend WithEvents gvTransport As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents gcTransp As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents ucnRest As IxreTro.ucNumber
+    Friend WithEvents ucnStuck As IxreTro.ucNumber
+    Friend WithEvents ucnKubatur As IxreTro.ucNumber
+    Friend WithEvents uctWaggon As IxreTro.ucText
+    Friend WithEvents ucdAbfuhrdatum As IxreTro.ucDate
+    Friend WithEvents uctBahnhof As IxreTro.ucText
+    Friend WithEvents uctProtokoll As IxreTro.ucText
+    Friend WithEvents uctKennzeichen As IxreTro.ucText
+    Friend WithEvents uctBemerkung As IxreTro.ucText
+    Friend WithEvents uctLieferschein As IxreTro.ucText
+    Friend WithEvents rpgExport As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents bbiDruck As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiLoschen As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents sicRibbon As DevExpress.Utils.SharedImageCollection
+    Friend WithEvents bdcLiefershein As DevExpress.XtraBars.BarAndDockingController
+    Friend WithEvents uchVertragSW As IxreTro.ucHelp
+    Friend WithEvents uchSagewerk As IxreTro.ucHelp
+    Friend WithEvents bbiNeu As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents lcWaggon As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lcKennzeichen As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lcProtokoll As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lcBahnhofCaption As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lcAbfuhrdatum As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lcLieferschein As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lcKubatur As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lcBemerkung As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lcRest As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lcStuck As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents gcAll As DevExpress.XtraEditors.GroupControl
+    Private WithEvents pmExport As DevExpress.XtraBars.PopupMenu
+    Friend WithEvents bbiExport As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiExportToPDF As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiExportToXLSX As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiExportToHTML As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiExportToText As DevExpress.XtraBars.BarButtonItem
+End Class

@@ -1,0 +1,57 @@
+Partial Class F_Settings
+    Inherits DevExpress.XtraBars.Ribbon.RibbonForm
+
+    Friend WithEvents lcGPSPort As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents cbePort As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents cbeGPSRate As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents LabelControl1 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents gcAppearance As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents cbeSkin As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents cbeRibbon As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents uccRibbonButton As IxreTro.ucCheckbox
+    Friend WithEvents lcSkin As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lcRibbonStyle As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents gcGmap As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents gcZoom As DevExpress.XtraGrid.GridControl
+    Friend WithEvents gvZoom As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents gcTooltip As DevExpress.XtraGrid.GridControl
+    Friend WithEvents gvTooltip As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents colDel As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents riDelField As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents colField As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colName As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents riField As DevExpress.XtraEditors.Repository.RepositoryItemLookUpEdit
+    Friend WithEvents bbiAustriaBaseHybridMap As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiOpenTopoMap As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents uccHasSensor As IxreTro.ucCheckbox
+    Friend WithEvents uctLieferplatzCaption As IxreTro.ucText
+    Friend WithEvents uccStuckRequired As IxreTro.ucCheckbox
+    Friend WithEvents lcRepTemplate As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents cbeRepTemplate As DevExpress.XtraEditors.ImageComboBoxEdit
+    Friend WithEvents lcSendEmailWB As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents uccSendEmailWB As IxreTro.ucCheckbox
+    Friend WithEvents uccIncrementLNr As IxreTro.ucCheckbox
+    Friend WithEvents LabelControl5 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl4 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents sbImportSettings As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents sbExportSettings As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents gcRefreshIntervall As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents ucnMapRefreshInterval As IxreTro.ucNumber
+    Friend WithEvents lcRefreshInterval3 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lcRefreshInterval2 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents bbiOutdoorMap As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents cbeRepPrint As DevExpress.XtraEditors.ImageComboBoxEdit
+    Friend WithEvents lcRepPrint As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents uccDesktopMode As IxreTro.ucCheckbox
+    Friend WithEvents recSubject As DevExpress.XtraRichEdit.RichEditControl
+    Friend WithEvents lbcColumns As DevExpress.XtraEditors.ListBoxControl
+    Friend WithEvents lcEmailSubject As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lcFilefParam As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents sbImpRepTemplate As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents sbExportRepTemplate As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents cmbExportRepTemplate As DevExpress.XtraEditors.ImageComboBoxEdit
+    Friend WithEvents LabelControl7 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents xtcEmail As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents xtpEmailBasic As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents xtpEmailSW As DevExpress.XtraTab.XtraTabPage
+End Class
