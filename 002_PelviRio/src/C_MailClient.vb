@@ -120,7 +120,8 @@ Public Class C_MailClient
                         End If
                         ' Credentials is assigned only after UseDefaultCredentials is set to
                         ' False, because setting that flag replaces the Credentials value.
-                        Client.UseDefaultCredentials = True
+                        ' Mono has no default (Windows) credentials and throws NotImplementedException here; it sends without them.
+                        If Type.GetType("Mono.Runtime") Is Nothing Then Client.UseDefaultCredentials = True
 
                         If _mailSettings.UseUserCredentials Then
                             Client.UseDefaultCredentials = False
@@ -201,7 +202,6 @@ Public Class C_MailClient
                             mMail.Dispose()
                             Client.Dispose()
                             rc = True
-                            Me.CleaErrors()
                             RaiseEvent OnEmailSended(_mailData, True, "")
 
                         Catch ex As SmtpException
