@@ -238,6 +238,19 @@ Public Class C_MailClient
                 ' returns Nothing and the next Invoke throws into the Catch.
                 Dim assembly As System.Reflection.Assembly = GetType(System.Net.Mail.SmtpClient).Assembly
                 Dim mailWriterType As Type = assembly.GetType("System.Net.Mail.MailWriter")
+                If mailWriterType Is Nothing Then
+                    ' Mono has no MailWriter: its pickup-directory delivery writes the same .eml, copied here.
+                    Dim pickupDir As String = IO.Path.Combine(IO.Path.GetTempPath, Guid.NewGuid.ToString)
+                    IO.Directory.CreateDirectory(pickupDir)
+                    Using pickup As New SmtpClient() With {.DeliveryMethod = SmtpDeliveryMethod.SpecifiedPickupDirectory, .PickupDirectoryLocation = pickupDir}
+                        pickup.Send(pMessage)
+                    End Using
+                    Using emlCopy As IO.FileStream = IO.File.OpenRead(IO.Directory.GetFiles(pickupDir)(0))
+                        emlCopy.CopyTo(emlStream)
+                    End Using
+                    IO.Directory.Delete(pickupDir, True)
+                    Return
+                End If
                 Dim mailWriterContructor As System.Reflection.ConstructorInfo = mailWriterType.GetConstructor(BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, New Type() {GetType(System.IO.Stream)}, Nothing)
                 Dim mailWriter As Object = mailWriterContructor.Invoke(New Object() {emlStream})
                 Dim sendMethod As System.Reflection.MethodInfo = GetType(System.Net.Mail.MailMessage).GetMethod("Send", BindingFlags.Instance Or BindingFlags.NonPublic)
@@ -247,6 +260,8 @@ Public Class C_MailClient
             End Using
         Catch ex As Exception
             AddErrorMsg("Fehler: Export eml" & vbNewLine & ex.Message)
+            ' A failed export leaves no part-written file behind.
+            Try : IO.File.Delete(pFilename) : Catch : End Try
             pFilename = ""
         End Try
 

@@ -185,7 +185,7 @@ Public Class C_Docx
             ' Whitespace-only pieces become a single non-breaking space, so the run still holds a
             ' character.
             If Trim(s) = "" Then
-                If strText(i).Underline Then
+                If strText(i).Underline <> UnderlineValues.None Then
                     strText(i).Underline = UnderlineValues.None   'Unterstreichen wird gestrichen, bei einem Text mit ""
                 End If
                 s = ChrW(160)
@@ -229,12 +229,12 @@ Public Class C_Docx
                 If strText(i).Italic Then
                     runProp.Italic = New Italic() With {.Val = True}
                 End If
-                runProp.Append(
+                runProp.FontSize = (
                                 New FontSize() With {.Val = fontsizetmp}
                             )
 
                 If bold = True Then
-                    runProp.Append(New Bold)
+                    runProp.Bold = New Bold
                 Else
                     runProp.Append()
                 End If
@@ -505,6 +505,9 @@ Public Class C_Docx
             b = True
         Else
             Try
+                ' The body's section properties must be its last child; content was appended after them.
+                Dim sectPr = document.MainDocumentPart.Document.Body.Elements(Of SectionProperties).LastOrDefault
+                If sectPr IsNot Nothing Then sectPr.Remove() : document.MainDocumentPart.Document.Body.Append(sectPr)
                 document.MainDocumentPart.Document.Save()
                 b = True
             Catch ex As Exception
@@ -532,8 +535,7 @@ Public Class C_Docx
             End If
             documentBody = New Body
             If pWordTemplate <> "" Then
-                ' The copy shows the file-system dialogs, and a cancel by the user is ignored.
-                My.Computer.FileSystem.CopyFile(pWordTemplate, pFileName, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
+                File.Copy(pWordTemplate, pFileName) ' Mono: My.Computer.FileSystem.CopyFile with UIOption fails
                 ' If its readonly, make is not readonly.
                 Dim FileInf As New System.IO.FileInfo(pFileName)
                 ' The copy keeps a read-only attribute from the template. It is cleared because
@@ -548,7 +550,7 @@ Public Class C_Docx
                     document.ChangeDocumentType(WordprocessingDocumentType.Document)
                 End If
                 mainDocumentPart = document.MainDocumentPart
-                mainDocumentPart.Document.Append(documentBody)
+                documentBody = mainDocumentPart.Document.Body
             Else
                 document = WordprocessingDocument.Create(pFileName, WordprocessingDocumentType.Document)
                 mainDocumentPart = document.AddMainDocumentPart()
@@ -710,7 +712,6 @@ Public Class C_Docx
             BottomBorder.Val = BorderValues.Single
         End If
         BottomBorder.Size = border_weight * 5
-        tblBorders.Append(BottomBorder)
 
         Dim LeftBorder As LeftBorder = New LeftBorder
         If border_weight = 0 Then
@@ -720,6 +721,7 @@ Public Class C_Docx
         End If
         LeftBorder.Size = border_weight * 5
         tblBorders.Append(LeftBorder)
+        tblBorders.Append(BottomBorder)
 
         Dim RightBorder As RightBorder = New RightBorder
         If border_weight = 0 Then
@@ -800,7 +802,7 @@ Public Class C_Docx
 
             For Each sectionProperties In mainDocumentPart.Document.Body.Elements(Of SectionProperties)
                 sectionProperties.RemoveAllChildren(Of HeaderReference)()
-                Dim newHeaderRef As New HeaderReference With {.Id = rIdOfHeader}
+                Dim newHeaderRef As New HeaderReference With {.Id = rIdOfHeader, .Type = HeaderFooterValues.Default}
                 sectionProperties.PrependChild(newHeaderRef)
             Next
         End If
@@ -837,7 +839,7 @@ Public Class C_Docx
         ' Update section
         For Each sectionProps In mainDocumentPart.Document.Body.Elements(Of SectionProperties)()
             sectionProps.RemoveAllChildren(Of FooterReference)()
-            Dim footerRef As New FooterReference With {.Id = rIdOfHeader}
+            Dim footerRef As New FooterReference With {.Id = rIdOfHeader, .Type = HeaderFooterValues.Default}
             sectionProps.PrependChild(footerRef)
         Next
         footer.Save(mainDocumentPart.FooterParts.FirstOrDefault)
@@ -851,10 +853,10 @@ Public Class C_Docx
         Dim tr As New TableRow
         ' Every row gets CantSplit, so it is never broken across pages. TableRowRemoveSplit takes
         ' it off again.
-        tr.Append(New CantSplit())
+        tr.Append(New TableRowProperties(New CantSplit()))
         If TableHeader Then
             ' Marks the row as a header row that repeats at the top of each page the table spans.
-            tr.Append(New TableHeader)
+            tr.TableRowProperties.Append(New TableHeader)
         End If
         ' KeepNext and Bold reach only paragraphs directly inside the passed elements and the runs
         ' directly inside those paragraphs. They rely on existing ParagraphProperties and
@@ -867,6 +869,7 @@ Public Class C_Docx
                         Case "Paragraph"
                             Dim p As Paragraph = CType(o.ChildElements(j), Paragraph)
                             If KeepNext Then
+                                If p.ParagraphProperties Is Nothing Then p.ParagraphProperties = New ParagraphProperties
                                 p.ParagraphProperties.KeepNext = New KeepNext
                             End If
                             For ii As Integer = 0 To p.ChildElements.Count - 1
@@ -888,12 +891,12 @@ Public Class C_Docx
     Public Sub TableRowRemoveSplit(ByRef tr As TableRow)
         ' Walks backwards so that removing an element does not shift the indexes still to be
         ' visited.
-        For i As Integer = tr.ChildElements.Count - 1 To 0 Step -1
-            With tr.ChildElements(i)
+        For i As Integer = tr.TableRowProperties.ChildElements.Count - 1 To 0 Step -1
+            With tr.TableRowProperties.ChildElements(i)
 
-                Select Case tr.ChildElements(i).GetType().Name
+                Select Case tr.TableRowProperties.ChildElements(i).GetType().Name
                     Case "CantSplit"
-                        tr.ChildElements(i).Remove()
+                        tr.TableRowProperties.ChildElements(i).Remove()
                 End Select
             End With
         Next
@@ -901,10 +904,10 @@ Public Class C_Docx
     End Sub
 
     Public Sub TableLastRowHeight(ByVal HeightofRowInCm As Double)
-        ' Sets an exact height in twips on the last element of the current table, which is the row
-        ' added most recently. Example: 0.5 cm -> 283.
+        ' Sets an exact height in twips on the row properties of the last element of the current
+        ' table, which is the row added most recently. Example: 0.5 cm -> 283.
         Dim HeighRule As New TableRowHeight With {.HeightType = HeightRuleValues.Exact, .Val = dxa(HeightofRowInCm)}
-        Actualtable.LastChild.Append(HeighRule)
+        CType(Actualtable.LastChild, TableRow).TableRowProperties.Append(HeighRule)
     End Sub
 
     ''' <summary>
@@ -1039,7 +1042,7 @@ Public Class C_Docx
                             Case "Olive"
                                 sh.Fill = "CAFF70"
                         End Select
-                        cp.Append(sh)
+                        cp.Shading = sh
                 End Select
             Next
         End With
@@ -1064,7 +1067,7 @@ Public Class C_Docx
 
                         ' Restart opens a vertical merge. Cells below it in the same column that
                         ' go through SetVerticalMergeCupled join the merge.
-                        cp.Append(
+                        cp.VerticalMerge = (
                             New VerticalMerge() With {.Val = MergedCellValues.Restart}
                         )
                 End Select
@@ -1088,7 +1091,7 @@ Public Class C_Docx
                         cp = .ChildElements(i)
 
                         ' A VerticalMerge without Val continues the merge started above.
-                        cp.Append(
+                        cp.VerticalMerge = (
                             New VerticalMerge()
                         )
                 End Select
@@ -1118,7 +1121,7 @@ Public Class C_Docx
                     Case "TableCellProperties"
                         cp = .ChildElements(i)
                         ' Text in the cell runs from bottom to top.
-                        cp.Append(
+                        cp.TextDirection = (
                             New TextDirection() With {.Val = TextDirectionValues.BottomToTopLeftToRight}
                         )
                 End Select
@@ -1314,7 +1317,7 @@ Public Class C_Docx
                         ' Pct widths are in fiftieths of a percent. Example: 25 % -> 5000 * 25 /
                         ' 100 = 1250.
                         Dim vertical As New TableCellWidth() With {.Width = Convert.ToInt32((5000 * Percent / 100)), .Type = TableWidthUnitValues.Pct}
-                        cp.Append(
+                        cp.TableCellWidth = (
                             vertical
                         )
                 End Select
@@ -1327,8 +1330,8 @@ Public Class C_Docx
     End Function
 
     ''' <summary>
-    ''' Sets landscape and swaps width and height of every PageSize in body-level sections. Example:
-    ''' 11906 x 16838 -&gt; 16838 x 11906.
+    ''' Sets landscape and swaps width and height of every upright PageSize in body-level sections.
+    ''' Example: 11906 x 16838 -&gt; 16838 x 11906.
     ''' </summary>
     Public Sub Landscape()
         Dim body As Body
@@ -1344,8 +1347,7 @@ Public Class C_Docx
                                     Dim p As PageSize = sp.ChildElements(ip)
                                     p.Orient = PageOrientationValues.Landscape
                                     Dim h As Long = p.Height
-                                    p.Height = p.Width
-                                    p.Width = h
+                                    If h > p.Width.Value Then p.Height = p.Width : p.Width = h
                             End Select
 
                         Next
@@ -1358,8 +1360,8 @@ Public Class C_Docx
 
     End Sub
     ''' <summary>
-    ''' Sets portrait and swaps width and height of every PageSize in body-level sections on every
-    ''' call.
+    ''' Sets portrait and swaps width and height of every PageSize in body-level sections that is
+    ''' wider than high.
     ''' </summary>
     Public Sub Portrait()
         Dim body As Body
@@ -1375,8 +1377,7 @@ Public Class C_Docx
                                     Dim p As PageSize = sp.ChildElements(ip)
                                     p.Orient = PageOrientationValues.Portrait
                                     Dim h As Long = p.Height
-                                    p.Height = p.Width
-                                    p.Width = h
+                                    If h < p.Width.Value Then p.Height = p.Width : p.Width = h
                             End Select
 
                         Next
@@ -1528,6 +1529,7 @@ Public Class C_Docx
             Select Case documentBody.ChildElements(i).GetType().Name
                 Case "Paragraph"
                     Dim p As Paragraph = CType(documentBody.ChildElements(i), Paragraph)
+                    If p.ParagraphProperties Is Nothing Then p.ParagraphProperties = New ParagraphProperties
                     Dim pp As ParagraphProperties = p.ParagraphProperties
                     If pp.ParagraphStyleId Is Nothing Then
                         pp.ParagraphStyleId = New ParagraphStyleId With {
@@ -1774,7 +1776,7 @@ Public Class C_Docx
         p.Append(pp)
 
         Dim r As New Run(element)
-        r.Append(runProperties)
+        r.PrependChild(runProperties)
 
         p.Append(r)
         '-------------------------------------------
@@ -1795,7 +1797,7 @@ Public Class C_Docx
                         cp = CType(tc.ChildElements(i), TableCellProperties)
                         ' Twips. Example: 2.5 cm -> 1417.
                         Dim vertical As New TableCellWidth() With {.Width = dxa(WithInCm), .Type = TableWidthUnitValues.Dxa}
-                        cp.Append(
+                        cp.TableCellWidth = (
                             vertical
                         )
                 End Select

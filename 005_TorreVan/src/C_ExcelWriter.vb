@@ -224,14 +224,14 @@ Partial Public Class C_ExcelWriter
                 sId = workbookpart.GetIdOfPart(newWorksheetPart)
 
 
-                ' The workbook lists only this first sheet, with sheetId 1. The name is put into
-                ' the XML verbatim.
+                ' The workbook lists only this first sheet, with sheetId 1. The name is escaped
+                ' for the XML.
                 AddPartXml(workbookpart, String.Format("<?xml version=""1.0"" encoding=""UTF-8"" standalone=""yes""?> " &
                                                        "<workbook  " &
                                                        " xmlns=""http://schemas.openxmlformats.org/spreadsheetml/2006/main""  " &
                                                        " xmlns:r=""http://schemas.openxmlformats.org/officeDocument/2006/relationships""> " &
                                                        " <sheets> <sheet name=""{1}"" sheetId=""1"" r:id=""{0}"" /> </sheets> " &
-                                                       "</workbook>", sId, SheetName))
+                                                       "</workbook>", sId, Security.SecurityElement.Escape(SheetName)))
 
 
                 AddPartXml(newWorksheetPart, "<?xml version=""1.0"" encoding=""UTF-8"" standalone=""yes""?> " &
@@ -386,7 +386,7 @@ Partial Public Class C_ExcelWriter
                         If Mid(dt.Columns(i).ColumnName, 1, 2) <> "ID" Then
                             ' A Decimal column counts as whole when no non-null value has a
                             ' fractional part. A single 2.50 switches the whole column to "0.00".
-                            isWhole = (From row As DataRow In _datatable.Rows Where If(Not IsDBNull(row(i)), Math.Truncate(row(i)) <> row(i), False)).Take(1).Count = 0
+                            isWhole = (From row As DataRow In _datatable.Rows Where If(Not IsDBNull(row(i)), System.Math.Truncate(row(i)) <> row(i), False)).Take(1).Count = 0
                         Else
                             isWhole = True
                         End If
@@ -569,7 +569,7 @@ Partial Public Class C_ExcelWriter
 
             If File.Exists(Template) Then
                 'rychlejsi kopie
-                My.Computer.FileSystem.CopyFile(Template, filename, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
+                File.Copy(Template, filename) ' Mono: My.Computer.FileSystem.CopyFile with UIOption fails
                 Dim info As System.IO.FileInfo = New System.IO.FileInfo(filename)
                 If info.IsReadOnly = True Then
                     info.IsReadOnly = False
@@ -610,7 +610,7 @@ Partial Public Class C_ExcelWriter
         Dim stylesheet As Stylesheet = spreadSheet.WorkbookPart.WorkbookStylesPart.Stylesheet
 
         ' Get the cell format of the initial datetime cell
-        Dim cFormat As CellFormat = DirectCast(stylesheet.CellFormats.ElementAtOrDefault(FormatID), CellFormat).Clone()
+        Dim cFormat As CellFormat = DirectCast(stylesheet.CellFormats.ElementAtOrDefault(FormatID.Value), CellFormat).Clone()
         cFormat.Alignment = cellAligment
         cFormat.ApplyAlignment = True
 
@@ -644,15 +644,15 @@ Partial Public Class C_ExcelWriter
         '1 nastaveni druh Border
 
         Dim row As Row
-        ' Finds or appends the row, builds a border from TopBottomLeftRight and appends cells A to
-        ' D styled with the resulting index.
+        ' Finds or inserts the row, builds a border from TopBottomLeftRight and styles cells A to
+        ' D with a cell format holding it.
         Dim sheetData As SheetData = worksheetPart.Worksheet.GetFirstChild(Of SheetData)()
-        If sheetData.Elements(Of Row).Where(Function(r) r.RowIndex = rowIndex).Count <> 0 Then
-            row = sheetData.Elements(Of Row).Where(Function(r) r.RowIndex = rowIndex).First()
+        If sheetData.Elements(Of Row).Where(Function(r) r.RowIndex.Value = rowIndex).Count <> 0 Then
+            row = sheetData.Elements(Of Row).Where(Function(r) r.RowIndex.Value = rowIndex).First()
         Else
             row = New Row()
             row.RowIndex = rowIndex
-            sheetData.Append(row)
+            sheetData.InsertBefore(row, sheetData.Elements(Of Row).FirstOrDefault(Function(r) r.RowIndex.Value > rowIndex))
         End If
 
         'nastaveni druhu orámování Borders
@@ -682,29 +682,19 @@ Partial Public Class C_ExcelWriter
             st.Borders.Append(oborder)
         End If
         Dim i As Int32 = st.Borders.ChildElements.ToList.IndexOf(oborder)
+        ' StyleIndex is a cellXfs index: a cell format with this border is appended for it.
+        st.CellFormats.Append(New CellFormat With {.BorderId = CUInt(i), .ApplyBorder = True})
+        i = st.CellFormats.ChildElements.Count - 1
 
         'pripojim ho do row radek
         Dim columnNames As New ListValue(Of StringValue)()
         Dim cellX As Cell = New Cell()
         cellX.CellReference = "A" & rowIndex
         cellX.StyleIndex = i
-        row.Spans = columnNames
-        row.Append(New OpenXmlElement(0) {New Cell() With {
-           .CellReference = "A" & rowIndex,
-            .StyleIndex = i
-       }})
-        row.Append(New OpenXmlElement(0) {New Cell() With {
-           .CellReference = "B" & rowIndex,
-            .StyleIndex = i
-       }})
-        row.Append(New OpenXmlElement(0) {New Cell() With {
-           .CellReference = "C" & rowIndex,
-            .StyleIndex = i
-       }})
-        row.Append(New OpenXmlElement(0) {New Cell() With {
-           .CellReference = "D" & rowIndex,
-            .StyleIndex = i
-       }})
+        ' Cells A to D are found or created in place, so existing cells are not doubled.
+        For Each c As String In {"A", "B", "C", "D"}
+            InsertCellInWorksheet(c & rowIndex, worksheetPart).StyleIndex = CUInt(i)
+        Next
     End Sub
     'nastaveni stylu pro patricnou cell,vraci index StyleId
     Public Function FileStyle(ByVal FormatID As UInt32Value, ByVal strFormat As String, ByVal TopBottomLeftRight As String) As UInt32Value    'prvni je id 1 ne zero
@@ -716,7 +706,7 @@ Partial Public Class C_ExcelWriter
         stylesheet = spreadSheet.WorkbookPart.WorkbookStylesPart.Stylesheet
         Dim cFormat As New CellFormat
         'vychozi formatovani
-        Dim cFormatOrg As CellFormat = CType(stylesheet.CellFormats.ElementAt(FormatID), CellFormat)
+        Dim cFormatOrg As CellFormat = CType(stylesheet.CellFormats.ElementAt(FormatID.Value), CellFormat)
 
         cFormat.FontId = cFormatOrg.FontId
         cFormat.ApplyFont = True
@@ -730,18 +720,18 @@ Partial Public Class C_ExcelWriter
             If IsNothing(stylesheet.NumberingFormats) Then
                 stylesheet.NumberingFormats = New NumberingFormats()
             Else
-                ' The new number format id is the count of custom formats already present; with
-                ' none present it gets 0.
+                ' The new number format id follows the custom formats already present; custom ids
+                ' start at 164, since lower ones are Excel's built-in formats.
                 idNumFmt = stylesheet.NumberingFormats.ChildElements.Count
             End If
 
             Dim nformatOK As NumberingFormat = New NumberingFormat() With {
                 .FormatCode = strFormat,
-                .NumberFormatId = UInt32Value.FromUInt32(CType(idNumFmt, UInt32))
+                .NumberFormatId = UInt32Value.FromUInt32(CType(164 + idNumFmt, UInt32))
             }
             stylesheet.NumberingFormats.Append(nformatOK)
             stylesheet.NumberingFormats.Count = idNumFmt + 1
-            cFormat.NumberFormatId = UInt32Value.FromUInt32(CType(idNumFmt, UInt32))
+            cFormat.NumberFormatId = UInt32Value.FromUInt32(CType(164 + idNumFmt, UInt32))
             cFormat.ApplyNumberFormat = True
         End If
 
@@ -851,8 +841,8 @@ Partial Public Class C_ExcelWriter
         ' target cell decides storage: with ApplyNumberFormat set, the text is written as a raw
         ' value. Otherwise numeric text becomes a number and anything else a plain string.
         Dim cell1 As Cell = InsertCellInWorksheet(CellReference, worksheetPart)
-        Dim sFormatCell As CellFormat = CType(spreadSheet.WorkbookPart.WorkbookStylesPart.Stylesheet.CellFormats.ElementAt(cell1.StyleIndex), CellFormat)
-        If IsNothing(sFormatCell.ApplyNumberFormat) = False AndAlso sFormatCell.ApplyNumberFormat Then
+        Dim sFormatCell As CellFormat = CType(spreadSheet.WorkbookPart.WorkbookStylesPart.Stylesheet.CellFormats.ElementAt(If(cell1.StyleIndex?.Value, 0)), CellFormat)
+        If IsNothing(sFormatCell.ApplyNumberFormat) = False AndAlso sFormatCell.ApplyNumberFormat.Value Then
             'cell - set value separately
             If InStr(text, ".") <> 0 AndAlso InStrRev(text, ".") <> 0 AndAlso InStr(text, ".") <> InStrRev(text, ".") Then
                 Dim [aS]() As String = Split(text, ".")
@@ -897,7 +887,7 @@ Partial Public Class C_ExcelWriter
         'nesmi to být prázdné
         If text = "" Then
 
-        ElseIf (IsNothing((CType(spreadSheet.WorkbookPart.WorkbookStylesPart.Stylesheet.CellFormats.ElementAt(StyleCell), CellFormat)).NumberFormatId)) Then
+        ElseIf (IsNothing((CType(spreadSheet.WorkbookPart.WorkbookStylesPart.Stylesheet.CellFormats.ElementAt(StyleCell.Value), CellFormat)).NumberFormatId)) Then
             'test if text exists,jeslti se to opakuje tak vraccim stejne cislo
             Dim existsText As Boolean = False
             ' indexExists counts the items before the match. When nothing matches, it equals the
@@ -942,13 +932,13 @@ Partial Public Class C_ExcelWriter
         Dim worksheet As Worksheet = worksheetPart.Worksheet
         Dim sheetData As SheetData = worksheet.GetFirstChild(Of SheetData)()
         Dim row As Row
-        If sheetData.Elements(Of Row).Where(Function(r) r.RowIndex = rowIndex1).Count <> 0 Then
-            row = sheetData.Elements(Of Row).Where(Function(r) r.RowIndex = rowIndex1).First()
+        If sheetData.Elements(Of Row).Where(Function(r) r.RowIndex.Value = rowIndex1).Count <> 0 Then
+            row = sheetData.Elements(Of Row).Where(Function(r) r.RowIndex.Value = rowIndex1).First()
         Else
             row = New Row()
             row.RowIndex = rowIndex1
-            ' A missing row is appended at the end of SheetData, not placed by its row index.
-            sheetData.Append(row)
+            ' A missing row goes before the first row with a higher index.
+            sheetData.InsertBefore(row, sheetData.Elements(Of Row).FirstOrDefault(Function(r) r.RowIndex.Value > rowIndex1))
         End If
 
 
@@ -959,9 +949,9 @@ Partial Public Class C_ExcelWriter
             ' The cell does not exist, insert a new one.
             Dim refCell As Cell = Nothing
             For Each cell As Cell In row.Elements(Of Cell)()
-                ' A new cell goes before the first cell whose reference compares greater as text,
-                ' ignoring case.
-                If String.Compare(cell.CellReference.Value, cellReference, True) > 0 Then refCell = cell : Exit For
+                ' A new cell goes before the first cell whose reference compares greater, ignoring
+                ' case; padding makes B1 come before AA1.
+                If String.Compare(cell.CellReference.Value.PadLeft(9), cellReference.PadLeft(9), True) > 0 Then refCell = cell : Exit For
             Next
             Dim newCell As Cell = New Cell()
             newCell.CellReference = cellReference
@@ -1011,7 +1001,7 @@ Partial Public Class C_ExcelWriter
     Public Function ExcelCell(value As Object, format As String) As Cell
         ' Builds a cell for a buffered row without a CellReference. The format string picks a
         ' fixed StyleIndex, so these numbers must follow the order of the workbook's cellXfs list.
-        ' A DBNull value always gives a cell with an empty value.
+        ' A DBNull value gives a cell without a value element.
         Dim xCell As New Cell
         Dim xCellValue As New CellValue
         Select Case format
@@ -1041,7 +1031,7 @@ Partial Public Class C_ExcelWriter
                     End Try
 
                 End If
-                xCell.AppendChild(xCellValue)
+                If xCellValue.Text <> "" Then xCell.AppendChild(xCellValue)
 
             Case "0.0", "0.00", "0.000", "0.0000"
                 xCell.DataType = CellValues.Number
@@ -1056,7 +1046,7 @@ Partial Public Class C_ExcelWriter
                 ' a dot because cell values are stored in invariant form, so 1234.5 with "0.00"
                 ' writes "1234.50".
                 If Not IsDBNull(value) Then If Double.TryParse(value.ToString, dx) Then xCellValue.Text = Replace(Strings.Format(dx, format), ",", ".")
-                xCell.AppendChild(xCellValue)
+                If xCellValue.Text <> "" Then xCell.AppendChild(xCellValue)
             Case "dd.mm.yyyy"   'datum,v timto pripade vkladam dvojku
                 xCell.StyleIndex = 1
                 xCell.DataType = CellValues.Number
@@ -1072,7 +1062,7 @@ Partial Public Class C_ExcelWriter
                 Else
 
                 End If
-                xCell.AppendChild(xCellValue)
+                If xCellValue.Text <> "" Then xCell.AppendChild(xCellValue)
             Case Else
                 ' Any other format, including "", writes the value as inline text through CStr.
                 xCell.DataType = CellValues.InlineString

@@ -547,9 +547,9 @@ namespace LBNavigatorConfigurator {
 
             string str_x = a[iSourceColumns[(int)enumColumnNames.XPOS]];
             string str_y = a[iSourceColumns[(int)enumColumnNames.YPOS]];
-            // The decimal format is inferred from the X value alone and then reused for Y and for
+            // The decimal format is inferred from the X and Y values together and then reused for
             // the entry point.
-            NumberFormatInfo provider = numberProvider(str_x);
+            NumberFormatInfo provider = numberProvider(str_x + str_y);
             parseCoords(ref poi.point, str_x, str_y, provider);
             // Returns false when both coordinates are zero, which includes a failed parse of a
             // point that started at zero.
@@ -587,8 +587,9 @@ namespace LBNavigatorConfigurator {
                 && (a[iSourceColumns[(int)enumColumnNames.ANGLE_FROM]].Length > 0)
                 && (a[iSourceColumns[(int)enumColumnNames.ANGLE_TO]].Length > 0)
                ) {
-                poi.angleFrom = Convert.ToInt16(a[iSourceColumns[(int)enumColumnNames.ANGLE_FROM]]);
-                poi.angleTo = Convert.ToInt16(a[iSourceColumns[(int)enumColumnNames.ANGLE_TO]]);
+                if (!short.TryParse(a[iSourceColumns[(int)enumColumnNames.ANGLE_FROM]], out poi.angleFrom) ||
+                    !short.TryParse(a[iSourceColumns[(int)enumColumnNames.ANGLE_TO]], out poi.angleTo))
+                    return false;
             }
             else {
                 // Without usable angle columns the full 0–359 range is used.

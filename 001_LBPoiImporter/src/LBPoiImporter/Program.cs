@@ -135,8 +135,8 @@ namespace LBPoiImporter
                 }
                 else
                 {
-                    // No space is inserted here, unlike the error branch above.
-                    msg = elements.ToString() + Resources.ResStrings.MESSAGE_SUCCESS;
+                    // A space separates the count and the message, as in the error branch above.
+                    msg = elements.ToString() + " " + Resources.ResStrings.MESSAGE_SUCCESS;
                 }
             }
             else
