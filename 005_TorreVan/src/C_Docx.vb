@@ -16,6 +16,7 @@ Public Class C_Docx
     Dim _TableFontSize As Integer
     Dim bolDocumentNewFooter As Boolean
     Dim bolDocumentNewHeader As Boolean
+    Dim PictureCount As UInteger ' each picture's drawing id must be unique in the document
 
     ''' <summary>
     ''' One text piece for CellText. FontSize 0 means the table size, BorderSize 0 leaves the border
@@ -750,8 +751,8 @@ Public Class C_Docx
         InsideVerticalBorder.Size = border_weight * 5
         tblBorders.Append(InsideVerticalBorder)
 
-        tblProp.Append(tblWidth)
-        tblProp.Append(tblBorders)
+        tblProp.TableWidth = tblWidth
+        tblProp.TableBorders = tblBorders
         tblProp.TableCellMarginDefault = New TableCellMarginDefault()
         With tblProp.TableCellMarginDefault
             .TopMargin = New TopMargin()
@@ -774,7 +775,7 @@ Public Class C_Docx
         ' TableAddRow, TableMargin and TableLastRowHeight work on this table. It is not in the
         ' document until TableSave, TableSaveAsHeader or TableSaveAsFooter appends it.
         Actualtable = New Table()
-        Actualtable.Append(tblProp)
+        Actualtable.Append(tblProp, New TableGrid()) ' tblGrid must follow tblPr; left empty, the columns come from the cells
 
     End Sub
 
@@ -1218,8 +1219,8 @@ Public Class C_Docx
 
                         Dim Borders = New TableCellBorders
                         Borders.Append(tb)
-                        Borders.Append(bb)
                         Borders.Append(lb)
+                        Borders.Append(bb)
                         Borders.Append(rb)
 
                         ' Assigning the element replaces any borders already set on the cell
@@ -1704,6 +1705,7 @@ Public Class C_Docx
         tc.Append(New TableCellProperties(
                     New TableCellVerticalAlignment() With {.Val = TableVerticalAlignmentValues.Center}
                     ))
+        PictureCount += 1UI
         Dim runProperties As New RunProperties(
                     New FontSize() With {.Val = _TableFontSize}
                                                )
@@ -1722,7 +1724,7 @@ Public Class C_Docx
                             },
                 New DocumentFormat.OpenXml.Drawing.Wordprocessing.DocProperties() With
                             {
-                                .Id = CUInt(1),
+                                .Id = PictureCount,
                                  .Name = "Picture1"
                             },
                     New DocumentFormat.OpenXml.Drawing.Wordprocessing.NonVisualGraphicFrameDrawingProperties(

@@ -618,7 +618,7 @@ Partial Public Class C_ExcelWriter
         stylesheet.CellFormats.Append(cFormat)
         ' Get the index of the cell fromat
         Dim style = UInt32Value.FromUInt32(CType(stylesheet.CellFormats.ChildElements.Count - 1, UInt32))
-        stylesheet.CellFormats.Count = style
+        stylesheet.CellFormats.Count = CUInt(stylesheet.CellFormats.ChildElements.Count)
 
         stylesheet.Save()
         Return style
@@ -770,7 +770,7 @@ Partial Public Class C_ExcelWriter
         stylesheet.CellFormats.Append(cFormat)
         ' Get the index of the cell fromat
         Dim style = UInt32Value.FromUInt32(CType(stylesheet.CellFormats.ChildElements.Count - 1, UInt32))
-        stylesheet.CellFormats.Count = style
+        stylesheet.CellFormats.Count = CUInt(stylesheet.CellFormats.ChildElements.Count)
 
         stylesheet.Save()
         Return style
@@ -797,7 +797,7 @@ Partial Public Class C_ExcelWriter
         If isItalic = True Then font.Italic = New Italic()
 
         stylesheet.Fonts.Append(font)
-        stylesheet.Fonts.Count = stylesheet.Fonts.ChildElements.Count - 1
+        stylesheet.Fonts.Count = CUInt(stylesheet.Fonts.ChildElements.Count)
         Dim cFormat As New CellFormat
         cFormat.FontId = stylesheet.Fonts.ChildElements.Count - 1
         cFormat.ApplyFont = True
@@ -805,7 +805,7 @@ Partial Public Class C_ExcelWriter
 
         ' Get the index of the cell fromat
         Dim style As UInt32Value = stylesheet.CellFormats.ChildElements.Count - 1
-        stylesheet.CellFormats.Count = style
+        stylesheet.CellFormats.Count = CUInt(stylesheet.CellFormats.ChildElements.Count)
 
         stylesheet.Save()
 
