@@ -128,8 +128,9 @@ Public Class MessageBoxHelper
 		Dim _captionTyp As String
 
 		' typ holds the value in binary, and these tests read single bits counted from the
-		' right. 4 and 3 give "Sicher", 16 gives "Fehler", and 64 or anything else gives
-		' "Info". The confirmation test runs first, so 20 (4 + 16) counts as a confirmation.
+		' right. 4 and 3 give "Sicher", 16 gives "Fehler", 64 gives "Info" and anything else
+		' (OKOnly) a plain box. The confirmation test runs first, so 20 (4 + 16) counts as a
+		' confirmation.
 		If Microsoft.VisualBasic.Left(Microsoft.VisualBasic.Right(typ, 3), 1) = "1" _
 		   Or Microsoft.VisualBasic.Right(typ, 2) = "11" Then
 			_captionTyp = "Sicher"
@@ -139,7 +140,7 @@ Public Class MessageBoxHelper
 		ElseIf Microsoft.VisualBasic.Left(Microsoft.VisualBasic.Right(typ, 7), 1) = "1" Then
 			_captionTyp = "Info"
 		Else
-			_captionTyp = "Info"
+			_captionTyp = ""
 
 		End If
 

@@ -89,7 +89,8 @@ Public Class MsgBoxForm
             btn3.Visible = False
         Else
             _Typ = MsgBoxTyp.Info
-            Me.PictureEdit1.Image = SystemIcons.Information.ToBitmap
+            ' OKOnly (no 64 bit) shows no icon.
+            Me.PictureEdit1.Image = If((Typ And MsgBoxTyp.Info) <> 0, SystemIcons.Information.ToBitmap, Nothing)
             _ActiveButton = 1
             Me.btn1.Text = _textOK
             btn2.Visible = False
@@ -118,10 +119,13 @@ Public Class MsgBoxForm
     End Function
 
     Private Sub MsgBoxForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        ' When closed without a button, Sicher answers 7 (No) and every other type answers 1 (OK).
+        ' When closed without a button, Sicher answers 7 (No), SicherAbrech 2 (Cancel) and every other
+        ' type 1 (OK).
         If _retAction = 0 Then
             If _Typ = MsgBoxTyp.Sicher Then
                 _retAction = 7
+            ElseIf _Typ = MsgBoxTyp.SicherAbrech Then
+                _retAction = 2
             Else
                 _retAction = 1
             End If

@@ -17,6 +17,7 @@ Namespace DevExpress
 
         Public Overrides Function TryInvokeMember(binder As System.Dynamic.InvokeMemberBinder, args() As Object, ByRef result As Object) As Boolean
             result = Nothing
+            If args.Length = 0 AndAlso Not _values.TryGetValue(binder.Name, result) Then result = New DxBag() : _values(binder.Name) = result
             Return True
         End Function
     End Class

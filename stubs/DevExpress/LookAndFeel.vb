@@ -1,8 +1,9 @@
-' Stand-in for DevExpress.LookAndFeel and DevExpress.Utils basics (not served here): skin names kept as plain values.
+' Stand-in for DevExpress.LookAndFeel (not served here): skin names kept as plain values.
 Namespace DevExpress.LookAndFeel
     Public Class UserLookAndFeel
+        Implements Skins.ISkinProvider
         Public Shared ReadOnly Property [Default] As New UserLookAndFeel()
-        Public Property SkinName As String = "DevExpress Style"
+        Public Property SkinName As String = "DevExpress Style" Implements Skins.ISkinProvider.SkinName
         Public Property UseDefaultLookAndFeel As Boolean = True
         Public Property UseWindowsXPTheme As Boolean
         Public Property Style As LookAndFeelStyle = LookAndFeelStyle.Skin
@@ -33,12 +34,4 @@ Namespace DevExpress.LookAndFeel
         Public Shared Sub ForceDefaultLookAndFeelChanged()
         End Sub
     End Class
-End Namespace
-
-Namespace DevExpress.Utils
-    Public Enum DefaultBoolean
-        [True]
-        [False]
-        [Default]
-    End Enum
 End Namespace

@@ -1,0 +1,90 @@
+Public Class EditorTests
+    ''' <summary>Shows the editor on a form beside a button, so focus can enter and leave it.</summary>
+    Private Shared Function Host(ed As ucEditBase) As Form
+        Dim f As New Form
+        Dim other As New Button With {.Top = 60}
+        f.Controls.AddRange({ed, other})
+        f.Show()
+        other.Select()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Private Shared Sub UserEdits(ed As ucEditBase, edit As Action)
+        ed.Select()
+        edit()
+        ed.FindForm.Controls.OfType(Of Button).First.Select()
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function Inner(Of T As Control)(ed As Control) As T
+        Return ed.Controls.OfType(Of T).First
+    End Function
+
+    <Fact>
+    Public Sub Text_ValueChangedOnUserCommitOnly_AndCancel()
+        Dim ed As New ucText, n = 0
+        AddHandler ed.ValueChanged, Sub()
+                                        n += 1
+                                        If ed.Value = "nein" Then ed.ValueCancel()
+                                    End Sub
+        Using f = Host(ed)
+            ed.Value = "A"
+            ed.Text = "B"
+            UserEdits(ed, Sub() Inner(Of TextBox)(ed).Text = "C")
+            Assert.Equal(1, n)
+            Assert.Equal("C", ed.Value)
+            UserEdits(ed, Sub() Return)
+            Assert.Equal(1, n)
+            UserEdits(ed, Sub() Inner(Of TextBox)(ed).Text = "nein")
+            Assert.Equal(2, n)
+            Assert.Equal("C", ed.Value)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Number_Date_Checkbox_Help_Values()
+        Dim num As New ucNumber With {.ValueDecimal = 2}, n = 0
+        AddHandler num.ValueChanged, Sub() n += 1
+        Using f = Host(num)
+            num.Value = "7"
+            Assert.Equal("7", num.Value)
+            UserEdits(num, Sub() Inner(Of TextBox)(num).Text = "12")
+            Assert.Equal(Format(12D, "0.00"), num.Value)
+            Assert.Equal(1, n)
+        End Using
+
+        Dim d As New ucDate
+        Assert.Equal("", d.Value)
+        d.Value = "05.03.2024"
+        Assert.Equal("05.03.2024", d.Value)
+        d.Value = CStr(New Date(2023, 12, 31))
+        Assert.Equal("31.12.2023", d.Value)
+        d.Value = ""
+        Assert.Equal("", d.Value)
+
+        Dim c As New ucCheckbox, nc = 0
+        AddHandler c.ValueChanged, Sub() nc += 1
+        c.ValueChecked = 1
+        Assert.Equal(0, nc)
+        c.ValueLock = True
+        CallPrivate(Inner(Of CheckBox)(c), "OnClick", EventArgs.Empty)
+        Assert.True(c.ValueChecked)
+        c.ValueLock = False
+        CallPrivate(Inner(Of CheckBox)(c), "OnClick", EventArgs.Empty)
+        Assert.Equal("False|1", c.ValueChecked & "|" & nc)
+
+        Dim h As New ucHelp, nh = 0
+        AddHandler h.ValueChanged, Sub() nh += 1
+        Using f = Host(h)
+            h.ValueID = "4" : h.Value = "Vier"
+            UserEdits(h, Sub() Return)
+            Assert.Equal(0, nh)
+            h.Select()
+            h.ValueID = "7" : h.Value = "Sieben"
+            CallPrivate(h, "ProcessCmdKey", New Message, Keys.Enter)
+            Assert.Equal("1|7|Sieben", nh & "|" & h.ValueID & "|" & h.Value)
+            Assert.True(Inner(Of TextBox)(h).ReadOnly)
+        End Using
+    End Sub
+End Class
