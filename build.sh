@@ -5,8 +5,8 @@ cd "$(dirname "$0")"
 dotnet build Enterprise.slnx -c Release -nologo -clp:ErrorsOnly || { echo "0 passed, 1 failed"; exit 1; }
 runner=${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe
 pass=0; fail=0
-for t in [0-9]*/tests/bin/Release/net48/*.Tests.dll; do
-  [ -f "$t" ] || continue
+for p in $(grep -oE '[0-9][^"]*/tests/[^"/]*proj' Enterprise.slnx); do
+  t=$(dirname "$p")/bin/Release/net48/$(basename "${p%.*}").dll
   out=$(cd "$(dirname "$t")" && timeout 1200 mono "$runner" "$(basename "$t")" -noshadow 2>&1); echo "$out"
   sum=$(echo "$out" | grep -oE 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+' | tail -1)
   if [ -z "$sum" ]; then fail=$((fail+1)); continue; fi

@@ -242,6 +242,9 @@ Public Class C_MailClient
                     ' Mono has no MailWriter: its pickup-directory delivery writes the same .eml, copied here.
                     Dim pickupDir As String = IO.Path.Combine(IO.Path.GetTempPath, Guid.NewGuid.ToString)
                     IO.Directory.CreateDirectory(pickupDir)
+                    For Each part As AttachmentBase In pMessage.Attachments.Cast(Of AttachmentBase).Concat(pMessage.AlternateViews)
+                        part.ContentStream.Position = 0 ' Mono leaves the parts' streams read to the end by the send
+                    Next
                     Using pickup As New SmtpClient() With {.DeliveryMethod = SmtpDeliveryMethod.SpecifiedPickupDirectory, .PickupDirectoryLocation = pickupDir}
                         pickup.Send(pMessage)
                     End Using

@@ -219,9 +219,9 @@ Public Class c_format
         ' 108).
         If Not IsNumeric(tmpValue(2)) Then tmpValue(2) = 0
         If IsNumeric(tmpValue(0)) And IsNumeric(tmpValue(1)) And IsNumeric(tmpValue(2)) Then
-            ' Hours up to 24 and minutes and seconds up to 60 pass; anything else returns the
+            ' Hours below 24 and minutes and seconds below 60 pass; anything else returns the
             ' unquoted word NULL for direct use in SQL.
-            If CDbl(tmpValue(0)) <= 24 And CDbl(tmpValue(1)) <= 60 And CDbl(tmpValue(2)) <= 60 Then
+            If CDbl(tmpValue(0)) < 24 And CDbl(tmpValue(1)) < 60 And CDbl(tmpValue(2)) < 60 Then
                 valueNull = String.Format("CONVERT(datetime, '{0}:{1}:{2}', 108)", Right("00" & tmpValue(0), 2), Right("00" & tmpValue(1), 2), Right("00" & tmpValue(2), 2))
             End If
         End If
@@ -282,7 +282,7 @@ Public Class c_format
         End If
         If Not IsNumeric(tmpValueTime(2)) Then tmpValueTime(2) = 0
         If IsNumeric(tmpValueDate(0)) And IsNumeric(tmpValueDate(1)) And IsNumeric(tmpValueDate(2)) And IsNumeric(tmpValueTime(0)) And IsNumeric(tmpValueTime(1)) And IsNumeric(tmpValueTime(2)) Then
-            If CDbl(tmpValueDate(0)) <= 31 And CDbl(tmpValueDate(1)) <= 12 And CDbl(tmpValueDate(2)) <= Date.MaxValue.Year And CDbl(tmpValueTime(0)) <= 24 And CDbl(tmpValueTime(1)) <= 60 And CDbl(tmpValueTime(2)) <= 60 Then
+            If CDbl(tmpValueDate(0)) <= 31 And CDbl(tmpValueDate(1)) <= 12 And CDbl(tmpValueDate(2)) <= Date.MaxValue.Year And CDbl(tmpValueTime(0)) < 24 And CDbl(tmpValueTime(1)) < 60 And CDbl(tmpValueTime(2)) < 60 Then
                 valueNull = String.Format("CONVERT(datetime, '{0}.{1}.{2} {3}:{4}:{5}', 104)", Right("00" & tmpValueDate(0), 2), Right("00" & tmpValueDate(1), 2), Right("0000" & tmpValueDate(2), 4), Right("00" & tmpValueTime(0), 2), Right("00" & tmpValueTime(1), 2), Right("00" & tmpValueTime(2), 2))
             End If
         End If

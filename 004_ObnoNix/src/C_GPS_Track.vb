@@ -319,7 +319,7 @@ Public Class GpsData
 
   Public ReadOnly Property IsValid As Boolean
     Get
-      Return Not _signal = 99 AndAlso Not geoPoint.IsEmpty
+      Return Not GpsSignalQuality = 99 AndAlso Not geoPoint.IsEmpty
     End Get
   End Property
 

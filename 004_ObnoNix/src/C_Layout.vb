@@ -201,7 +201,7 @@ Public Class C_Layout
         End Select
     End Sub
 
-    Public Shared Sub LockControls(value As Boolean, gc() As DevExpress.XtraEditors.GroupControl)
+    Public Shared Sub LockControls(value As Boolean, ParamArray gc() As DevExpress.XtraEditors.GroupControl)
         ' Only the direct children of each group control are locked; nested containers are not
         ' searched.
         For i As Integer = 0 To gc.Length - 1

@@ -25,7 +25,7 @@ Public Class C_Upgrade
         End Try
 
         'New version available
-        If OnlineVersion > LocalVersion And NewVersion <> "" Then retval = True
+        If Val(OnlineVersion) > Val(LocalVersion) And NewVersion <> "" Then retval = True
         result = retval
         Return result
     End Function

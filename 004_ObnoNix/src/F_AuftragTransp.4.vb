@@ -174,7 +174,7 @@ Partial Public Class F_AuftragTransp
             Exit Sub
         End If
 
-        ucnRest.Value = Format(Convert.ToDouble(dMenge) - ucnKubatur.Value, "0.00")
+        ucnRest.Value = Format(Convert.ToDouble(dMenge) - c_format.to_decimal(ucnKubatur.Value), "0.00")
     End Sub
 
     ''' <summary>
@@ -276,7 +276,8 @@ Partial Public Class F_AuftragTransp
         For Each report As FileInfo In reports
             ' The caption is the file name without ".repx" (5 characters). "Lieferschein.repx"
             ' becomes "Lieferschein", and the item is named "bbiR_Lieferschein".
-            Dim barReport As DevExpress.XtraBars.BarItem = New DevExpress.XtraBars.BarButtonItem(rcLieferschein.Manager, report.ToString.Substring(0, report.ToString.Length - 5))
+            ' Mono's FileInfo.ToString gives the full path where .NET's (from GetFiles) gives the name: Name is that on both.
+            Dim barReport As DevExpress.XtraBars.BarItem = New DevExpress.XtraBars.BarButtonItem(rcLieferschein.Manager, report.Name.Substring(0, report.Name.Length - 5))
             barReport.Name = "bbiR_" & barReport.Caption
 
             barReport.ImageIndex = 76
@@ -304,7 +305,7 @@ Partial Public Class F_AuftragTransp
                 If e.Item.Name = "bbiR_Ausdruck" Then
                     RV.PrintReport(New R_DispTrans(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\Disptrans\Templates\repDispTrans.xml"))
                 Else
-                    Dim strRepFullName As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\Disptrans\Templates\" & e.Item.Caption.Replace("-", "_") & ".repx"
+                    Dim strRepFullName As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\Disptrans\Templates\" & e.Item.Caption & ".repx"
                     Dim strRepData As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\Disptrans\Templates\repDispTrans.xml"
 
                     Dim rep As New R_DispTrans(strRepData)

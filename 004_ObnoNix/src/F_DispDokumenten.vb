@@ -104,7 +104,7 @@ Public Class F_DispDokumenten
                                         ZipArchive.Close()
                                     End Try
 
-                                    If IO.File.Exists(strFilename) Then
+                                    If IO.File.Exists(strFileToStart) Then
                                         Process.Start(strFileToStart)
                                     Else
                                         Process.Start(strFilename)

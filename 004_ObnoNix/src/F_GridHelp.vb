@@ -312,6 +312,7 @@ Public Class F_GridHelp
     If e.Column.FieldName = "AUSWAHL" Then
       If gvHelp.GetDataRow(e.RowHandle)("ID").ToString = "0" Or gvHelp.GetDataRow(e.RowHandle)("ID").ToString = "" Then
         gvHelp.SetRowCellValue(e.RowHandle, gvHelp.Columns("AUSWAHL"), 0)
+        Exit Sub
       End If
       With Me.gvHelp
         If MultiSel Then

@@ -131,7 +131,7 @@ Partial Public Class F_Lieferschein
 
                     If IstDOC.Count > 0 Then
                         ObjList.Rows(i)("IST_ANHANG_POL") = True
-                        ObjList.Rows(i)("ANHANG") = ""
+                        ObjList.Rows(i)("ANHANG_POL") = ""
                     End If
 
                 Next

@@ -41,9 +41,9 @@ Partial Public Class F_Lieferschein
         ReDim pnts(z - 1)
         ReDim strPids(z - 1)
         For i As Integer = 0 To dtTemp.Rows.Count - 1
-            ' Rows count as stops only when both coordinates are present and not "0"; rows that
-            ' fail this leave their slots in pnts and strPids unset.
-            If CBool(dtTemp.Rows(i).Item("AUSWAHL")) = True AndAlso (dtTemp.Rows(i).Item("KOORDINATE_X").ToString() <> "" And dtTemp.Rows(i).Item("KOORDINATE_X").ToString() <> "0" And dtTemp.Rows(i).Item("KOORDINATE_Y").ToString() <> "" And dtTemp.Rows(i).Item("KOORDINATE_Y").ToString() <> "0") Then
+            ' Rows count as stops only when the PID is not "0" and both coordinates are present
+            ' and not "0"; the arrays are cut to these rows below.
+            If CBool(dtTemp.Rows(i).Item("AUSWAHL")) = True AndAlso Not dtTemp.Rows(i).Item("PID").ToString = "0" AndAlso (dtTemp.Rows(i).Item("KOORDINATE_X").ToString() <> "" And dtTemp.Rows(i).Item("KOORDINATE_X").ToString() <> "0" And dtTemp.Rows(i).Item("KOORDINATE_Y").ToString() <> "" And dtTemp.Rows(i).Item("KOORDINATE_Y").ToString() <> "0") Then
                 ' A value pair with no decimal separator is read as integer grid values and goes
                 ' through CH1903_WGS84; any comma or dot in both values takes the decimal branch
                 ' instead.
@@ -65,11 +65,13 @@ Partial Public Class F_Lieferschein
                 intPnts = intPnts + 1
             End If
         Next
+        ReDim Preserve pnts(intPnts - 1)
+        ReDim Preserve strPids(intPnts - 1)
 
         ' This moves the chosen start pile to the front and keeps the others in order. For PIDs A,
         ' B, C with start B, the result is B, A, C. The last entry always keeps its own index.
         If StartPolter <> "" Then
-            Dim pntx(z - 1) As System.Drawing.Point
+            Dim pntx(intPnts - 1) As System.Drawing.Point
             Dim a As Integer = 0
 
             For j = 0 To strPids.Count - 1

@@ -394,6 +394,7 @@ Partial Public Class F_Lieferschein
     End Sub
 
     Private Sub F_Lieferschein_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        syncTimer.Stop()
         ' GPS tracking is stopped before the layout is saved. cGpsTracking exists only when the
         ' GPSTrack setting started it in Shown.
         If Not cGpsTracking Is Nothing Then

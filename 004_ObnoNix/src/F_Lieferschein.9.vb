@@ -42,7 +42,7 @@ Partial Public Class F_Lieferschein
     End Sub
 
 
-    Private Sub OpenAttachements(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs)
+    Private Sub OpenAttachements(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles riBe.ButtonClick
         ' Negative handles aren't data rows, so there is no ID to open.
         If gvLieferschein.FocusedRowHandle < 0 Then Exit Sub
 

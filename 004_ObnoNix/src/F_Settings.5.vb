@@ -182,9 +182,9 @@ Partial Public Class F_Settings
                         gvSWMail.FocusInvalidRow()
                         With ds.Tables("ADR_SW")
                             For i As Integer = 0 To gvSWMail.DataRowCount - 1
-                                ' Rows of ADR_SW are matched to grid rows by KURZ.
+                                ' Rows of ADR_SW are matched to grid rows by ID.
                                 Dim var_row = From row1 In .AsEnumerable()
-                                              Where row1.Field(Of String)("KURZ") = gvSWMail.GetDataRow(i)("KURZ")
+                                              Where row1("ID").ToString = gvSWMail.GetDataRow(i)("ID").ToString
                                               Select row1
 
                                 If var_row IsNot Nothing Then
@@ -215,6 +215,8 @@ Partial Public Class F_Settings
                     .SyncNLUpload = IIf(uccAutoSyncLiefer.ValueChecked = True, "1", "0")
                     .SyncNLInterval = ucnAustoSyncInterval.Value
                 End With
+                My.Settings.Save()
+                C_Settings.Settings_speichern()
                 RefreshSyncEinstellungen()
 
 

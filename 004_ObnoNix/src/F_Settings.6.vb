@@ -38,7 +38,7 @@ Partial Public Class F_Settings
             uctLieferNr.Value = uctNummerVon.Value
             My.Settings.Last_Nr = uctLieferNr.Value
         Else
-            uctLieferNr.Text = "0"
+            uctLieferNr.Value = "0"
             My.Settings.Last_Nr = "0"
         End If
     End Sub
@@ -179,7 +179,7 @@ Partial Public Class F_Settings
 
     End Sub
 
-    Private Sub F_Settings_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub F_Settings_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Dim ToolbarXML As String = ""
         ' SaveLayoutToXml writes to a path, so each layout goes through a temporary file and is
         ' read back as text.
@@ -306,6 +306,7 @@ Partial Public Class F_Settings
     ''' closes.
     ''' </summary>
     Public Sub Lizenz()
+        C_DataSet.LoadDs(Application.StartupPath.ToString & "\Data_DispTrans.xml", ds)
         For i As Integer = 0 To xtcEinstellungen.TabPages.Count - 1
             xtcEinstellungen.TabPages(i).PageVisible = xtcEinstellungen.TabPages(i).Name = xtpLicence.Name
         Next
@@ -376,7 +377,7 @@ Partial Public Class F_Settings
         End If
     End Sub
 
-    Private Sub F_Settings_Shown(sender As Object, e As EventArgs)
+    Private Sub F_Settings_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         If bolLICENCE = True Then
             bbiLizenz.PerformClick()
             ' The flag is reset so the request opens only once per Lizenz call.

@@ -479,7 +479,7 @@ Partial Public Class F_Settings
         End If
     End Sub
 
-    Private Sub uccAutoUpdate_ValueChanged() Handles uccAutoUpdate.ValueChanged
+    Private Sub uccAutoUpdate_ValueChanged() Handles uccAutoSync.ValueChanged
         'Lieferschein Zeit
         If uccAutoSync.ValueChecked = False Then uccAutoSyncLiefer.ValueChecked = False
         uccAutoSyncLiefer.ValueLock = (uccAutoSync.ValueChecked = False)

@@ -467,7 +467,7 @@ Public Class F_TransDoc
         DsError.ThrowExceptionForHR(hr)
     End Sub
 
-    Protected Sub WndProc(ByRef m As Message)
+    Protected Overrides Sub WndProc(ByRef m As Message)
         If m.Msg = Me.WM_GRAPHNOTIFY Then
             HandleGraphEvent()
         End If

@@ -49,7 +49,7 @@ Public Class GPSReader
 
     Public ReadOnly Property AllowReadGPS As Boolean
         Get
-            Return Not ((Not allowGPSFromPort) And 2)
+            Return allowGPSFromPort OrElse senzor.Status <> GeoPositionStatus.Disabled
         End Get
     End Property
     Private readInterwalSeconds As Integer = 3
@@ -168,7 +168,7 @@ Public Class GPSReader
 
         Dim bestSignal As Integer = 99
         Dim result As GpsData = New GpsDataPort()
-        Dim PositionResultSelected As GpsDataPort = New GpsDataPort()
+        Dim PositionResultSelected As GpsData = New GpsDataPort()
 
         If allowGPSFromPort = False Then               '*****************POKUS   ak nemá port GPSz prečo čitať  ???
             ' Sleeps the read window plus 3 seconds (6 s with the default 3 s), so a caller
@@ -180,8 +180,12 @@ Public Class GPSReader
 
         Try
             Dim sp As New SerialPort
+            Dim rdDevice As IO.TextReader = Nothing
             Try
                 sp = My.Computer.Ports.OpenSerialPort(strPort, strRate)
+            Catch ex As IO.IOException When IO.File.Exists(strPort)
+                ' Mono opens a serial port only with modem-line ioctls, which a pseudo-terminal lacks: the device is read as a file.
+                rdDevice = New IO.StreamReader(strPort, System.Text.Encoding.ASCII)
             Catch ex As Exception
                 ' After one failed open the port stays disabled for the life of the singleton;
                 ' only the constructor sets this flag otherwise.
@@ -192,14 +196,14 @@ Public Class GPSReader
             End Try
 
             Dim StrTempData As String
-            If sp.IsOpen Then
+            If sp.IsOpen OrElse rdDevice IsNot Nothing Then
                 Dim sbGpsData As New System.Text.StringBuilder
                 Dim dateBegin As Date = Now
 
                 ' ************************** prečítaj si port X sec. ak čítaš GPS body >
 
                 Do While dateBegin.AddSeconds(readInterwalSeconds) > Now()
-                    StrTempData = sp.ReadLine.ToString()
+                    StrTempData = If(rdDevice Is Nothing, sp.ReadLine, rdDevice.ReadLine).ToString()
                     If StrTempData.Contains("GPGGA") Then
                         ' ReadLine drops the line break, so sentences are joined back to back. The
                         ' leading "$" of each sentence is what the Split below separates on.
@@ -215,7 +219,7 @@ Public Class GPSReader
                     If (readInterwalSeconds < 15) Then
                         readInterwalSeconds = readInterwalSeconds + 1
                     End If
-                    sp.Close()
+                    sp.Close() : rdDevice?.Close()
                     WriteErrLog("GPSPORT", "No GPS daata")
                     Return result
                 Else
@@ -329,7 +333,7 @@ Public Class GPSReader
                         WriteErrLog("GPSPORT", "Read data error: " & ex.Message)
                     End Try
                 End If
-                sp.Close()
+                sp.Close() : rdDevice?.Close()
             Else
                 Threading.Thread.Sleep((ReadingInterwalSeconds + 3) * 1000)      ' (+musí aspoň raz za 3 sec.)
             End If

@@ -537,8 +537,8 @@ Public Class ucLieferscheinDX
                 SelIndex += 1
             End If
         Next
-        ' The array is sized by the number of ticked rows. A ticked row with an empty or "0"
-        ' coordinate is skipped, so its slot at the end stays Point(0, 0).
+        ' The array is sized by the number of ticked rows and cut below to the rows with
+        ' coordinates.
         Dim poiList(SelIndex - 1) As System.Drawing.Point
         PoiIndex = 0
         For iRows = 0 To MyTable.Rows.Count - 1
@@ -558,6 +558,7 @@ Public Class ucLieferscheinDX
                 End If
             End If
         Next
+        ReDim Preserve poiList(PoiIndex - 1)
         If SelIndex = 0 Then
             C_MssgBox.ucMssgBox("Keine Polter ist auswahl.", C_MssgBox.ucMssgBoxTyp.Fehler, "", "")
         Else

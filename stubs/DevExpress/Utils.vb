@@ -45,9 +45,6 @@ Namespace DevExpress.Utils
                 If Owner IsNot Nothing AndAlso Not value.IsEmpty Then Owner.ForeColor = value
             End Set
         End Property
-        Public Sub Assign(source As AppearanceObject)
-            Font = source.Font : BackColor = source.BackColor : BackColor2 = source.BackColor2 : ForeColor = source.ForeColor
-        End Sub
     End Class
 
     Public Class SerializableAppearanceObject
@@ -138,36 +135,51 @@ Namespace DevExpress.Utils
         Public ReadOnly Property Items As New List(Of Object)
     End Class
 
-    Public Class ToolTipController
-        Inherits Component
+    <TypeConverter(GetType(ImageCollectionStreamerConverter))>
+    Public Class ImageCollectionStreamer
+        Public Sub New(strip As Image)
+            Me.Strip = strip
+        End Sub
+        Public ReadOnly Property Strip As Image
     End Class
 
-    <Serializable>
-    Public Class ImageCollectionStreamer
+    Public Class ImageCollectionStreamerConverter
+        Inherits TypeConverter
+        Public Overrides Function CanConvertFrom(context As ITypeDescriptorContext, sourceType As Type) As Boolean
+            Return sourceType Is GetType(Byte()) OrElse MyBase.CanConvertFrom(context, sourceType)
+        End Function
+        Public Overrides Function ConvertFrom(context As ITypeDescriptorContext, culture As Globalization.CultureInfo, value As Object) As Object
+            If Not TypeOf value Is Byte() Then Return MyBase.ConvertFrom(context, culture, value)
+            Using m As New IO.MemoryStream(DirectCast(value, Byte()))
+                Return New ImageCollectionStreamer(New Bitmap(Image.FromStream(m)))
+            End Using
+        End Function
     End Class
 
     Public Class ImageCollection
         Inherits Component
         Implements ISupportInitialize
-        Private ReadOnly _list As New ImageList()
+        Private _stream As ImageCollectionStreamer
         Public Sub New()
         End Sub
         Public Sub New(container As IContainer)
             container?.Add(Me)
         End Sub
+        Public ReadOnly Property Images As New ImageCollectionImages()
+        Public Property ImageSize As New Size(16, 16)
         Public Property ImageStream As ImageCollectionStreamer
-        Public ReadOnly Property Images As New ImageCollectionImages(_list)
-        Public Property ImageSize As Size
             Get
-                Return _list.ImageSize
+                Return _stream
             End Get
-            Set(value As Size)
-                _list.ImageSize = value
+            Set(value As ImageCollectionStreamer)
+                _stream = value
+                If value?.Strip Is Nothing Then Return
+                Dim w = Math.Min(ImageSize.Width, value.Strip.Width)
+                For x = 0 To value.Strip.Width - w Step w
+                    Images.Add(DirectCast(value.Strip, Bitmap).Clone(New Rectangle(x, 0, w, Math.Min(ImageSize.Height, value.Strip.Height)), value.Strip.PixelFormat))
+                Next
             End Set
         End Property
-        Public Sub AddImage(image As Image)
-            _list.Images.Add(image)
-        End Sub
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
         Public Sub EndInit() Implements ISupportInitialize.EndInit
@@ -175,29 +187,19 @@ Namespace DevExpress.Utils
     End Class
 
     Public Class ImageCollectionImages
-        Private ReadOnly _list As ImageList
+        Inherits List(Of Image)
         Private ReadOnly _keys As New Dictionary(Of Integer, String)
-        Friend Sub New(list As ImageList)
-            _list = list
-        End Sub
-        Default Public ReadOnly Property Item(index As Integer) As Image
+        Default Public Shadows ReadOnly Property Item(index As Integer) As Image
             Get
-                Return If(index >= 0 AndAlso index < _list.Images.Count, _list.Images(index), Nothing)
+                Return If(index >= 0 AndAlso index < Count, MyBase.Item(index), Nothing)
             End Get
         End Property
-        Default Public ReadOnly Property Item(key As String) As Image
+        Default Public Shadows ReadOnly Property Item(key As String) As Image
             Get
-                Return Item(_keys.Where(Function(p) p.Value = key).Select(Function(p) p.Key).DefaultIfEmpty(-1).First())
+                Dim i = _keys.Where(Function(p) p.Value = key).Select(Function(p) p.Key).DefaultIfEmpty(-1).First()
+                Return If(i >= 0 AndAlso i < Count, Me(i), Nothing)
             End Get
         End Property
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _list.Images.Count
-            End Get
-        End Property
-        Public Sub Add(image As Image)
-            _list.Images.Add(image)
-        End Sub
         Public Sub SetKeyName(index As Integer, name As String)
             _keys(index) = name
         End Sub
@@ -316,23 +318,6 @@ Namespace DevExpress.Utils.Menu
         End Sub
         Friend Overridable Function ToItem() As ToolStripItem
             Dim t As New ToolStripMenuItem(Caption, Image, Sub() PerformClick()) With {.Enabled = Enabled}
-            Return t
-        End Function
-    End Class
-
-    Public Class DXMenuCheckItem
-        Inherits DXMenuItem
-        Public Sub New()
-        End Sub
-        Public Sub New(caption As String, check As Boolean)
-            MyBase.New(caption)
-            Checked = check
-        End Sub
-        Public Property Checked As Boolean
-        Friend Overrides Function ToItem() As ToolStripItem
-            Dim t = DirectCast(MyBase.ToItem(), ToolStripMenuItem)
-            t.Checked = Checked
-            AddHandler t.Click, Sub() Checked = Not Checked
             Return t
         End Function
     End Class

@@ -76,10 +76,6 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property CharacterCasing As CharacterCasing
     End Class
 
-    Public Class RepositoryItemMemoEdit
-        Inherits RepositoryItemTextEdit
-    End Class
-
     Public Class RepositoryItemButtonEdit
         Inherits RepositoryItemTextEdit
         Public ReadOnly Property Buttons As New EditorButtonCollection() From {New EditorButton()}
@@ -130,9 +126,6 @@ Namespace DevExpress.XtraEditors.Repository
         Public Overloads Sub Add(description As String, value As Object, imageIndex As Integer)
             Add(New ImageComboBoxItem(description, value, imageIndex))
         End Sub
-        Public Function GetItem(value As Object) As ImageComboBoxItem
-            Return Me.FirstOrDefault(Function(i) Equals(i.Value, value))
-        End Function
     End Class
 
     Public Class RepositoryItemCheckedComboBoxEdit
@@ -257,11 +250,4 @@ Namespace DevExpress.XtraEditors.Repository
         Inherits RepositoryItemButtonEdit
     End Class
 
-    Public Class RepositoryItemDateEdit
-        Inherits RepositoryItemButtonEdit
-    End Class
-
-    Public Class RepositoryItemHyperLinkEdit
-        Inherits RepositoryItemButtonEdit
-    End Class
 End Namespace

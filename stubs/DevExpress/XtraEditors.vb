@@ -284,16 +284,6 @@ Namespace DevExpress.XtraEditors
             Properties.RaiseEditValueChanged(Me)
         End Sub
 
-        Public Overridable Sub SelectAll()
-        End Sub
-
-        Public Sub Reset()
-            EditValue = Nothing
-        End Sub
-
-        Public Function DoValidate() As Boolean
-            Return True
-        End Function
     End Class
 
     Public Class TextEdit
@@ -322,17 +312,6 @@ Namespace DevExpress.XtraEditors
                 EditValue = value
             End Set
         End Property
-        Public Overrides Sub SelectAll()
-            TryCast(Inner, TextBox)?.SelectAll()
-        End Sub
-    End Class
-
-    Public Class MemoEdit
-        Inherits TextEdit
-        Public Sub New()
-            DirectCast(Inner, TextBox).Multiline = True
-            DirectCast(Inner, TextBox).ScrollBars = ScrollBars.Vertical
-        End Sub
     End Class
 
     Public Class ButtonEdit
@@ -630,26 +609,6 @@ Namespace DevExpress.XtraEditors
         End Property
     End Class
 
-    Public Class DateEdit
-        Inherits BaseEdit
-        Protected Overrides Function CreateInner() As Control
-            Dim d As New DateTimePicker() With {.Format = DateTimePickerFormat.Short}
-            AddHandler d.ValueChanged, Sub() SetValueFromInner(d.Value)
-            Return d
-        End Function
-        Protected Overrides Sub UpdateInner(value As Object)
-            If TypeOf value Is Date Then DirectCast(Inner, DateTimePicker).Value = CDate(value)
-        End Sub
-        Public Property DateTime As Date
-            Get
-                Return If(TypeOf EditValue Is Date, CDate(EditValue), Date.MinValue)
-            End Get
-            Set(value As Date)
-                EditValue = value
-            End Set
-        End Property
-    End Class
-
     Public Class XtraMessageBox
         Public Shared Function Show(text As String) As DialogResult
             Return MessageBox.Show(text)
@@ -657,17 +616,11 @@ Namespace DevExpress.XtraEditors
         Public Shared Function Show(text As String, caption As String) As DialogResult
             Return MessageBox.Show(text, caption)
         End Function
-        Public Shared Function Show(text As String, caption As String, buttons As MessageBoxButtons) As DialogResult
-            Return MessageBox.Show(text, caption, buttons)
-        End Function
         Public Shared Function Show(text As String, caption As String, buttons As MessageBoxButtons, icon As MessageBoxIcon) As DialogResult
             Return MessageBox.Show(text, caption, buttons, icon)
         End Function
         Public Shared Function Show(text As String, caption As String, buttons As MessageBoxButtons, icon As MessageBoxIcon, defaultButton As MessageBoxDefaultButton) As DialogResult
             Return MessageBox.Show(text, caption, buttons, icon, defaultButton)
-        End Function
-        Public Shared Function Show(owner As IWin32Window, text As String, caption As String, buttons As MessageBoxButtons, icon As MessageBoxIcon) As DialogResult
-            Return MessageBox.Show(owner, text, caption, buttons, icon)
         End Function
     End Class
 

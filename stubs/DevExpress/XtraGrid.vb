@@ -64,30 +64,10 @@ Namespace DevExpress.XtraGrid
             End Set
         End Property
 
-        Public ReadOnly Property DefaultView As BaseView
-            Get
-                Return _mainView
-            End Get
-        End Property
-
-        Public ReadOnly Property FocusedView As BaseView
-            Get
-                Return _mainView
-            End Get
-        End Property
-
         Public Sub ForceInitialize()
             If MainView IsNot Nothing Then MainView.Bind()
         End Sub
 
-        Public Sub RefreshDataSource()
-            ForceInitialize()
-        End Sub
-
-        Public Sub BeginUpdate()
-        End Sub
-        Public Sub EndUpdate()
-        End Sub
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
         Public Sub EndInit() Implements ISupportInitialize.EndInit
@@ -131,13 +111,13 @@ Namespace DevExpress.XtraGrid.Columns
         Inherits Component
         Private _caption As String
         Private _visible As Boolean = True
+        Private _visibleIndex As Integer = -1
         Private _width As Integer = 75
         Public Property View As GridView
         Public Property Name As String
         Public Property Image As Image
         Public Property ImageAlignment As StringAlignment
         Public Property FieldName As String = ""
-        Public Property VisibleIndex As Integer = -1
         Public Property Fixed As FixedStyle
         Public Property ColumnEdit As RepositoryItem
         Public Property ToolTip As String
@@ -163,6 +143,15 @@ Namespace DevExpress.XtraGrid.Columns
             End Set
         End Property
 
+        Public Property VisibleIndex As Integer
+            Get
+                Return _visibleIndex
+            End Get
+            Set(value As Integer)
+                _visibleIndex = value : View?.Changed()
+            End Set
+        End Property
+
         Public Property Visible As Boolean
             Get
                 Return _visible
@@ -182,12 +171,6 @@ Namespace DevExpress.XtraGrid.Columns
                 Dim c = View?.GridColumnOf(Me)
                 If c IsNot Nothing Then c.Width = _width
             End Set
-        End Property
-
-        Public ReadOnly Property AbsoluteIndex As Integer
-            Get
-                Return If(View Is Nothing, -1, View.Columns.IndexOf(Me))
-            End Get
         End Property
 
         Public Function GetCaption() As String
@@ -238,25 +221,11 @@ Namespace DevExpress.XtraGrid.Columns
         Public Function ColumnByFieldName(fieldName As String) As GridColumn
             Return Me.FirstOrDefault(Function(c) String.Equals(c.FieldName, fieldName, StringComparison.OrdinalIgnoreCase))
         End Function
-        Public Function ColumnByName(name As String) As GridColumn
-            Return Me.FirstOrDefault(Function(c) c.Name = name)
-        End Function
         Public Sub AddRange(columns() As GridColumn)
             For Each c In columns
                 Add(c)
             Next
         End Sub
-        Public Overloads Function AddField(fieldName As String) As GridColumn
-            Dim c As New GridColumn With {.FieldName = fieldName, .Name = "col" & fieldName}
-            Add(c)
-            Return c
-        End Function
-        Public Overloads Function AddVisible(fieldName As String, Optional caption As String = Nothing) As GridColumn
-            Dim c = AddField(fieldName)
-            c.Caption = caption
-            c.VisibleIndex = Count - 1
-            Return c
-        End Function
         Protected Overrides Sub InsertItem(index As Integer, item As GridColumn)
             item.View = _view
             MyBase.InsertItem(index, item)
@@ -333,6 +302,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
         Public Sub EndInit() Implements ISupportInitialize.EndInit
+            Bind()
         End Sub
     End Class
 
@@ -392,6 +362,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private _view As DataView
         Private _focused As Integer = GridControl.InvalidRowHandle
         Private _syncing As Boolean
+        Private _editOld As Object
         Private _filter As String = ""
         Private _findText As String = ""
         Private ReadOnly _selected As New HashSet(Of Object)
@@ -454,7 +425,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             AddHandler g.CurrentCellChanged, Sub()
                                                  If _syncing OrElse g.CurrentCell Is Nothing Then Return
                                                  FocusedColumn = Columns.FirstOrDefault(Function(c) _gridCols.ContainsKey(c) AndAlso _gridCols(c) Is g.CurrentCell.OwningColumn)
-                                                 SetFocused(HandleOf(g.CurrentCell.RowIndex))
+                                                 SetFocused(HandleOf(g.CurrentCell.RowIndex), True)
                                              End Sub
             AddHandler g.RowValidating, Sub(s, e)
                                             If _syncing Then Return
@@ -470,15 +441,14 @@ Namespace DevExpress.XtraGrid.Views.Grid
                                             If item IsNot Nothing AndAlso item.ReadOnly Then c.Cancel = True
                                             If Not c.Cancel Then RaiseEvent ShowingEditor(Me, c)
                                             e.Cancel = c.Cancel
+                                            _editOld = g.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
                                         End Sub
             AddHandler g.CurrentCellDirtyStateChanged, Sub()
-                                                           If Not g.IsCurrentCellDirty Then Return
-                                                           Dim cell = g.CurrentCell
-                                                           RaiseEvent CellValueChanging(Me, New CellValueChangedEventArgs(HandleOf(cell.RowIndex), ColumnOf(cell.ColumnIndex), cell.EditedFormattedValue))
-                                                           If TypeOf cell Is DataGridViewCheckBoxCell Then g.CommitEdit(DataGridViewDataErrorContexts.Commit)
+                                                           If g.IsCurrentCellDirty AndAlso Not TypeOf g.CurrentCell Is DataGridViewCheckBoxCell Then RaiseChanging(g.CurrentCell)
                                                        End Sub
             AddHandler g.CellValueChanged, Sub(s, e)
-                                               If _syncing OrElse e.RowIndex < 0 Then Return
+                                               If _syncing OrElse e.RowIndex < 0 OrElse Equals(_editOld, g.Rows(e.RowIndex).Cells(e.ColumnIndex).Value) Then Return
+                                               _editOld = g.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
                                                Dim col = ColumnOf(e.ColumnIndex)
                                                If col IsNot Nothing Then RaiseEvent CellValueChanged(Me, New CellValueChangedEventArgs(HandleOf(e.RowIndex), col, GetRowCellValue(HandleOf(e.RowIndex), col)))
                                            End Sub
@@ -491,6 +461,10 @@ Namespace DevExpress.XtraGrid.Views.Grid
             AddHandler g.Click, Sub(s, e) OnClick(e)
             AddHandler g.KeyDown, Sub(s, e) OnKeyDown(e)
             AddHandler g.CellContentClick, Sub(s, e)
+                                               If e.RowIndex >= 0 AndAlso TypeOf g.Rows(e.RowIndex).Cells(e.ColumnIndex) Is DataGridViewCheckBoxCell AndAlso Not g.Rows(e.RowIndex).Cells(e.ColumnIndex).ReadOnly Then
+                                                   RaiseChanging(g.Rows(e.RowIndex).Cells(e.ColumnIndex))
+                                                   g.CommitEdit(DataGridViewDataErrorContexts.Commit)
+                                               End If
                                                Dim item = TryCast(GetRowCellEdit(HandleOf(e.RowIndex), ColumnOf(e.ColumnIndex)), RepositoryItemButtonEdit)
                                                If e.RowIndex >= 0 AndAlso item IsNot Nothing Then item.OnButtonClick(Me)
                                            End Sub
@@ -508,9 +482,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
                                              If Not a.Appearance.BackColor.IsEmpty Then e.CellStyle.BackColor = a.Appearance.BackColor
                                              If Not a.Appearance.ForeColor.IsEmpty Then e.CellStyle.ForeColor = a.Appearance.ForeColor
                                          End Sub
-            AddHandler g.ColumnWidthChanged, Sub(s, e)
-                                                 Dim col = ColumnOf(e.Column.Index)
-                                             End Sub
             AddHandler g.ColumnHeaderMouseClick, Sub(s, e)
                                                      If e.Button = MouseButtons.Right Then ShowMenu(GridMenuType.Column, ColumnOf(e.ColumnIndex), g.PointToClient(Control.MousePosition))
                                                  End Sub
@@ -526,6 +497,10 @@ Namespace DevExpress.XtraGrid.Views.Grid
                                            End Sub
             AddHandler grid.FindBox.TextChanged, Sub() ApplyFindFilter(grid.FindBox.Text)
             Bind()
+        End Sub
+
+        Private Sub RaiseChanging(cell As DataGridViewCell)
+            RaiseEvent CellValueChanging(Me, New CellValueChangedEventArgs(HandleOf(cell.RowIndex), ColumnOf(cell.ColumnIndex), cell.EditedFormattedValue))
         End Sub
 
         Friend Overrides Sub Bind()
@@ -592,10 +567,11 @@ Namespace DevExpress.XtraGrid.Views.Grid
                     dc.HeaderText = If(c.OptionsColumn.ShowCaption, c.GetCaption(), "")
                     dc.ToolTipText = c.ToolTip
                     dc.ReadOnly = Not OptionsBehavior.Editable OrElse Not c.OptionsColumn.AllowEdit OrElse c.OptionsColumn.ReadOnly
-                    dc.Frozen = c.Fixed = FixedStyle.Left AndAlso i = g.Columns.Cast(Of DataGridViewColumn).Where(Function(x) x.Frozen OrElse x Is dc).Count() - 1
+                    dc.Frozen = shown.Take(i + 1).All(Function(x) x.Fixed = FixedStyle.Left)
                     If c.DisplayFormat.FormatString <> "" Then dc.DefaultCellStyle.Format = c.DisplayFormat.FormatString
                 Next
                 If g.DataSource IsNot _view Then g.DataSource = _view
+                g.AutoSizeColumnsMode = If(OptionsView.ColumnAutoWidth, DataGridViewAutoSizeColumnsMode.Fill, DataGridViewAutoSizeColumnsMode.None)
                 g.MultiSelect = OptionsSelection.MultiSelect
                 g.ColumnHeadersVisible = OptionsView.ShowColumnHeaders
                 g.RowHeadersVisible = OptionsView.ShowIndicator
@@ -628,11 +604,11 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Return gridRow
         End Function
 
-        Private Sub SetFocused(handle As Integer)
+        Private Sub SetFocused(handle As Integer, Optional fromGrid As Boolean = False)
             If handle = _focused Then Return
             Dim prev = _focused
             _focused = handle
-            If Not _syncing AndAlso Dgv IsNot Nothing AndAlso handle >= 0 AndAlso handle < Dgv.Rows.Count AndAlso Dgv.Columns.Count > 0 Then
+            If Not fromGrid AndAlso Not _syncing AndAlso Dgv IsNot Nothing AndAlso handle >= 0 AndAlso handle < Dgv.Rows.Count AndAlso Dgv.Columns.Count > 0 Then
                 Dim cell = Dgv.Rows(handle).Cells.Cast(Of DataGridViewCell).FirstOrDefault(Function(x) x.Visible)
                 If cell IsNot Nothing AndAlso Dgv.CurrentCell IsNot cell Then
                     _syncing = True
@@ -697,10 +673,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Return GetDataRow(FocusedRowHandle)
         End Function
 
-        Public Function GetFocusedRowCellValue(column As Object) As Object
-            Return GetRowCellValue(FocusedRowHandle, column)
-        End Function
-
         Private Function FieldOf(column As Object) As String
             Return If(TypeOf column Is GridColumn, DirectCast(column, GridColumn).FieldName, CStr(column))
         End Function
@@ -735,25 +707,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
             RaiseEvent CellValueChanged(Me, New CellValueChangedEventArgs(rowHandle, If(TryCast(column, GridColumn), Columns(f)), r(f)))
         End Sub
 
-        Public Sub SetFocusedRowCellValue(column As Object, value As Object)
-            SetRowCellValue(FocusedRowHandle, column, value)
-        End Sub
-
         Public Sub DeleteRow(rowHandle As Integer)
             If IsValidRowHandle(rowHandle) Then _view(rowHandle).Delete()
-        End Sub
-
-        Public Sub DeleteSelectedRows()
-            For Each h In GetSelectedRows().OrderByDescending(Function(x) x)
-                DeleteRow(h)
-            Next
-        End Sub
-
-        Public Sub AddNewRow()
-            If _view Is Nothing Then Return
-            Dim r = _view.Table.NewRow()
-            _view.Table.Rows.Add(r)
-            FocusedRowHandle = _view.Find(r)
         End Sub
 
         Private Function IndexOfRow(r As DataRow) As Integer
@@ -763,16 +718,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Return GridControl.InvalidRowHandle
         End Function
 
-        Public Function GetRowHandle(dataSourceIndex As Integer) As Integer
-            If _view Is Nothing OrElse dataSourceIndex < 0 OrElse dataSourceIndex >= _view.Table.Rows.Count Then Return GridControl.InvalidRowHandle
-            Return IndexOfRow(_view.Table.Rows(dataSourceIndex))
-        End Function
-
-        Public Function GetDataSourceRowIndex(rowHandle As Integer) As Integer
-            Dim r = GetDataRow(rowHandle)
-            Return If(r Is Nothing, -1, r.Table.Rows.IndexOf(r))
-        End Function
-
         Public Function GetRowCellEdit(rowHandle As Integer, column As GridColumn) As RepositoryItem
             If column Is Nothing Then Return Nothing
             Dim a As New CustomRowCellEditEventArgs(rowHandle, column, If(column.ColumnEdit, New RepositoryItem()))
@@ -780,17 +725,11 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Return a.RepositoryItem
         End Function
 
-        Public Sub MoveFirst()
-            FocusedRowHandle = 0
-        End Sub
         Public Sub MoveLast()
             FocusedRowHandle = DataRowCount - 1
         End Sub
         Public Sub MoveNext()
             If _focused < DataRowCount - 1 Then FocusedRowHandle = _focused + 1
-        End Sub
-        Public Sub MovePrev()
-            If _focused > 0 Then FocusedRowHandle = _focused - 1
         End Sub
         Public Sub FocusInvalidRow()
             SetFocused(GridControl.InvalidRowHandle)
@@ -807,28 +746,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Public Sub RefreshData()
             Dgv?.Refresh()
-        End Sub
-
-        Public Sub RefreshRow(rowHandle As Integer)
-            If Dgv IsNot Nothing AndAlso rowHandle >= 0 AndAlso rowHandle < Dgv.Rows.Count Then Dgv.InvalidateRow(rowHandle)
-        End Sub
-
-        Public Sub PostEditor()
-            Dgv?.EndEdit()
-        End Sub
-        Public Function UpdateCurrentRow() As Boolean
-            Return If(Dgv?.EndEdit(), True)
-        End Function
-        Public Sub CloseEditor()
-            Dgv?.EndEdit()
-        End Sub
-        Public Sub BeginUpdate()
-        End Sub
-        Public Sub EndUpdate()
-            Changed()
-        End Sub
-        Public Sub LayoutChanged()
-            Changed()
         End Sub
 
         Public Sub PopulateColumns()
@@ -851,12 +768,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Public Sub ClearGrouping()
         End Sub
-        Public Sub ClearSorting()
-            If _view IsNot Nothing Then _view.Sort = ""
-        End Sub
-        Public Sub ExpandAllGroups()
-        End Sub
-
 #Region "Selection"
         Public Sub SelectRow(rowHandle As Integer)
             Dim r = GetRow(rowHandle)
@@ -869,18 +780,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Sub UnselectRow(rowHandle As Integer)
             Dim r = GetRow(rowHandle)
             If r IsNot Nothing AndAlso _selected.Remove(r) Then SyncSelection()
-        End Sub
-
-        Public Sub SelectAll()
-            For i = 0 To DataRowCount - 1
-                _selected.Add(_view(i))
-            Next
-            SyncSelection()
-        End Sub
-
-        Public Sub ClearSelection()
-            _selected.Clear()
-            SyncSelection()
         End Sub
 
         Private Sub SyncSelection()
@@ -910,9 +809,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
             End Get
         End Property
 
-        Public Function IsRowSelected(rowHandle As Integer) As Boolean
-            Return GetSelectedRows().Contains(rowHandle)
-        End Function
 #End Region
 
 #Region "Filter"
@@ -1004,13 +900,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Return GridControl.InvalidRowHandle
         End Function
 
-        Public Function LocateByValue(startRowHandle As Integer, column As GridColumn, value As Object) As Integer
-            For i = Math.Max(startRowHandle, 0) To DataRowCount - 1
-                If Equals(GetRowCellValue(i, column), value) Then Return i
-            Next
-            Return GridControl.InvalidRowHandle
-        End Function
-
         Public Function CalcHitInfo(pt As Point) As GridHitInfo
             Dim hi As New GridHitInfo()
             If Dgv Is Nothing Then Return hi
@@ -1044,12 +933,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Sub
 
 #Region "Layout and export"
-        Public Sub SaveLayoutToXml(path As String)
-            Using s As New FileStream(path, FileMode.Create)
-                SaveLayoutToStream(s)
-            End Using
-        End Sub
-
         Public Overrides Sub SaveLayoutToStream(stream As Stream)
             Dim x As New XElement("Layout", Columns.Select(Function(c) New XElement("Column", New XAttribute("Field", c.FieldName), New XAttribute("Width", c.Width),
                                                                                  New XAttribute("Visible", c.Visible), New XAttribute("Index", c.VisibleIndex))))

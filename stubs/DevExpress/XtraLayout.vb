@@ -92,10 +92,6 @@ Namespace DevExpress.XtraLayout
         End Sub
     End Class
 
-    Public Class SimpleSeparator
-        Inherits EmptySpaceItem
-    End Class
-
     Public Class LayoutControlGroup
         Inherits BaseLayoutItem
         Private _caption As Label
@@ -178,14 +174,6 @@ Namespace DevExpress.XtraTab
             End Get
             Set(value As XtraTabPage)
                 SelectedTab = value
-            End Set
-        End Property
-        Public Property SelectedTabPageIndex As Integer
-            Get
-                Return SelectedIndex
-            End Get
-            Set(value As Integer)
-                SelectedIndex = value
             End Set
         End Property
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit

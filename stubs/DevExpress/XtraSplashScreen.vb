@@ -169,9 +169,6 @@ Namespace DevExpress.XtraSplashScreen
             Return New OverlayHandle(owner, If(options, New OverlayWindowOptions()))
         End Function
 
-        Public Shared Sub CloseOverlayForm(handle As IOverlaySplashScreenHandle)
-            handle?.Close()
-        End Sub
     End Class
 
     Public Interface IOverlaySplashScreenHandle

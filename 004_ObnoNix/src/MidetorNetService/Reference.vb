@@ -283,28 +283,6 @@ Namespace MidetorNetService
         Public Function ProjectUpgrade(ByVal Application As String, ByVal UpgVersion As String) As Byte() Implements ObnoNix.MidetorNetService.IService.ProjectUpgrade
             Return MyBase.Channel.ProjectUpgrade(Application, UpgVersion)
         End Function
-        
-        ''' <summary>
-        ''' x_status is an in/out parameter that the reply overwrites, so the caller gets a result
-        ''' through it as well as through the return value.
-        ''' </summary>
-        Public Function LizenzKeyAnfordern(ByVal x_user As String, ByVal x_pwd As String, ByVal x_localData As String, ByRef x_status As String) As String Implements ObnoNix.MidetorNetService.IService.LizenzKeyAnfordern
-            Return MyBase.Channel.LizenzKeyAnfordern(x_user, x_pwd, x_localData, x_status)
-        End Function
-        
-        ''' <summary>
-        ''' x_status is handled the same way as in LizenzKeyAnfordern.
-        ''' </summary>
-        Public Function ModulKeysAnfordern(ByVal x_user As String, ByVal x_pwd As String, ByVal x_localData As String, ByRef x_status As String) As String Implements ObnoNix.MidetorNetService.IService.ModulKeysAnfordern
-            Return MyBase.Channel.ModulKeysAnfordern(x_user, x_pwd, x_localData, x_status)
-        End Function
-        
-        ''' <summary>
-        ''' x_status is handled the same way as in LizenzKeyAnfordern.
-        ''' </summary>
-        Public Function Log_WFS_Flaeche(ByVal x_localData As String, ByRef x_status As String) As String Implements ObnoNix.MidetorNetService.IService.Log_WFS_Flaeche
-            Return MyBase.Channel.Log_WFS_Flaeche(x_localData, x_status)
-        End Function
     End Class
     
 End Namespace

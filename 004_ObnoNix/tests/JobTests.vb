@@ -1,0 +1,238 @@
+Imports System.IO.Compression
+Imports System.Reflection
+Imports System.Xml.Linq
+Imports ObnoNix
+
+''' <summary>The jobs of start-up, logins, upgrade, settings, sync and main window, as a user does them.</summary>
+Public Class JobTests
+    Public Sub New()
+        Host.Start()
+    End Sub
+
+    Private Shared Function XmlSetting(name As String) As String
+        Dim el = XDocument.Load(C_Settings.strSettingPath()).Root.Element(name)
+        Return If(el Is Nothing, Nothing, el.Value)
+    End Function
+
+    Private Shared Function Data() As DataSet
+        Dim ds As DataSet = Nothing
+        C_DataSet.LoadDs(C_DataSet.DataFile, ds)
+        Return ds
+    End Function
+
+    <Fact>
+    Public Sub Start_OnFreshFolder_CreatesSettingsAndData_AndStopsAtRefusedLicence()
+        File.Delete(C_Settings.strSettingPath())
+        File.Delete(C_DataSet.DataFile)
+        Dim requests = TestServer.LicenceRequests
+        Dim appMgr = GetType(C_Settings).Assembly.GetType("ObnoNix.AppMgr")
+        Dim seen = RunUi(Sub() appMgr.GetMethod("Main").Invoke(Nothing, {New String() {}}),
+                         Function(f)
+                             If TypeOf f Is F_LizenzFirma Then
+                                 M(f, "uctName").Value = "Holz AG" : M(f, "uctStrasse").Value = "Weg 1"
+                                 M(f, "uctPLZ").Value = "3000" : M(f, "uctOrt").Value = "Bern"
+                                 M(f, "bOK").PerformClick()
+                                 Return "keep"
+                             End If
+                             Return If(TypeOf f Is F_Settings AndAlso TestServer.LicenceRequests = requests, "wait", "")
+                         End Function)
+        Assert.True(File.Exists(C_Settings.strSettingPath()))
+        Assert.Equal(S("Service").ToString, XmlSetting("Service"))
+        Assert.True(Data().Tables.Contains("DISPOSITION") AndAlso Data().Tables("EINSTELLUNGEN").Rows.Count = 1)
+        Assert.Equal(requests + 1, TestServer.LicenceRequests)
+        Assert.Contains(seen, Function(x) x.Contains("001"))
+        Assert.Equal("", C_Settings.Setting("LIZENZ_KEY"))
+        Assert.Equal("", C_Settings.Setting("APP_KEY"))
+        Assert.False(New C_Licence().Lizenz("", "", "", "", ""))
+        Assert.Null(appMgr.GetField("FormMain").GetValue(Nothing))
+    End Sub
+
+    Private Shared Function Login(user As String, pw As String) As Boolean
+        Dim ok As Boolean
+        RunUi(Sub() ok = New F_Login().Run(),
+              Function(f)
+                  If TypeOf f Is F_Login Then
+                      M(f, "uctUserName").Value = user : M(f, "uctPasswort").Value = pw : M(f, "uctLKW").Value = "ZH 12"
+                      M(f, "bOK").PerformClick()
+                  End If
+                  Return ""
+              End Function)
+        Return ok
+    End Function
+
+    <Fact>
+    Public Sub WebLogin_StoresKnownUser_AndRefusesUnknown()
+        Assert.True(Login("fahrer", "geheim"))
+        Assert.Equal("fahrer", XmlSetting("Benutzer"))
+        Assert.Equal("ZH 12", XmlSetting("LKWNR"))
+        Assert.False(Login("fremd", "x"))
+        Assert.Equal("fahrer", S("Benutzer"))
+        Assert.Equal("geheim", XmlSetting("Passwort"))
+    End Sub
+
+    <Fact>
+    Public Sub DriverLogin_PutsChosenNameFirst()
+        S("FahrerLoginName") = "Huber|Meier"
+        RunUi(Sub() Call New F_LoginLocal().Run(),
+              Function(f)
+                  If TypeOf f Is F_LoginLocal Then
+                      M(f, "cmbFahrerName").Text = "Meier"
+                      M(f, "bOK").PerformClick()
+                  End If
+                  Return ""
+              End Function)
+        Assert.Equal("Meier|Huber", XmlSetting("FahrerLoginName"))
+        Assert.Equal("Meier", C_SharedData.FahrerLocalName)
+    End Sub
+
+    <Fact>
+    Public Sub Upgrade_OfferedByService_IsDownloadedAndUnpacked()
+        Using ms As New MemoryStream
+            Using z As New ZipArchive(ms, ZipArchiveMode.Create, True)
+                Using w As New StreamWriter(z.CreateEntry("ObnoNix_9_9_9_9/Setup.exe").Open())
+                    w.Write("setup")
+                End Using
+            End Using
+            TestServer.Package = ms.ToArray()
+        End Using
+        TestServer.NewVersion = "ObnoNix_9_9_9_9.zip"
+        TestServer.OnlineVersion = "99999"
+        Dim link = ""
+        Assert.True(C_Upgrade.CheckUpgrade(link))
+        Assert.Equal("ObnoNix_9_9_9_9.zip", link)
+        RunUi(Sub() Call New F_UpgradeDisp().Run(link),
+              Function(f)
+                  If TypeOf f Is F_UpgradeDisp Then M(f, "bOK").PerformClick()
+                  Return ""
+              End Function)
+        Dim dir = Path.Combine(Application.StartupPath, "ObnoNix")
+        Assert.True(File.Exists(Path.Combine(dir, "ObnoNix_9_9_9_9.zip")))
+        Assert.Equal("setup", File.ReadAllText(Path.Combine(dir, "ObnoNix_9_9_9_9", "Setup.exe")))
+        Assert.Equal("1", XmlSetting("CheckVersion"))
+        TestServer.OnlineVersion = "0"
+    End Sub
+
+    <Fact>
+    Public Sub SettingsTabs_AreSavedToTheSettingsFile_AndReadBackAfterRestart()
+        Dim ds = Data()
+        C_Help.Reinstall_DispTransDataStructure()
+        ds = Data()
+        ds.Tables("ADR_SW").Rows.Add(3, "Säge Nord", "", "", "0")
+        C_DataSet.SaveDs(C_DataSet.DataFile, ds)
+        S("Last_Nr") = "55"
+        Dim steps As New List(Of Action(Of Object)) From {
+            Sub(f) M(f, "uctLKW").Value = "BE 7",
+            Sub(f) M(f, "uctSwissMap").Value = "/opt/Swiss Map.exe",
+            Sub(f) M(f, "uctAdresseTo").Value = "dispo@holz.example",
+            Sub(f)
+                M(f, "uccAutoSync").ValueChecked = True
+                M(f, "ucnAustoSyncInterval").Value = "120"
+            End Sub,
+            Sub(f) M(f, "sbCheckService").PerformClick(),
+            Sub(f) M(f, "uccGMapLargeIcon").ValueChecked = False,
+            Sub(f)
+                M(f, "ucnFM_ME").Value = "36"
+                M(f, "uctNummerVon").Value = ""
+                M(f, "bbiNummerReset").PerformClick()
+            End Sub,
+            Sub(f) M(f, "uccStartDetail").ValueChecked = True}
+        Dim tabs = {"xtpService", "xtpPath", "xtpEmail", "xtpSync", "xtpLicence", "xtpMapConfig", "xtpNummernkreis", "xtpErweiterungen"}
+        Dim seen = RunUi(Sub()
+                             Dim f As New F_Settings
+                             f.Run()
+                             f.Dispose()
+                         End Sub,
+                         Function(f)
+                             If Not TypeOf f Is F_Settings Then Return ""
+                             For i = 0 To tabs.Length - 1
+                                 M(f, "xtcEinstellungen").SelectedTabPage = M(f, tabs(i))
+                                 M(f, "bbiBearbeiten").PerformClick()
+                                 steps(i)(f)
+                                 M(f, "bbiSpeichern").PerformClick()
+                             Next
+                             Return ""
+                         End Function)
+        Assert.Contains(seen, Function(x) x.Contains("Verbindung zum Web-Service ist richtig"))
+        Dim expected As New Dictionary(Of String, String) From {{"LKWNR", "BE 7"}, {"SwissMap", "/opt/Swiss Map.exe"}, {"MailTo", "dispo@holz.example"},
+            {"SyncNLDownload", "1"}, {"SyncNLInterval", "120"}, {"GMapLargeIcon", "0"}, {"ME_FM", "36"}, {"Last_Nr", "0"}, {"StartDetailForm", "1"}}
+        For Each k In expected.Keys
+            S(k) = ""
+        Next
+        C_Settings.Settings_laden()
+        For Each k In expected.Keys
+            Assert.Equal(expected(k), S(k))
+        Next
+        Assert.Equal(120, C_DataSet.AutoSync)
+        Assert.Equal("BE 7", Data().Tables("EINSTELLUNGEN").Rows(0)("LWKNR"))
+        S("SyncNLDownload") = "0"
+    End Sub
+
+    <Fact>
+    Public Sub Sync_SendsConfirmedNotes_AndReplacesDispositionAndLookups()
+        Dim ans As New DataSet("DispTrans")
+        Dim d = ans.Tables.Add("DISPOSITION")
+        d.Columns.Add("ID", GetType(Integer)) : d.Columns.Add("PID", GetType(Integer)) : d.Columns.Add("KOORDINATE_X") : d.Columns.Add("KOORDINATE_Y")
+        d.Rows.Add(1, 4711, "8.5", "47.3")
+        Dim er = ans.Tables.Add("ERRORS")
+        er.Columns.Add("ID", GetType(Integer)) : er.Columns.Add("LONG") : er.Rows.Add(0, "")
+        TestServer.Answer = ans
+        Dim ds = Data()
+        C_DataSet.Create_AUFTRAG_TRANSPORT(ds)
+        ds.Tables("AUFTRAG_TRANSPORT").Clear()
+        ds.Tables("AUFTRAG_TRANSPORT").Rows.Add("g1", "L1", Date.Today, 1, 10D) : ds.Tables("AUFTRAG_TRANSPORT").Rows(0)("SYNC") = 1
+        ds.Tables("AUFTRAG_TRANSPORT").Rows.Add("g2", "L2", Date.Today, 1, 5D) : ds.Tables("AUFTRAG_TRANSPORT").Rows(1)("SYNC") = 0
+        C_DataSet.SaveDs(C_DataSet.DataFile, ds)
+        S("LieferscheinSync") = "1" : S("Benutzer") = "fahrer"
+        RunUi(Sub()
+                  Dim t As New F_Tiles("")
+                  t.Show()
+                  Application.DoEvents()
+                  GetType(F_Tiles).GetMethod("RunJob", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(t, {"SYNC"})
+                  t.Dispose()
+              End Sub)
+        S("LieferscheinSync") = "0"
+        Assert.Equal("L1", String.Join(",", TestServer.Uploaded.Tables("AUFTRAG_TRANSPORT").Rows.Cast(Of DataRow).Select(Function(r) r("LIEFERSCHEIN_NR"))))
+        Assert.Equal("fahrer", TestServer.Uploaded.Tables("EINSTELLUNGEN").Rows(0)("BENUTZERNAME"))
+        ds = Data()
+        Assert.Equal(4711, ds.Tables("DISPOSITION").Rows(0)("PID"))
+        Assert.Equal(2, ds.Tables("AUFTRAG_TRANSPORT").Rows.Count)
+
+        er.Rows(0)("ID") = 9
+        Assert.False(C_DataSet.LoadData(ds, True))
+        Assert.Equal(1, Data().Tables("DISPOSITION").Rows.Count)
+
+        C_DataSet.GetPolterDocument(ds, "4711")
+        Assert.Equal(New Byte() {1, 2, 3}, CType(Data().Tables("POLTER_DOKUMENTE").Rows(0)("DOKUMENT_FILE"), Byte()))
+    End Sub
+
+    <Fact>
+    Public Sub MainWindow_ShowsModules_AndOpensDeliveryListForThePid()
+        S("LKWNR") = "ZH 4711"
+        C_Help.Reinstall_DispTransDataStructure()
+        Dim ds = Data()
+        ds.Tables("DISPOSITION").Clear()
+        ds.Tables("DISPOSITION").Rows.Add(1, 0, 4711, "P-9")
+        C_DataSet.SaveDs(C_DataSet.DataFile, ds)
+        Dim settingsText = "", detailText = "", rows = -1
+        Dim seen = RunUi(Sub()
+                             Dim f As New F_Tiles("4711")
+                             f.Show()
+                             Application.DoEvents()
+                             Dim v = f.WindowsUIView
+                             v.Controller.Activate(v.ContentContainers(3))
+                             settingsText = Texts(v.Documents(1).Control)
+                             v.Controller.Activate(v.ContentContainers(1))
+                             Application.DoEvents()
+                             rows = M(v.Documents(0).Control, "gvLieferschein").DataRowCount
+                             v.Controller.Activate(v.Documents(2))
+                             v.Documents(2).Tag = "4711"
+                             v.Controller.Activate(v.ContentContainers(2))
+                             detailText = Texts(v.Documents(2).Control)
+                             f.Close()
+                         End Sub)
+        Assert.Contains("ZH 4711", settingsText)
+        Assert.Contains("P-9", detailText)
+        Assert.Equal(1, rows)
+        Assert.Contains(seen, Function(x) x.StartsWith("F_Lieferschein"))
+    End Sub
+End Class

@@ -1,0 +1,394 @@
+Imports System.Diagnostics
+Imports System.IO.Compression
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+Imports System.Threading
+Imports ObnoNix
+
+''' <summary>
+''' The service stand-in (stubs/MidetorService) as the delivery-list tests use it: started once on a
+''' free port with its own data folder, stopped when the test run ends.
+''' </summary>
+Public Module Stand
+    Public Dir As String = Path.Combine(Path.GetTempPath(), "obnonix-liefer-" & Guid.NewGuid.ToString("N"))
+    Public SvcData As String = Path.Combine(Dir, "service")
+    Private svc As Process
+    Private url As String
+
+    Public ReadOnly Property Bin As String = AppDomain.CurrentDomain.BaseDirectory
+
+    ''' <summary>Start-up steps and the stand-in; My.Settings point at it until the job ends.</summary>
+    Public Sub Job(act As Action, Optional onForm As Func(Of Form, String) = Nothing, Optional setup As Action = Nothing)
+        Host.Start()
+        If svc Is Nothing Then StartService()
+        ServiceData(3)
+        Dim keep = {"Service", "Benutzer", "Passwort", "LKWNR", "SyncNLDownload", "SyncNLInterval", "LieferscheinCreateMulti", "LogiballPfad", "XOLPath", "SwissMap", "Top50Map", "GPSTrack", "GPSPort", "GPSBaudRate", "GPSTrackInterval", "GMap", "LieferscheinFertig"}.ToDictionary(Function(k) k, Function(k) S(k))
+        S("Service") = url & "/NetServiceWcf/Service.svc" : S("Benutzer") = "fahrer" : S("Passwort") = "geheim" : S("LKWNR") = "LKW 7"
+        If setup IsNot Nothing Then setup()
+        Try
+            RunUi(Sub()
+                      Dim ds As New DataSet
+                      C_DataSet.WebServiceSettings_Save(ds)
+                      Assert.True(C_DataSet.LoadData(ds))
+                      act()
+                  End Sub, onForm)
+        Finally
+            For Each k In keep : S(k.Key) = k.Value : Next
+        End Try
+    End Sub
+
+    ''' <summary>The delivery list shown modally; act runs on it once it is up.</summary>
+    Public Function List(act As Action(Of F_Lieferschein), Optional onOther As Func(Of Form, String) = Nothing, Optional pid As String = "", Optional setup As Action = Nothing) As List(Of String)
+        Dim seen As New List(Of String)
+        Job(Sub()
+                Dim f As New F_Lieferschein
+                f.Run(pid)
+                f.Dispose()
+            End Sub, Function(f)
+                         If TypeOf f Is F_Lieferschein Then act(CType(f, F_Lieferschein)) : Return ""
+                         seen.Add(f.GetType.Name & ": " & Texts(f))
+                         Return If(onOther Is Nothing, "", onOther(f))
+                     End Function, setup)
+        Return seen
+    End Function
+
+    Private Sub StartService()
+        Directory.CreateDirectory(SvcData)
+        File.WriteAllText(Path.Combine(SvcData, "users.txt"), "fahrer;geheim" & vbLf)
+        Dim doc = Path.Combine(SvcData, "documents", "POLTER")
+        Directory.CreateDirectory(Path.Combine(doc, "4")) : Directory.CreateDirectory(Path.Combine(doc, "9"))
+        Using z = ZipFile.Open(Path.Combine(doc, "4", "plan.zip"), ZipArchiveMode.Create)
+            Using w As New StreamWriter(z.CreateEntry("plan4.txt").Open()) : w.Write("Plan Polter 4") : End Using
+        End Using
+        File.WriteAllText(Path.Combine(doc, "9", "foto9.txt"), "Foto 9")
+        Dim l As New TcpListener(IPAddress.Loopback, 0)
+        l.Start()
+        Dim port = CType(l.LocalEndpoint, IPEndPoint).Port
+        l.Stop()
+        url = "http://127.0.0.1:" & port
+        svc = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Bin, "MidetorService.exe") & """ " & port & " """ & SvcData & """") With {
+            .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True})
+        Dim up = svc.StandardOutput.ReadLineAsync()
+        Assert.True(up.Wait(30000) AndAlso up.Result.StartsWith("MidetorService on"), "service stand-in did not start")
+        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub()
+                                                             svc.StandardInput.WriteLine("quit")
+                                                             If Not svc.WaitForExit(5000) Then svc.Kill()
+                                                             Directory.Delete(Dir, True)
+                                                         End Sub
+    End Sub
+
+    ''' <summary>
+    ''' The service's dispositions: n piles with PIDs 4, 9, 15, 21, ...: 4 in degrees and overdue,
+    ''' 9 in Swiss grid, 15 without a position but urgent, and an attachment for the disposition of 4.
+    ''' </summary>
+    Public Sub ServiceData(n As Integer, Optional extra As Action(Of DataSet) = Nothing)
+        Dim ds As New DataSet("DispTrans")
+        Dim t = ds.Tables.Add("DISPOSITION")
+        For Each c In ("ID:I PID:I POLTERNUMMER LISTE LOS AUFTRAG HA HS GKL STKL STK LANGE KUBATUR:D REST_KUBATUR:D EINHEIT ORT BAHNHOF U_VON VON:T BIS:T " &
+                       "BEMERKUNG KOORDINATE_X KOORDINATE_Y FARBE DIREKTION GESPRITZT:B URGENT:B ADR_SW ADR_WALD ADR_WALDTELEFON V_SWNAME ZERTIFIZIERUNG").Split(" "c)
+            Dim p = c.Split(":"c)
+            t.Columns.Add(p(0), If(p.Length = 1, GetType(String), {GetType(Integer), GetType(Decimal), GetType(Date), GetType(Boolean)}("IDTB".IndexOf(p(1)))))
+        Next
+        For i = 0 To n - 1
+            Dim pid = {4, 9, 15, 21, 30}(i)
+            Dim xy = {{"8.5", "47.3"}, {"600000", "200000"}, {"", ""}, {"8.25", "47.05"}, {"9,1", "46,8"}}
+            t.Rows.Add(10 + i, pid, "P" & pid, "L1", "1", "A7", "Fi", "", "2b", "L2", "12", "4", 20D, 20D, "fm", "Wald", "Bhf", "", Date.Today.AddDays(-2),
+                       If(i = 0, Date.Today.AddDays(-1), If(i = 1, CObj(Date.Today.AddDays(5)), DBNull.Value)), "Bem " & pid, If(xy(i, 0) = "", CObj(DBNull.Value), xy(i, 0)), If(xy(i, 1) = "", CObj(DBNull.Value), xy(i, 1)), "Blue", "00",
+                       False, i = 2, "Säge Muster; AG", "Waldbesitzer " & pid, "0711", "Säge V", "PEFC")
+        Next
+        Dim d = ds.Tables.Add("DISPOSITION_DOKUMENTE")
+        d.Columns.Add("ID", GetType(Integer)) : d.Columns.Add("ID_DISPOSITION", GetType(Integer)) : d.Columns.Add("DOKUMENT") : d.Columns.Add("DOKUMENT_FILE", GetType(Byte()))
+        d.Rows.Add(1, 10, "lieferung.txt", Text.Encoding.UTF8.GetBytes("Lieferung 4"))
+        If extra IsNot Nothing Then extra(ds)
+        ds.WriteXml(Path.Combine(SvcData, "Disp_Trans.xml"), XmlWriteMode.WriteSchema)
+    End Sub
+
+    Public Function Grid(f As F_Lieferschein) As DataTable
+        Return CType(M(f, "gcLieferschein"), DevExpress.XtraGrid.GridControl).DataSource
+    End Function
+
+    Public Function Row(f As F_Lieferschein, pid As Integer) As DataRow
+        Return Grid(f).Select("PID = " & pid)(0)
+    End Function
+
+    Public Sub Tick(f As F_Lieferschein, ParamArray pids As Integer())
+        For Each p In pids : Row(f, p)("AUSWAHL") = True : Next
+    End Sub
+
+    Public Sub Click(f As Object, item As String)
+        CType(M(f, item), DevExpress.XtraBars.BarItem).PerformClick()
+    End Sub
+
+    Public Function CallM(o As Object, name As String, ParamArray args As Object()) As Object
+        Dim t = o.GetType
+        Do Until t.GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.DeclaredOnly) IsNot Nothing
+            t = t.BaseType
+        Loop
+        Return t.GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.DeclaredOnly).Invoke(o, args)
+    End Function
+
+    ''' <summary>Waits (bounded, pumping messages) until cond holds.</summary>
+    Public Function WaitFor(cond As Func(Of Boolean), seconds As Integer) As Boolean
+        Dim t0 = Date.Now
+        Do Until cond()
+            If (Date.Now - t0).TotalSeconds > seconds Then Return False
+            Application.DoEvents() : Thread.Sleep(50)
+        Loop
+        Return True
+    End Function
+
+    Public Function Local() As DataSet
+        Dim ds As New DataSet
+        ds.ReadXml(Path.Combine(Application.StartupPath, "Data_DispTrans.xml"), XmlReadMode.ReadSchema)
+        Return ds
+    End Function
+End Module
+
+Public Class LieferscheinTests
+
+    <Fact> Public Sub ListShowsDispositionsWithAttachmentsAndOverdueColours()
+        Dim colours As New Dictionary(Of Integer, Color)
+        Dim dt As DataTable = Nothing
+        List(Sub(f)
+                 dt = Grid(f)
+                 Dim gv = M(f, "gvLieferschein")
+                 For h = 0 To dt.Rows.Count - 1
+                     Dim e As New DevExpress.XtraGrid.Views.Grid.RowStyleEventArgs(h)
+                     CallM(f, "gvLieferschein_RowStyle", gv, e)
+                     colours(CInt(gv.GetDataRow(h)("PID"))) = e.Appearance.BackColor
+                 Next
+             End Sub)
+        Assert.Equal({4, 9, 15}, dt.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("PID"))).ToArray)
+        Assert.Equal({True, False, False}, dt.Rows.Cast(Of DataRow).Select(Function(r) CBool(r("IST_ANHANG"))).ToArray)
+        Assert.Equal(47.3D, dt.Select("PID = 4")(0)("KOORDINATE_Y"))
+        Assert.Equal(Color.Salmon, colours(4))     ' BIS passed
+        Assert.NotEqual(Color.Salmon, colours(9))  ' BIS ahead
+        Assert.Equal(Color.Salmon, colours(15))    ' no date, urgent
+        ' A PID from the navigator that the list does not hold: message, no list.
+        Dim seen = List(Sub(f) Throw New Exception("shown"), pid:="77")
+        Assert.Contains("nicht gefunden", String.Join(" ", seen))
+    End Sub
+
+    <Fact> Public Sub NewNoteFromTickedPilesOneFormOrOneEach()
+        For Each multi In {"1", "0"}
+            Dim forms As Integer = 0
+            Dim m = multi
+            List(Sub(f)
+                     S("LieferscheinCreateMulti") = m
+                     Tick(f, 4, 9)
+                     Click(f, "bbiNeu")
+                 End Sub, Function(o)
+                              If TypeOf o Is F_AuftragTransp Then forms += 1
+                              Return ""
+                          End Function)
+            Assert.Equal(If(multi = "1", 1, 2), forms)
+        Next
+    End Sub
+
+    <Fact> Public Sub SyncByButtonAndTimer()
+        Dim before, afterButton As Integer
+        List(Sub(f)
+                 before = Grid(f).Rows.Count
+                 ServiceData(4)
+                 Click(f, "bbiSync")
+                 afterButton = Grid(f).Rows.Count
+             End Sub)
+        Assert.Equal(3, before)
+        Assert.Equal(4, afterButton)
+        ' What went up: the user in EINSTELLUNGEN, stored by the service.
+        Dim up As New DataSet
+        up.ReadXml(Directory.GetFiles(Path.Combine(SvcData, "received")).OrderBy(Function(x) x).Last, XmlReadMode.ReadSchema)
+        Assert.Equal("fahrer", up.Tables("EINSTELLUNGEN").Rows(0)("BENUTZERNAME"))
+        ' By the timer (every second): the fifth pile arrives without a click.
+        Dim byTimer As Boolean
+        List(Sub(f)
+                 ServiceData(5)
+                 byTimer = WaitFor(Function() Grid(f).Rows.Count = 5, 20)
+             End Sub, setup:=Sub()
+                                 S("SyncNLDownload") = "1" : S("SyncNLInterval") = "1"
+                             End Sub)
+        Assert.True(byTimer)
+        ' A wrong password: the service's error is shown, the list stays.
+        Dim rows As Integer
+        Dim seen = List(Sub(f)
+                            S("Passwort") = "falsch"
+                            ServiceData(4)
+                            Click(f, "bbiSync")
+                            rows = Grid(f).Rows.Count
+                        End Sub)
+        Assert.Equal(3, rows)
+        Assert.Contains("Passwort ungültig", String.Join(" ", seen))
+    End Sub
+
+    <Fact> Public Sub PileAddedToAnExistingNote()
+        Dim chooser, forms As Integer
+        List(Sub(f)
+                 C_DataSet.Create_AUFTRAG_TRANSPORT(f.myDataSet)
+                 Dim at = f.myDataSet.Tables("AUFTRAG_TRANSPORT").NewRow
+                 at("LIEFERSCHEIN_NR") = "L-100"
+                 f.myDataSet.Tables("AUFTRAG_TRANSPORT").Rows.Add(at)
+                 C_DataSet.SaveDs(C_DataSet.DataFile, f.myDataSet)
+                 CallM(f, "EnableButtons", True)
+                 M(f, "gvLieferschein").FocusedRowHandle = 1
+                 Click(f, "bbiAddPolter")
+             End Sub, Function(o)
+                          If TypeOf o Is F_GridHelp Then chooser += 1 : Click(o, "bbiOK") : Return "keep"
+                          If TypeOf o Is F_AuftragTransp Then forms += 1
+                          Return ""
+                      End Function, setup:=Sub() S("LieferscheinFertig") = "0")
+        Assert.Equal(1, chooser)
+        Assert.Equal(1, forms)
+    End Sub
+
+    <Fact> Public Sub PileAttachmentsDownloadedAndOpened()
+        Dim flags As Boolean() = Nothing
+        Dim seen = List(Sub(f)
+                            Click(f, "bbiPolterDocSync")
+                            flags = {4, 9, 15}.Select(Function(p) CBool(Row(f, p)("IST_ANHANG_POL"))).ToArray
+                            Dim d As New F_DispDokumenten
+                            d.Run("4", "POLTER")
+                            d.Dispose()
+                            M(f, "gvLieferschein").FocusedRowHandle = 0
+                            Dim be = CType(M(f, "riBe"), DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit)
+                            CallM(be, "OnButtonClick", be, Nothing)
+                        End Sub, Function(o)
+                                     If TypeOf o Is F_DispDokumenten Then Click(o, "bbiOpen")
+                                     Return ""
+                                 End Function)
+        Assert.Equal({True, True, False}, flags)
+        Assert.Equal({4, 9}, Local().Tables("POLTER_DOKUMENTE").Rows.Cast(Of DataRow).Select(Function(r) CInt(r("ID_POLTER"))).ToArray)
+        ' The pile's zip is unpacked and its file opened; the button of the disposition's attachment opens its list.
+        Assert.Equal("Plan Polter 4", File.ReadAllText(Path.Combine(C_Help.GetDruckDirectory, "plan4.txt")))
+        Assert.Equal(2, seen.Where(Function(x) x.StartsWith("F_DispDokumenten")).Count)
+        Assert.Equal("Lieferung 4", File.ReadAllText(Path.Combine(C_Help.GetDruckDirectory, "lieferung.txt")))
+    End Sub
+
+    <Fact> Public Sub PileDetailBackAndForward()
+        Dim pids As New List(Of String)
+        List(Sub(f)
+                 M(f, "gvLieferschein").FocusedRowHandle = 0
+                 CallM(f, "OpenDetailForm")
+             End Sub, Function(o)
+                          If TypeOf o Is F_DetailPolter Then
+                              pids.Add(M(o, "uctPID").Value)
+                              Click(o, "bbiForward") : pids.Add(M(o, "uctPID").Value)
+                              Click(o, "bbiForward") : pids.Add(M(o, "uctPID").Value)
+                              Click(o, "bbiBack") : pids.Add(M(o, "uctPID").Value)
+                          End If
+                          Return ""
+                      End Function)
+        Assert.Equal({"4", "9", "15", "9"}, pids.ToArray)
+    End Sub
+
+    <Fact> Public Sub PrintPreviewAndTheSevenExports()
+        Dim druck = C_Help.GetDruckDirectory
+        Dim seen = List(Sub(f)
+                            Click(f, "bbiDruck")
+                            For Each x In {"PDF", "XLSX", "HTML", "Text", "MHT", "XLS", "RTF"}
+                                Click(f, "bbiExportTo" & x)
+                            Next
+                        End Sub)
+        Assert.NotEmpty(seen)   ' the preview
+        For Each ext In {"pdf", "xlsx", "html", "txt", "mht", "xls", "rtf"}
+            Assert.True(New FileInfo(Path.Combine(druck, "Export." & ext)).Length > 0, ext)
+        Next
+        Assert.Contains("P9", File.ReadAllText(Path.Combine(druck, "Export.txt")))
+    End Sub
+
+    <Fact> Public Sub GoogleEarthTop50AndSwissMap()
+        Dim xol = Path.Combine(Stand.Dir, "xol")
+        Directory.CreateDirectory(xol)
+        Dim swiss = Path.Combine(Stand.Dir, "swissmap.sh")
+        File.WriteAllText(swiss, "#!/bin/sh" & vbLf & "echo started > """ & swiss & ".ran""" & vbLf)
+        Process.Start("chmod", "+x """ & swiss & """").WaitForExit()
+        File.Delete("googleEarth.kml")
+        List(Sub(f)
+                 M(f, "gvLieferschein").FocusedRowHandle = 1
+                 Click(f, "bbiGoogleEarth")
+                 Click(f, "bbiTop50")
+                 Click(f, "bbiSwissMap")
+             End Sub, setup:=Sub()
+                                 S("XOLPath") = xol : S("Top50Map") = "top50" : S("SwissMap") = swiss
+                             End Sub)
+        Dim kml = Xml.Linq.XDocument.Load("googleEarth.kml").Descendants.Where(Function(e) e.Name.LocalName = "Placemark").ToList
+        Assert.Equal(2, kml.Count)   ' the piles with a position
+        Dim c9 = kml(1).Descendants.First(Function(e) e.Name.LocalName = "coordinates").Value.Split(","c)
+        Assert.Equal(7.4386, CDbl(Val(c9(0))), 3)
+        Assert.Equal(46.9511, CDbl(Val(c9(1))), 3)
+        Dim ovl = File.ReadAllText(Path.Combine(xol, "DispTrans.ovl"))
+        Assert.Contains("Symbols=4", ovl)
+        Assert.Contains("CenterLat=46.951", ovl)     ' centred on the focused pile 9
+        Assert.Contains("Col=1" & vbCrLf & "Zoom=1" & vbCrLf & "Size=106" & vbCrLf & "Art=1" & vbCrLf & "Punkte=1" & vbCrLf & "XKoord=7.43", ovl)
+        Assert.True(WaitFor(Function() File.Exists(swiss & ".ran"), 10))
+        ' Swiss Map not where the settings say: a message.
+        Dim seen = List(Sub(f) Click(f, "bbiSwissMap"), setup:=Sub() S("SwissMap") = swiss & ".missing")
+        Assert.Contains("nicht installiert", String.Join(" ", seen))
+    End Sub
+
+    <Fact> Public Sub PilesOnTheMapWithMarkerClickAndTooltips()
+        Dim markers As List(Of GMap.NET.WindowsForms.GMapMarker) = Nothing
+        Dim focused As Integer
+        List(Sub(f)
+                 CType(M(f, "bbiGmap"), DevExpress.XtraBars.BarCheckItem).Checked = True
+                 markers = CType(M(f, "MyOverlay"), GMap.NET.WindowsForms.GMapOverlay).Markers.Where(Function(x) x.Tag.ToString <> "").ToList
+                 M(f, "gvLieferschein").FocusedRowHandle = 0
+                 CallM(f, "gmcGMap_OnMarkerClick", markers.First(Function(x) x.Tag = "9"), New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+                 focused = M(f, "gvLieferschein").FocusedRowHandle
+             End Sub, setup:=Sub() S("GMap") = "OpenStreetMap")
+        Assert.Equal({"4", "9"}, markers.Select(Function(x) x.Tag.ToString).ToArray)
+        Assert.Equal(47.3, markers(0).Position.Lat, 6)
+        Assert.Equal(46.9511, markers(1).Position.Lat, 3)
+        Assert.Contains("47", markers(0).ToolTipText)
+        Assert.Equal(1, focused)
+    End Sub
+
+    <Fact> Public Sub TickedPilesSentToTheNavigator()
+        Dim nav = Path.Combine(Stand.Dir, "navigator")
+        Directory.CreateDirectory(Path.Combine(nav, "Data")) : Directory.CreateDirectory(Path.Combine(nav, "UserData"))
+        ' The navigator's import script hands the POI file to its importer (001_LBPoiImporter).
+        File.WriteAllText(Path.Combine(nav, "LogiballImport.cmd"), "#!/bin/sh" & vbLf & "cd """ & nav & """ && MONO_IOMAP=all mono """ & Path.Combine(Bin, "LBPoiImporter.exe") & """ -oDispTrans DispTrans.csv > import.log" & vbLf)
+        Process.Start("chmod", "+x """ & Path.Combine(nav, "LogiballImport.cmd") & """").WaitForExit()
+        ' As the settings do: the navigator's interface library beside the program.
+        File.Copy(Path.Combine(Bin, "LBInterface.dll"), Path.Combine(Application.StartupPath, "LBInterface.dll"), True)
+        Dim record = Path.Combine(Bin, "LBNavigator.txt")
+        File.Delete(record)
+        Dim seen As List(Of String) = Nothing
+        Try
+            seen = List(Sub(f)
+                            Click(f, "bbiLogiballImport")          ' nothing ticked
+                            Tick(f, 4, 9, 15)                      ' 15 has no position
+                            Click(f, "bbiLogiballImport")
+                        End Sub, setup:=Sub() S("LogiballPfad") = nav)
+        Finally
+            File.Delete(Path.Combine(Application.StartupPath, "LBInterface.dll"))
+        End Try
+        Assert.Contains("Keine Polter", String.Join(" ", seen))
+        Dim sent = File.ReadAllLines(record).SkipWhile(Function(l) Not l.StartsWith("NAVIGATETON")).ToArray
+        Assert.Equal({"NAVIGATETON 0 0 0 0,1,0 2", "STATION 8500000 47300000", "STATION 7438637 46951081"}, sent)
+        Assert.Contains("COUNT 2", File.ReadAllText(Path.Combine(nav, "UserData", "DispTrans.lpd")))
+    End Sub
+
+    <Fact> Public Sub ModulesOfTheMainWindow()
+        Dim rows As Integer
+        Dim detail As String = ""
+        Job(Sub()
+                Dim t As New F_Tiles("")
+                t.Show()
+                Dim v = t.WindowsUIView
+                v.Controller.Activate(v.ContentContainers(1))
+                Assert.True(WaitFor(Function() TypeOf v.Documents(0).Control Is ucLieferscheinDX, 10))
+                Dim uc = v.Documents(0).Control
+                rows = CType(M(uc, "gcLieferschein").DataSource, DataTable).Rows.Count
+                M(uc, "gvLieferschein").FocusedRowHandle = 1
+                CallM(uc, "gvLieferschein_DoubleClick", uc, EventArgs.Empty)
+                Assert.True(WaitFor(Function() TypeOf v.Documents(2).Control Is ucDetailPolter, 10))
+                detail = M(v.Documents(2).Control, "lcPolterDetail2").Text
+                t.Close()
+            End Sub)
+        Assert.Equal(3, rows)
+        Assert.Contains("STKL: <b>L2</b>", detail)
+        Assert.Contains("Datum: <b>" & Date.Today.AddDays(-2).ToString("dd.MM.yyyy") & "</b>", detail)
+    End Sub
+
+End Class
