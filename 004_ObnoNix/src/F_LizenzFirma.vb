@@ -36,8 +36,9 @@ Public Class F_LizenzFirma
 
     Public Shared Function Run(ByRef Name As String, ByRef Strasse As String, ByRef PLZ As String, ByRef Ort As String, ByRef Bemerkung As String) As Boolean
         Using f As New F_LizenzFirma
-            f.uctName.Value = Name : f.uctStrasse.Value = Strasse : f.uctPLZ.Value = PLZ
-            f.uctOrt.Value = Ort : f.uctBemerkung.Value = Bemerkung
+            ' Nothing becomes "": a control text of Nothing fails on Mono when the window is created
+            f.uctName.Value = If(Name, "") : f.uctStrasse.Value = If(Strasse, "") : f.uctPLZ.Value = If(PLZ, "")
+            f.uctOrt.Value = If(Ort, "") : f.uctBemerkung.Value = If(Bemerkung, "")
             If f.ShowDialog() <> DialogResult.OK Then Return False
             Name = f.uctName.Value : Strasse = f.uctStrasse.Value : PLZ = f.uctPLZ.Value
             Ort = f.uctOrt.Value : Bemerkung = f.uctBemerkung.Value

@@ -204,7 +204,10 @@ Public Class F_TransDoc
         picName = "LieferNr_" & LieferNr & "_" & Now.ToString("ddMMyyyy_HHmmss") & ".png"
 
         Try
-            bmp.Save(C_Help.GetDefaultPath() & picName, System.Drawing.Imaging.ImageFormat.Png)
+            ' Mono hands a path to libgdiplus as it is (no MONO_IOMAP): the file is written through a stream.
+            Using fs As New FileStream(C_Help.GetDefaultPath() & picName, FileMode.Create)
+                bmp.Save(fs, System.Drawing.Imaging.ImageFormat.Png)
+            End Using
         Catch ex As Exception
             Call closeinterfaces()
             C_MssgBox.ucMssgBox(ex.Message, C_MssgBox.ucMssgBoxTyp.Fehler, "", "")
@@ -349,7 +352,8 @@ Public Class F_TransDoc
 
             ' The graph holds its own reference after AddFilter, so the local reference can be
             ' released here.
-            Marshal.ReleaseComObject(cam)
+            ' A camera that is no COM object (the stand-in on Linux) has no reference to release.
+            If Marshal.IsComObject(cam) Then Marshal.ReleaseComObject(cam)
             'Setup The Video Window
             SetupVideoWindow()
 

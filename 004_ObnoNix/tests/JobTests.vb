@@ -211,11 +211,13 @@ Public Class JobTests
         C_Help.Reinstall_DispTransDataStructure()
         Dim ds = Data()
         ds.Tables("DISPOSITION").Clear()
-        ds.Tables("DISPOSITION").Rows.Add(1, 0, 4711, "P-9")
+        Dim r = ds.Tables("DISPOSITION").NewRow()
+        r("ID") = 1 : r("PID") = 4711 : r("POLTERNUMMER") = "P-9"
+        ds.Tables("DISPOSITION").Rows.Add(r)
         C_DataSet.SaveDs(C_DataSet.DataFile, ds)
         Dim settingsText = "", detailText = "", rows = -1
         Dim seen = RunUi(Sub()
-                             Dim f As New F_Tiles("4711")
+                             Dim f As New F_Tiles("")
                              f.Show()
                              Application.DoEvents()
                              Dim v = f.WindowsUIView
@@ -228,6 +230,10 @@ Public Class JobTests
                              v.Documents(2).Tag = "4711"
                              v.Controller.Activate(v.ContentContainers(2))
                              detailText = Texts(v.Documents(2).Control)
+                             f.Close()
+                             f = New F_Tiles("4711")
+                             f.Show()
+                             Application.DoEvents()
                              f.Close()
                          End Sub)
         Assert.Contains("ZH 4711", settingsText)

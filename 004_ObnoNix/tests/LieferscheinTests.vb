@@ -21,6 +21,8 @@ Public Module Stand
     ''' <summary>Start-up steps and the stand-in; My.Settings point at it until the job ends.</summary>
     Public Sub Job(act As Action, Optional onForm As Func(Of Form, String) = Nothing, Optional setup As Action = Nothing)
         Host.Start()
+        GetType(C_Settings).Assembly.GetType("ObnoNix.AppMgr").GetMethod("FillDefaultPaths", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
+        Environment.SetEnvironmentVariable("BROWSER", "true")   ' what xdg-open hands opened files to
         If svc Is Nothing Then StartService()
         ServiceData(3)
         Dim keep = {"Service", "Benutzer", "Passwort", "LKWNR", "SyncNLDownload", "SyncNLInterval", "LieferscheinCreateMulti", "LogiballPfad", "XOLPath", "SwissMap", "Top50Map", "GPSTrack", "GPSPort", "GPSBaudRate", "GPSTrackInterval", "GMap", "LieferscheinFertig"}.ToDictionary(Function(k) k, Function(k) S(k))
@@ -68,11 +70,11 @@ Public Module Stand
         l.Stop()
         url = "http://127.0.0.1:" & port
         svc = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Bin, "MidetorService.exe") & """ " & port & " """ & SvcData & """") With {
-            .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True})
+            .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True, .RedirectStandardError = True})
         Dim up = svc.StandardOutput.ReadLineAsync()
         Assert.True(up.Wait(30000) AndAlso up.Result.StartsWith("MidetorService on"), "service stand-in did not start")
         AddHandler AppDomain.CurrentDomain.DomainUnload, Sub()
-                                                             svc.StandardInput.WriteLine("quit")
+                                                             svc.StandardInput.Close()
                                                              If Not svc.WaitForExit(5000) Then svc.Kill()
                                                              Directory.Delete(Dir, True)
                                                          End Sub
@@ -82,25 +84,28 @@ Public Module Stand
     ''' The service's dispositions: n piles with PIDs 4, 9, 15, 21, ...: 4 in degrees and overdue,
     ''' 9 in Swiss grid, 15 without a position but urgent, and an attachment for the disposition of 4.
     ''' </summary>
-    Public Sub ServiceData(n As Integer, Optional extra As Action(Of DataSet) = Nothing)
+    Public Sub ServiceData(n As Integer)
+        Dim schema As New DataSet
+        schema.ReadXmlSchema(Path.Combine(Bin, "Data_DispTrans.xsd"))
         Dim ds As New DataSet("DispTrans")
-        Dim t = ds.Tables.Add("DISPOSITION")
-        For Each c In ("ID:I PID:I POLTERNUMMER LISTE LOS AUFTRAG HA HS GKL STKL STK LANGE KUBATUR:D REST_KUBATUR:D EINHEIT ORT BAHNHOF U_VON VON:T BIS:T " &
-                       "BEMERKUNG KOORDINATE_X KOORDINATE_Y FARBE DIREKTION GESPRITZT:B URGENT:B ADR_SW ADR_WALD ADR_WALDTELEFON V_SWNAME ZERTIFIZIERUNG").Split(" "c)
-            Dim p = c.Split(":"c)
-            t.Columns.Add(p(0), If(p.Length = 1, GetType(String), {GetType(Integer), GetType(Decimal), GetType(Date), GetType(Boolean)}("IDTB".IndexOf(p(1)))))
-        Next
+        Dim t = schema.Tables("DISPOSITION").Clone(), d = schema.Tables("DISPOSITION_DOKUMENTE").Clone()
+        ds.Tables.Add(t) : ds.Tables.Add(d)
         For i = 0 To n - 1
             Dim pid = {4, 9, 15, 21, 30}(i)
-            Dim xy = {{"8.5", "47.3"}, {"600000", "200000"}, {"", ""}, {"8.25", "47.05"}, {"9,1", "46,8"}}
-            t.Rows.Add(10 + i, pid, "P" & pid, "L1", "1", "A7", "Fi", "", "2b", "L2", "12", "4", 20D, 20D, "fm", "Wald", "Bhf", "", Date.Today.AddDays(-2),
-                       If(i = 0, Date.Today.AddDays(-1), If(i = 1, CObj(Date.Today.AddDays(5)), DBNull.Value)), "Bem " & pid, If(xy(i, 0) = "", CObj(DBNull.Value), xy(i, 0)), If(xy(i, 1) = "", CObj(DBNull.Value), xy(i, 1)), "Blue", "00",
-                       False, i = 2, "Säge Muster; AG", "Waldbesitzer " & pid, "0711", "Säge V", "PEFC")
+            Dim xy = {"8.5", "47.3", "600000", "200000", "", "", "8.25", "47.05", "9,1", "46,8"}
+            Dim r = t.NewRow
+            For Each c In "ID_WEBFIRMA_OWNER=1 POLTERNUMMER=P LISTE=L1 LOS=1 AUFTRAG=A7 HA=Fi GKL=2b STKL=L2 STK=12 LANGE=4 KUBATUR=20 REST_KUBATUR=20 EINHEIT=fm ORT=Wald WALDORT=Hang BAHNHOF=Bhf FARBE=Blue DIREKTION=00 GESPRITZT=false ADR_WALDTELEFON=0711 V_SWNAME=SaegeV ZERTIFIZIERUNG=PEFC".Split(" "c)
+                r(c.Split("="c)(0)) = c.Split("="c)(1)
+            Next
+            r("ID") = 10 + i : r("PID") = pid : r("POLTERNUMMER") = "P" & pid : r("URGENT") = i = 2 : r("VON") = Date.Today.AddDays(-2)
+            If i < 2 Then r("BIS") = Date.Today.AddDays(If(i = 0, -1, 5))
+            If xy(2 * i) <> "" Then r("KOORDINATE_X") = xy(2 * i) : r("KOORDINATE_Y") = xy(2 * i + 1)
+            r("ADR_SW") = "Säge Muster; AG" : r("ADR_WALD") = "Waldbesitzer " & pid : r("BEMERKUNG") = "Bem " & pid
+            t.Rows.Add(r)
         Next
-        Dim d = ds.Tables.Add("DISPOSITION_DOKUMENTE")
-        d.Columns.Add("ID", GetType(Integer)) : d.Columns.Add("ID_DISPOSITION", GetType(Integer)) : d.Columns.Add("DOKUMENT") : d.Columns.Add("DOKUMENT_FILE", GetType(Byte()))
-        d.Rows.Add(1, 10, "lieferung.txt", Text.Encoding.UTF8.GetBytes("Lieferung 4"))
-        If extra IsNot Nothing Then extra(ds)
+        Dim doc = d.NewRow
+        doc("ID") = 1 : doc("ID_DISPOSITION") = 10 : doc("DOKUMENT") = "lieferung.txt" : doc("DOKUMENT_FILE") = Text.Encoding.UTF8.GetBytes("Lieferung 4")
+        d.Rows.Add(doc)
         ds.WriteXml(Path.Combine(SvcData, "Disp_Trans.xml"), XmlWriteMode.WriteSchema)
     End Sub
 
@@ -226,7 +231,7 @@ Public Class LieferscheinTests
         List(Sub(f)
                  C_DataSet.Create_AUFTRAG_TRANSPORT(f.myDataSet)
                  Dim at = f.myDataSet.Tables("AUFTRAG_TRANSPORT").NewRow
-                 at("LIEFERSCHEIN_NR") = "L-100"
+                 at("GUID") = Guid.NewGuid.ToString : at("LIEFERSCHEIN_NR") = "L-100" : at("ID_DISPOSITION") = 10 : at("KUBATUR") = 5 : at("STUCK") = 3 : at("LKWNR") = "LKW 7" : at("ABFUHRDATUM") = Date.Today
                  f.myDataSet.Tables("AUFTRAG_TRANSPORT").Rows.Add(at)
                  C_DataSet.SaveDs(C_DataSet.DataFile, f.myDataSet)
                  CallM(f, "EnableButtons", True)

@@ -260,12 +260,17 @@ Public Class TransportTests
 
     <Fact> Public Sub NoteFiles_AddedOpenedAndDeleted()
         SavedNote()
+        Array.ForEach(Directory.GetFiles(Application.StartupPath, "LieferNr_120_*.png"), AddressOf File.Delete)
         Dim img = Path.Combine(Path.GetTempPath, "obnonix-foto-" & Guid.NewGuid.ToString("N") & ".png")
         Using b As New Bitmap(8, 8) : b.Save(img, Imaging.ImageFormat.Png) : End Using
         Dim counts As New List(Of Integer)
         Note("120", "", Sub(f) Click(f, "bbiCamera"),
              Function(o)
                  If TypeOf o Is F_TransDoc Then
+                     ' a photo of the camera stand-in's picture
+                     Click(o, "bbiStart")
+                     WaitFor(Function() False, 1)
+                     Click(o, "bbiSave")
                      Click(o, "bbiAdd")
                      counts.Add(M(o, "gvDoc").DataRowCount)
                      Click(o, "bbiOpen")
@@ -274,14 +279,21 @@ Public Class TransportTests
                      Return ""
                  End If
                  ' the file dialog (Mono's own form): the name typed and opened
+                 If o.GetType.Name <> "DialogForm" Then Return ""
                  Dim fd = GetType(FileDialog)
                  Dim d As FileDialog = M(Application.OpenForms.OfType(Of F_TransDoc).First, "ofd")
                  CType(fd.GetField("fileNameComboBox", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(d), ComboBox).Text = img
                  CType(fd.GetField("openSaveButton", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(d), Button).PerformClick()
                  Return "keep"
              End Function)
-        Assert.Equal({1, 0}, counts.ToArray)
+        Assert.Equal({2, 1}, counts.ToArray)
         Assert.True(File.Exists(C_Help.GetDefaultPath & Path.GetFileName(img)))
+        Dim foto = Directory.GetFiles(Application.StartupPath, "LieferNr_120_*.png").Single
+        Using b As New Bitmap(foto)
+            Assert.Equal(Color.SteelBlue.ToArgb, b.GetPixel(b.Width \ 2, 20).ToArgb)
+        End Using
+        File.Delete(foto)
+        Assert.Equal({"120", Path.GetFileName(foto)}, Local().Tables("TRANSPORT_DOKUMENTE").Rows.Cast(Of DataRow).Select(Function(r) r("LIEFER_NR") & "|" & r("DOKUMENT")).Single.Split("|"c))
     End Sub
 
     <Fact> Public Sub Rules_NumberRangeRestWithCommaCultureAndUntickableRows()

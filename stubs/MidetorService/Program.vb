@@ -1,7 +1,8 @@
 ' Stand-in for the web services of 004_ObnoNix: MidetorNetService (at My.Settings.Service) and the
 ' licence service (at My.Settings.Licence_Service). One WCF server (basicHttpBinding, SOAP 1.1) on
 ' 127.0.0.1:<port>, at /NetServiceWcf/Service.svc and /Licence/Service.svc.
-' Usage: MidetorService.exe <port> [data folder]; the data folder defaults to "Data" beside the exe.
+' Usage: MidetorService.exe <port> [data folder]; the data folder defaults to "Data" beside the exe. It runs until
+' a line "quit" or the end of its input (in the background: sleep infinity | mono MidetorService.exe 8080 &).
 Imports System.ServiceModel.Description
 
 Public Module Program
@@ -18,12 +19,11 @@ Public Module Program
         Dim hosts As ServiceHost() = {Host(GetType(NetService), GetType(INetService), baseUri & "/NetServiceWcf/Service.svc"),
                                       Host(GetType(LicenceService), GetType(ILicenceService), baseUri & "/Licence/Service.svc")}
         Console.WriteLine("MidetorService on " & baseUri & ", data " & DataFolder)
-        ' Runs until its input ends or a line "quit" comes; with no input it runs until killed.
+        ' Runs until a line "quit" comes or its input ends (so it ends with the process that started it).
         Dim line As String = Console.ReadLine()
         While line IsNot Nothing AndAlso line <> "quit"
             line = Console.ReadLine()
         End While
-        If line Is Nothing Then Threading.Thread.Sleep(Threading.Timeout.Infinite)
         For Each h In hosts
             h.Close()
         Next
