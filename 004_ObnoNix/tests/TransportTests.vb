@@ -288,6 +288,7 @@ Public Class TransportTests
              End Function)
         Assert.Equal({2, 1}, counts.ToArray)
         Assert.True(File.Exists(C_Help.GetDefaultPath & Path.GetFileName(img)))
+        File.Delete(C_Help.GetDefaultPath & Path.GetFileName(img)) : File.Delete(img)
         Dim foto = Directory.GetFiles(Application.StartupPath, "LieferNr_120_*.png").Single
         Using b As New Bitmap(foto)
             Assert.Equal(Color.SteelBlue.ToArgb, b.GetPixel(b.Width \ 2, 20).ToArgb)

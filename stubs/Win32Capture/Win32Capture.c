@@ -1,8 +1,9 @@
 /*
  * Stand-in for the Win32 calls with which 004_ObnoNix's F_TransDoc takes a photo (user32 GetDC/ReleaseDC,
  * gdi32 CreateCompatibleDC/CreateCompatibleBitmap/SelectObject/BitBlt, avicap32 capGetDriverDescriptionA),
- * which Linux lacks. Built with gcc into user32.dll, gdi32.dll, GDI32.DLL and avicap32.dll beside the program
- * (one source; each file has its own statics, so all state travels in the handles).
+ * which Linux lacks. Built with gcc into user32.dll, gdi32.dll and avicap32.dll beside the program (one source;
+ * each file has its own statics, so all state travels in the handles). Mono maps gdi32 to libgdiplus: the
+ * program's config (ObnoNix.exe.config) maps "i:gdi32.dll" to this gdi32.dll instead.
  *
  * A window handle is the X11 window of Mono's WinForms; GetDC gives a device context on it, BitBlt reads its
  * pixels (with those of its child windows, e.g. the camera stand-in's preview) with XGetImage. A bitmap is a
