@@ -94,7 +94,7 @@ Public Class C_PrintXtra
         If strOut <> "" Then
             Try
                 Using pr As New System.Diagnostics.Process
-                    pr.StartInfo.FileName = strOut
+                    pr.StartInfo = C_Shell.OpenInfo(strOut)
                     pr.StartInfo.Verb = "Open"
                     pr.StartInfo.WindowStyle = ProcessWindowStyle.Normal
                     pr.Start()

@@ -105,12 +105,12 @@ Public Class F_DispDokumenten
                                     End Try
 
                                     If IO.File.Exists(strFileToStart) Then
-                                        Process.Start(strFileToStart)
+                                        Process.Start(C_Shell.OpenInfo(strFileToStart))
                                     Else
-                                        Process.Start(strFilename)
+                                        Process.Start(C_Shell.OpenInfo(strFilename))
                                     End If
                                 Else
-                                    Process.Start(strFilename)
+                                    Process.Start(C_Shell.OpenInfo(strFilename))
                                 End If
                             End If
 
@@ -137,7 +137,7 @@ Public Class F_DispDokumenten
                             System.IO.File.WriteAllBytes(strFilename, dokByte)
                             ' Disposition documents are started as written; only pile documents
                             ' are unpacked.
-                            Process.Start(strFilename)
+                            Process.Start(C_Shell.OpenInfo(strFilename))
                         Catch ex As Exception
                             C_MssgBox.ucMssgBox("Fehler: " & vbNewLine & ex.Message, C_MssgBox.ucMssgBoxTyp.Fehler, "", "")
                         End Try

@@ -342,7 +342,7 @@ Partial Public Class F_Lieferschein
         End If
         C_Maps.ovl_write(strPID, myDataSet)
 
-        myProcess.StartInfo.FileName = My.Settings.XOLPath & "\DispTrans.ovl"
+        myProcess.StartInfo = C_Shell.OpenInfo(My.Settings.XOLPath & "\DispTrans.ovl")
         ' UseShellExecute defaults to True on .NET Framework, so the .ovl file opens in whatever
         ' program is associated with that extension.
         myProcess.Start()

@@ -187,7 +187,7 @@ Partial Public Class F_Lieferschein
         ' Starting a .kml file name hands it to the program registered for that file type.
         If File.Exists("googleEarth.kml") And Folder > 0 Then
             Dim myPro As New Process()
-            myPro.StartInfo.FileName = "googleEarth.kml"
+            myPro.StartInfo = C_Shell.OpenInfo("googleEarth.kml")
             myPro.StartInfo.WindowStyle = ProcessWindowStyle.Normal
             myPro.Start()
         Else

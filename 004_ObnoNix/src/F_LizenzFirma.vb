@@ -3,7 +3,7 @@ Imports DevExpress.XtraEditors
 ''' <summary>Company data for a licence request (F_Settings "Lizenz anfordern").</summary>
 Public Class F_LizenzFirma
     Inherits XtraForm
-    Private gcMain As New GroupControl With {.Dock = DockStyle.Fill, .ShowCaption = False}
+    Private gcMain As New GroupControl With {.Text = "Firma", .Dock = DockStyle.Fill, .ShowCaption = False}
     Private uctName As New IxreTro.ucText With {.ValueCaption = "Firma", .ValueRequired = True, .ValueMaxLenght = 100}
     Private uctStrasse As New IxreTro.ucText With {.ValueCaption = "Strasse", .ValueRequired = True, .ValueMaxLenght = 100}
     Private uctPLZ As New IxreTro.ucText With {.ValueCaption = "PLZ", .ValueRequired = True, .ValueMaxLenght = 20}

@@ -13,6 +13,7 @@ Imports ObnoNix
 Public Module Stand
     Public Dir As String = Path.Combine(Path.GetTempPath(), "obnonix-liefer-" & Guid.NewGuid.ToString("N"))
     Public SvcData As String = Path.Combine(Dir, "service")
+    Public Opened As String = Path.Combine(Dir, "opened.txt")
     Private svc As Process
     Private url As String
 
@@ -22,14 +23,13 @@ Public Module Stand
     Public Sub Job(act As Action, Optional onForm As Func(Of Form, String) = Nothing, Optional setup As Action = Nothing)
         Host.Start()
         GetType(C_Settings).Assembly.GetType("ObnoNix.AppMgr").GetMethod("FillDefaultPaths", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
-        Environment.SetEnvironmentVariable("BROWSER", "true")   ' what xdg-open hands opened files to
         If svc Is Nothing Then StartService()
         ServiceData(3)
         Dim keep = {"Service", "Benutzer", "Passwort", "LKWNR", "SyncNLDownload", "SyncNLInterval", "LieferscheinCreateMulti", "LogiballPfad", "XOLPath", "SwissMap", "Top50Map", "GPSTrack", "GPSPort", "GPSBaudRate", "GPSTrackInterval", "GMap", "LieferscheinFertig"}.ToDictionary(Function(k) k, Function(k) S(k))
         S("Service") = url & "/NetServiceWcf/Service.svc" : S("Benutzer") = "fahrer" : S("Passwort") = "geheim" : S("LKWNR") = "LKW 7"
         If setup IsNot Nothing Then setup()
         Try
-            RunUi(Sub()
+            OnUi(Sub()
                       Dim ds As New DataSet
                       C_DataSet.WebServiceSettings_Save(ds)
                       Assert.True(C_DataSet.LoadData(ds))
@@ -55,7 +55,65 @@ Public Module Stand
         Return seen
     End Function
 
+    Private ui As Form
+
+    ''' <summary>
+    ''' Runs job on the one UI thread of these tests (as the program has one), like Host.RunUi: the
+    ''' topmost modal form goes to onForm every 100 ms ("keep": leave it open, else close it).
+    ''' </summary>
+    Public Function OnUi(job As Action, Optional onForm As Func(Of Form, String) = Nothing, Optional seconds As Integer = 120) As List(Of String)
+        If ui Is Nothing Then
+            Dim ready As New ManualResetEvent(False)
+            Dim t As New Thread(Sub()
+                                    ui = New Form
+                                    Dim h = ui.Handle
+                                    ready.Set()
+                                    Application.Run()
+                                End Sub) With {.IsBackground = True}
+            t.SetApartmentState(ApartmentState.STA)
+            t.Start()
+            ready.WaitOne(30000)
+        End If
+        Dim seen As New List(Of String)
+        Dim err As Exception = Nothing
+        Dim finished As New ManualResetEvent(False)
+        ui.BeginInvoke(Sub()
+                           Dim done As New HashSet(Of Form)
+                           Dim tm As New Windows.Forms.Timer With {.Interval = 100}
+                           AddHandler tm.Tick, Sub()
+                                                   Dim f = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Modal AndAlso x.Visible)
+                                                   If f Is Nothing OrElse Not done.Add(f) Then Return
+                                                   f.BeginInvoke(Sub()
+                                                                     Dim r = ""
+                                                                     Try
+                                                                         r = If(onForm Is Nothing, "", onForm(f))
+                                                                     Catch ex As Exception
+                                                                         err = ex
+                                                                     End Try
+                                                                     seen.Add(f.GetType().Name & ": " & Texts(f))
+                                                                     If r <> "keep" Then f.Close()
+                                                                 End Sub)
+                                               End Sub
+                           tm.Start()
+                           Try
+                               job()
+                           Catch ex As Exception
+                               If err Is Nothing Then err = ex
+                           End Try
+                           tm.Dispose()
+                           finished.Set()
+                       End Sub)
+        If Not finished.WaitOne(seconds * 1000) Then Throw New TimeoutException(String.Join(" | ", seen))
+        If err IsNot Nothing Then Throw New Exception(String.Join(" | ", seen), err)
+        Return seen
+    End Function
+
     Private Sub StartService()
+        ' The desktop's "open with" (xdg-open) stands in as a script that lists what it is asked to open.
+        Directory.CreateDirectory(Path.Combine(Dir, "bin"))
+        File.WriteAllText(Path.Combine(Dir, "bin", "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & Opened & """" & vbLf)
+        Process.Start("chmod", "+x """ & Path.Combine(Dir, "bin", "xdg-open") & """").WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", Path.Combine(Dir, "bin") & ":" & Environment.GetEnvironmentVariable("PATH"))
         Directory.CreateDirectory(SvcData)
         File.WriteAllText(Path.Combine(SvcData, "users.txt"), "fahrer;geheim" & vbLf)
         Dim doc = Path.Combine(SvcData, "documents", "POLTER")
@@ -141,6 +199,11 @@ Public Module Stand
             Application.DoEvents() : Thread.Sleep(50)
         Loop
         Return True
+    End Function
+
+    ''' <summary>True when the file was handed to the desktop to open (bounded wait).</summary>
+    Public Function WasOpened(name As String) As Boolean
+        Return WaitFor(Function() File.Exists(Opened) AndAlso File.ReadAllText(Opened).Contains("/" & name), 10)
     End Function
 
     Public Function Local() As DataSet
@@ -267,6 +330,7 @@ Public Class LieferscheinTests
         Assert.Equal("Plan Polter 4", File.ReadAllText(Path.Combine(C_Help.GetDruckDirectory, "plan4.txt")))
         Assert.Equal(2, seen.Where(Function(x) x.StartsWith("F_DispDokumenten")).Count)
         Assert.Equal("Lieferung 4", File.ReadAllText(Path.Combine(C_Help.GetDruckDirectory, "lieferung.txt")))
+        Assert.True(WasOpened("plan4.txt") AndAlso WasOpened("lieferung.txt"))
     End Sub
 
     <Fact> Public Sub PileDetailBackAndForward()
@@ -299,6 +363,7 @@ Public Class LieferscheinTests
             Assert.True(New FileInfo(Path.Combine(druck, "Export." & ext)).Length > 0, ext)
         Next
         Assert.Contains("P9", File.ReadAllText(Path.Combine(druck, "Export.txt")))
+        Assert.True({"pdf", "xlsx", "html", "txt", "mht", "xls", "rtf"}.All(Function(x) WasOpened("Export." & x)))
     End Sub
 
     <Fact> Public Sub GoogleEarthTop50AndSwissMap()
@@ -326,6 +391,7 @@ Public Class LieferscheinTests
         Assert.Contains("CenterLat=46.951", ovl)     ' centred on the focused pile 9
         Assert.Contains("Col=1" & vbCrLf & "Zoom=1" & vbCrLf & "Size=106" & vbCrLf & "Art=1" & vbCrLf & "Punkte=1" & vbCrLf & "XKoord=7.43", ovl)
         Assert.True(WaitFor(Function() File.Exists(swiss & ".ran"), 10))
+        Assert.True(WasOpened("googleEarth.kml") AndAlso WasOpened("DispTrans.ovl"))
         ' Swiss Map not where the settings say: a message.
         Dim seen = List(Sub(f) Click(f, "bbiSwissMap"), setup:=Sub() S("SwissMap") = swiss & ".missing")
         Assert.Contains("nicht installiert", String.Join(" ", seen))
