@@ -47,7 +47,7 @@ Namespace DevExpress.XtraEditors
         End Sub
         Private Sub InitEnd() Implements ISupportInitialize.EndInit
         End Sub
-        Private _text As String
+        Private _text As String = ""
         Private _showCaption As Boolean = True
         Public ReadOnly Property LookAndFeel As New UserLookAndFeel()
         Public ReadOnly Property Appearance As New AppearanceObject(Me)
@@ -68,7 +68,7 @@ Namespace DevExpress.XtraEditors
                 Return _text
             End Get
             Set(value As String)
-                _text = value : MyBase.Text = If(_showCaption, value, "")
+                _text = If(value, "") : MyBase.Text = If(_showCaption, _text, "")
             End Set
         End Property
     End Class

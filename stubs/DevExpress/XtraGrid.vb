@@ -436,6 +436,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             AddHandler g.CellBeginEdit, Sub(s, e)
                                             Dim c As New CancelEventArgs()
                                             Dim col = ColumnOf(e.ColumnIndex)
+                                            If col IsNot Nothing Then FocusedColumn = col
                                             If col IsNot Nothing AndAlso (Not OptionsBehavior.Editable OrElse Not col.OptionsColumn.AllowEdit OrElse col.OptionsColumn.ReadOnly) Then c.Cancel = True
                                             Dim item = GetRowCellEdit(HandleOf(e.RowIndex), col)
                                             If item IsNot Nothing AndAlso item.ReadOnly Then c.Cancel = True
@@ -540,6 +541,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 If g.DataSource IsNot _view Then g.DataSource = Nothing : g.Columns.Clear() : _gridCols.Clear()
                 Dim shown = Columns.Where(Function(c) c.Visible AndAlso c.VisibleIndex >= 0 OrElse c.Visible AndAlso Columns.All(Function(x) x.VisibleIndex < 0)).
                     OrderBy(Function(c) If(c.VisibleIndex < 0, 1000 + Columns.IndexOf(c), c.VisibleIndex)).ToList()
+                ' a bound view has a focused column: the first shown one until the user moves on
+                If Not shown.Contains(FocusedColumn) Then FocusedColumn = shown.FirstOrDefault()
                 For Each c In _gridCols.Keys.ToList()
                     If Not shown.Contains(c) Then g.Columns.Remove(_gridCols(c)) : _gridCols.Remove(c)
                 Next

@@ -182,29 +182,27 @@ Namespace DevExpress.XtraTab
         End Sub
     End Class
 
+    ' All pages, hidden ones too (PageVisible = False only takes the header out of the TabControl).
     Public Class XtraTabPageCollection
         Implements IEnumerable(Of XtraTabPage)
         Private ReadOnly _owner As XtraTabControl
+        Private ReadOnly _pages As New List(Of XtraTabPage)
         Friend Sub New(owner As XtraTabControl)
             _owner = owner
         End Sub
-        Private ReadOnly Property Pages As IEnumerable(Of XtraTabPage)
-            Get
-                Return CType(_owner, TabControl).TabPages.OfType(Of XtraTabPage)()
-            End Get
-        End Property
         Default Public ReadOnly Property Item(index As Integer) As XtraTabPage
             Get
-                Return Pages(index)
+                Return _pages(index)
             End Get
         End Property
         Public ReadOnly Property Count As Integer
             Get
-                Return Pages.Count()
+                Return _pages.Count
             End Get
         End Property
         Public Sub Add(page As XtraTabPage)
-            CType(_owner, TabControl).TabPages.Add(page)
+            _pages.Add(page) : page.Owner = _owner
+            Show(page)
         End Sub
         Public Sub AddRange(pages() As XtraTabPage)
             For Each p In pages
@@ -212,13 +210,23 @@ Namespace DevExpress.XtraTab
             Next
         End Sub
         Public Sub Remove(page As XtraTabPage)
+            _pages.Remove(page) : page.Owner = Nothing
             CType(_owner, TabControl).TabPages.Remove(page)
         End Sub
         Public Function IndexOf(page As XtraTabPage) As Integer
-            Return Pages.ToList().IndexOf(page)
+            Return _pages.IndexOf(page)
         End Function
+        ' puts the header of a visible page back in its place among the visible ones, or takes a hidden one out
+        Friend Sub Show(page As XtraTabPage)
+            Dim tabs = CType(_owner, TabControl).TabPages
+            If Not page.PageVisible Then
+                tabs.Remove(page)
+            ElseIf Not tabs.Contains(page) Then
+                tabs.Insert(_pages.Take(_pages.IndexOf(page)).Count(Function(p) p.PageVisible), page)
+            End If
+        End Sub
         Public Function GetEnumerator() As IEnumerator(Of XtraTabPage) Implements IEnumerable(Of XtraTabPage).GetEnumerator
-            Return Pages.GetEnumerator()
+            Return _pages.GetEnumerator()
         End Function
         Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
             Return GetEnumerator()
@@ -228,8 +236,7 @@ Namespace DevExpress.XtraTab
     Public Class XtraTabPage
         Inherits TabPage
         Private _visible As Boolean = True
-        Private _owner As TabControl
-        Private _index As Integer
+        Friend Owner As XtraTabControl
         Public ReadOnly Property Appearance As Object = New DxBag()
         Public Property Image As Image
         Public Property TooltipTitle As String
@@ -248,11 +255,7 @@ Namespace DevExpress.XtraTab
             Set(value As Boolean)
                 If value = _visible Then Return
                 _visible = value
-                If Not value AndAlso Parent IsNot Nothing Then
-                    _owner = DirectCast(Parent, TabControl) : _index = _owner.TabPages.IndexOf(Me) : _owner.TabPages.Remove(Me)
-                ElseIf value AndAlso _owner IsNot Nothing Then
-                    _owner.TabPages.Insert(Math.Min(_index, _owner.TabPages.Count), Me)
-                End If
+                If Owner IsNot Nothing Then Owner.TabPages.Show(Me)
             End Set
         End Property
     End Class
