@@ -8,7 +8,7 @@ pass=0; fail=0
 for p in $(grep -oE '[0-9][^"]*/tests/[^"/]*proj' Enterprise.slnx); do
   t=$(dirname "$p")/bin/Release/net48/$(basename "${p%.*}").dll
   # a copy of the runner of its own: the programs under test keep their files in Application.StartupPath
-  mkdir -p "$(dirname "$t")/runner" && cp -r "$(dirname "$runner")/." "$(dirname "$t")/runner/"
+  mkdir -p "$(dirname "$t")/runner" && cp "$(dirname "$runner")"/*.exe "$(dirname "$runner")"/*.dll "$(dirname "$runner")"/*.config "$(dirname "$t")/runner/"
   out=$(cd "$(dirname "$t")" && timeout 1200 mono runner/xunit.console.exe "$(basename "$t")" -noshadow 2>&1); echo "$out"
   sum=$(echo "$out" | grep -oE 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+' | tail -1)
   if [ -z "$sum" ]; then fail=$((fail+1)); continue; fi

@@ -23,13 +23,16 @@ Public Module Stand
     Public Sub Job(act As Action, Optional onForm As Func(Of Form, String) = Nothing, Optional setup As Action = Nothing)
         Host.Start()
         GetType(C_Settings).Assembly.GetType("ObnoNix.AppMgr").GetMethod("FillDefaultPaths", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
+        ' Mono's in-process service hosts (Host) hold pool threads waiting; the WCF client's replies need free ones.
+        ThreadPool.SetMinThreads(64, 64)
+        Net.ServicePointManager.MaxServicePointIdleTime = 1   ' no kept-alive connection is reused
         If svc Is Nothing Then StartService()
         ServiceData(3)
         Dim keep = {"Service", "Benutzer", "Passwort", "LKWNR", "SyncNLDownload", "SyncNLInterval", "LieferscheinCreateMulti", "LogiballPfad", "XOLPath", "SwissMap", "Top50Map", "GPSTrack", "GPSPort", "GPSBaudRate", "GPSTrackInterval", "GMap", "LieferscheinFertig"}.ToDictionary(Function(k) k, Function(k) S(k))
         S("Service") = url & "/NetServiceWcf/Service.svc" : S("Benutzer") = "fahrer" : S("Passwort") = "geheim" : S("LKWNR") = "LKW 7"
         If setup IsNot Nothing Then setup()
         Try
-            OnUi(Sub()
+            RunUi(Sub()
                       Dim ds As New DataSet
                       C_DataSet.WebServiceSettings_Save(ds)
                       Assert.True(C_DataSet.LoadData(ds))
@@ -52,59 +55,6 @@ Public Module Stand
                          seen.Add(f.GetType.Name & ": " & Texts(f))
                          Return If(onOther Is Nothing, "", onOther(f))
                      End Function, setup)
-        Return seen
-    End Function
-
-    Private ui As Form
-
-    ''' <summary>
-    ''' Runs job on the one UI thread of these tests (as the program has one), like Host.RunUi: the
-    ''' topmost modal form goes to onForm every 100 ms ("keep": leave it open, else close it).
-    ''' </summary>
-    Public Function OnUi(job As Action, Optional onForm As Func(Of Form, String) = Nothing, Optional seconds As Integer = 120) As List(Of String)
-        If ui Is Nothing Then
-            Dim ready As New ManualResetEvent(False)
-            Dim t As New Thread(Sub()
-                                    ui = New Form
-                                    Dim h = ui.Handle
-                                    ready.Set()
-                                    Application.Run()
-                                End Sub) With {.IsBackground = True}
-            t.SetApartmentState(ApartmentState.STA)
-            t.Start()
-            ready.WaitOne(30000)
-        End If
-        Dim seen As New List(Of String)
-        Dim err As Exception = Nothing
-        Dim finished As New ManualResetEvent(False)
-        ui.BeginInvoke(Sub()
-                           Dim done As New HashSet(Of Form)
-                           Dim tm As New Windows.Forms.Timer With {.Interval = 100}
-                           AddHandler tm.Tick, Sub()
-                                                   Dim f = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Modal AndAlso x.Visible)
-                                                   If f Is Nothing OrElse Not done.Add(f) Then Return
-                                                   f.BeginInvoke(Sub()
-                                                                     Dim r = ""
-                                                                     Try
-                                                                         r = If(onForm Is Nothing, "", onForm(f))
-                                                                     Catch ex As Exception
-                                                                         err = ex
-                                                                     End Try
-                                                                     seen.Add(f.GetType().Name & ": " & Texts(f))
-                                                                     If r <> "keep" Then f.Close()
-                                                                 End Sub)
-                                               End Sub
-                           tm.Start()
-                           Try
-                               job()
-                           Catch ex As Exception
-                               If err Is Nothing Then err = ex
-                           End Try
-                           tm.Dispose()
-                           finished.Set()
-                       End Sub)
-        If Not finished.WaitOne(seconds * 1000) Then Throw New TimeoutException(String.Join(" | ", seen))
-        If err IsNot Nothing Then Throw New Exception(String.Join(" | ", seen), err)
         Return seen
     End Function
 

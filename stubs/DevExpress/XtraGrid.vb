@@ -538,6 +538,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If g Is Nothing OrElse _syncing Then Return
             _syncing = True
             Try
+                ' no editor while the columns change: Mono commits an open one into the cell the current cell moves to
+                If g.IsCurrentCellInEditMode Then g.EndEdit()
+                g.EditMode = DataGridViewEditMode.EditProgrammatically
                 If g.DataSource IsNot _view Then g.DataSource = Nothing : g.Columns.Clear() : _gridCols.Clear()
                 Dim shown = Columns.Where(Function(c) c.Visible AndAlso c.VisibleIndex >= 0 OrElse c.Visible AndAlso Columns.All(Function(x) x.VisibleIndex < 0)).
                     OrderBy(Function(c) If(c.VisibleIndex < 0, 1000 + Columns.IndexOf(c), c.VisibleIndex)).ToList()
