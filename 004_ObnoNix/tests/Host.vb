@@ -80,6 +80,8 @@ Public Module Host
     Public Sub Start()
         If started Then Return
         started = True
+        ThreadPool.SetMinThreads(64, 64)
+        Net.ServicePointManager.MaxServicePointIdleTime = 1   ' Mono's WCF client hangs on a reused kept-alive connection
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", Path.Combine(Path.GetTempPath(), "obnonix-tests-" & Guid.NewGuid.ToString("N")))
         Clean()
         ServiceUrl = Open(GetType(INetTest), "Service.svc")

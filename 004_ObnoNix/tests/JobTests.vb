@@ -164,7 +164,7 @@ Public Class JobTests
         Next
         Assert.Equal(120, C_DataSet.AutoSync)
         Assert.Equal("BE 7", Data().Tables("EINSTELLUNGEN").Rows(0)("LWKNR"))
-        S("SyncNLDownload") = "0"
+        S("SyncNLDownload") = "0" : S("StartDetailForm") = "0"
     End Sub
 
     <Fact>

@@ -18,7 +18,7 @@ Public Class LieferscheinGpsTests
         Dim dev = "/dev/ttyUSB" & New Random().Next(40, 99)
         Dim feed = Path.Combine(Path.GetTempPath(), "gpsfeed" & Guid.NewGuid.ToString("N"))
         ' socat's pseudo-terminal pair is the receiver: one end is the port, NMEA lines go into the other.
-        Dim socat = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=" & dev & " pty,raw,echo=0,link=" & feed) With {.UseShellExecute = False})
+        Dim socat = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=" & dev & " pty,raw,echo=0,link=" & feed) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
         Dim stopFeed As Boolean
         Try
             Assert.True(WaitFor(Function() File.Exists(dev) AndAlso File.Exists(feed), 10))
