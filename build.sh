@@ -9,8 +9,9 @@ for p in $(grep -oE '[0-9][^"]*/tests/[^"/]*proj' Enterprise.slnx); do
   t=$(dirname "$p")/bin/Release/net48/$(basename "${p%.*}").dll
   # a copy of the runner of its own: the programs under test keep their files in Application.StartupPath
   mkdir -p "$(dirname "$t")/runner" && cp "$(dirname "$runner")"/*.exe "$(dirname "$runner")"/*.dll "$(dirname "$runner")"/*.config "$(dirname "$t")/runner/"
-  out=$(cd "$(dirname "$t")" && timeout 1200 mono runner/xunit.console.exe "$(basename "$t")" -noshadow 2>&1); echo "$out"
-  sum=$(echo "$out" | grep -oE 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+' | tail -1)
+  log=$(mktemp)   # a file, not a pipe: a process the tests leave behind must not hold up the run
+  (cd "$(dirname "$t")" && timeout 1200 mono runner/xunit.console.exe "$(basename "$t")" -noshadow) > "$log" 2>&1; cat "$log"
+  sum=$(cat "$log" | grep -oE 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+' | tail -1)
   if [ -z "$sum" ]; then fail=$((fail+1)); continue; fi
   read -r total errors failed skipped <<<"$(echo "$sum" | grep -oE '[0-9]+' | tr '\n' ' ')"
   pass=$((pass+total-errors-failed-skipped)); fail=$((fail+errors+failed))

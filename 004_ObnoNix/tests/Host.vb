@@ -84,6 +84,12 @@ Public Module Host
         Net.ServicePointManager.MaxServicePointIdleTime = 1   ' Mono's WCF client hangs on a reused kept-alive connection
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", Path.Combine(Path.GetTempPath(), "obnonix-tests-" & Guid.NewGuid.ToString("N")))
         Clean()
+        ' The desktop's "open with" (xdg-open) stands in as a script that only notes what it is asked to open.
+        Dim tools = Path.Combine(Environment.GetEnvironmentVariable("XDG_DATA_HOME"), "bin")
+        Directory.CreateDirectory(tools)
+        File.WriteAllText(Path.Combine(tools, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & Path.Combine(tools, "opened.txt") & """" & vbLf)
+        Process.Start("chmod", "+x """ & Path.Combine(tools, "xdg-open") & """").WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", tools & ":" & Environment.GetEnvironmentVariable("PATH"))
         ServiceUrl = Open(GetType(INetTest), "Service.svc")
         LicenceUrl = Open(GetType(ILicTest), "Licence.svc")
         S("Service") = ServiceUrl
