@@ -7,9 +7,16 @@ Imports ObnoNix
 
 ''' <summary>Transport orders (F_AuftragTransp), the note chooser (F_GridHelp), note photos and files (F_TransDoc), pile attachments.</summary>
 Public Class TransportTests
+    Implements IDisposable
+    Private ReadOnly before As New Dictionary(Of String, String)
     Private Shared Function Templates() As String
         Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Disptrans", "Templates")
     End Function
+
+    ''' <summary>The settings of the other test classes come back.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each kv In before : S(kv.Key) = kv.Value : Next
+    End Sub
 
     Public Sub New()
         ' the schema ships beside the program
@@ -20,6 +27,7 @@ Public Class TransportTests
         For Each kv In {"Nummernkreis=True", "NummernkreisVon=100", "NummernkreisBis=199", "Last_Nr=", "NummernkreisIgnor=0", "LKWNR=LKW 7",
                         "LieferscheinKopfCopy=0", "LieferscheinFertig=0", "LieferscheinSync=0", "LieferscheinCalcMenge=0", "StuckPflicht=0",
                         "KaufNrPflicht=0", "ListePflicht=0", "BMLiNamePflicht=0", "LagerplatzPflicht=0", "ME_FM=", "RepTemplatePrint="}
+            before(kv.Split("="c)(0)) = S(kv.Split("="c)(0))
             S(kv.Split("="c)(0)) = kv.Split("="c)(1)
         Next
         Dim ds As New DataSet
