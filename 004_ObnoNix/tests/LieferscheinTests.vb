@@ -23,9 +23,6 @@ Public Module Stand
     Public Sub Job(act As Action, Optional onForm As Func(Of Form, String) = Nothing, Optional setup As Action = Nothing)
         Host.Start()
         GetType(C_Settings).Assembly.GetType("ObnoNix.AppMgr").GetMethod("FillDefaultPaths", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
-        ' Mono's in-process service hosts (Host) hold pool threads waiting; the WCF client's replies need free ones.
-        ThreadPool.SetMinThreads(64, 64)
-        Net.ServicePointManager.MaxServicePointIdleTime = 1   ' no kept-alive connection is reused
         If svc Is Nothing Then StartService()
         ServiceData(3)
         Dim keep = {"Service", "Benutzer", "Passwort", "LKWNR", "SyncNLDownload", "SyncNLInterval", "LieferscheinCreateMulti", "LogiballPfad", "XOLPath", "SwissMap", "Top50Map", "GPSTrack", "GPSPort", "GPSBaudRate", "GPSTrackInterval", "GMap", "LieferscheinFertig"}.ToDictionary(Function(k) k, Function(k) S(k))
