@@ -185,6 +185,9 @@ Public Class C_MailClient
                             ' ignored when a view is set.
                             mMail.IsBodyHtml = True
                             If _mailData.IsBodyView Then
+                                ' Mono writes a view without a body before the first MIME boundary when there are attachments; an empty plain-text body keeps it in its own part
+                                mMail.Body = ""
+                                mMail.IsBodyHtml = False
                                 mMail.AlternateViews.Add(_mailData.MailBodyView)
                             Else
                                 mMail.Body = Replace(_mailData.MailBody, vbNewLine, "<br>")

@@ -53,6 +53,22 @@ Public Class PelviRioTests
     End Sub
 
     <Fact>
+    Public Sub MailClient_SendsHtmlViewInItsOwnPartNextToTheAttachment()
+        Dim dir = TempDir()
+        Dim data As New C_MailData("driver@example.org") With {.MailSubject = "Lieferschein 4712"}
+        File.WriteAllText(Path.Combine(dir, "Ladeliste.csv"), "Polter;Menge")
+        data.AddAttachemnt(Path.Combine(dir, "Ladeliste.csv"))
+        data.ConvertBodyToView("<h3>Polter P-17</h3>")
+        Using sink As New SmtpSink()
+            Assert.True(NewClient(sink.Port, data).SendEmail())
+            Dim mail = sink.Mails(1).Single
+            ' the HTML stands in a part of its own (after a boundary line and its headers), the attachment after it
+            Assert.Matches("(?si)\n--[^\n]*\ncontent-type: text/html[^\n]*\n([^\n]+\n)*\r?\n<h3>Polter P-17</h3>.*\n--.*filename=Ladeliste\.csv", mail)
+        End Using
+        Directory.Delete(dir, True)
+    End Sub
+
+    <Fact>
     Public Sub MailClient_RefusesInvalidRecipientOrCancelledSend()
         Dim client = NewClient(FreePort(), New C_MailData("driver@example.org;kein-empfaenger"))
         Dim reported = ""
