@@ -190,7 +190,8 @@ Public Class C_MailClient
                                 mMail.IsBodyHtml = False
                                 mMail.AlternateViews.Add(_mailData.MailBodyView)
                             Else
-                                mMail.Body = Replace(_mailData.MailBody, vbNewLine, "<br>")
+                                ' Replace gives Nothing for an empty body, which Mono refuses
+                                mMail.Body = If(Replace(_mailData.MailBody, vbNewLine, "<br>"), "")
                             End If
 
                             Client.EnableSsl = _mailSettings.SmtpSSL

@@ -69,6 +69,20 @@ Public Class PelviRioTests
     End Sub
 
     <Fact>
+    Public Sub MailClient_SendsAttachmentsWithoutBody()
+        Dim dir = TempDir()
+        Dim data As New C_MailData("driver@example.org") With {.MailSubject = "Ladeliste"}
+        File.WriteAllText(Path.Combine(dir, "Ladeliste.csv"), "Polter;Menge")
+        data.AddAttachemnt(Path.Combine(dir, "Ladeliste.csv"))
+        Using sink As New SmtpSink()
+            Dim client = NewClient(sink.Port, data)
+            Assert.True(client.SendEmail(), client.ErrorMessage)
+            Assert.Contains("filename=Ladeliste.csv", sink.Mails(1).Single)
+        End Using
+        Directory.Delete(dir, True)
+    End Sub
+
+    <Fact>
     Public Sub MailClient_RefusesInvalidRecipientOrCancelledSend()
         Dim client = NewClient(FreePort(), New C_MailData("driver@example.org;kein-empfaenger"))
         Dim reported = ""
