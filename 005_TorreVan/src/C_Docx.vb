@@ -1562,6 +1562,7 @@ Public Class C_Docx
         Dim imagePart As ImagePart = mainDocumentPart.FooterParts.ElementAt(0).Footer.FooterPart.AddImagePart(ImageType)
         imagePart.FeedData(New MemoryStream(FileData, 0, FileData.Length))
         Dim img As Image = Image.FromStream(New MemoryStream(FileData, 0, FileData.Length))
+        If img.HorizontalResolution = 0 Then CType(img, Bitmap).SetResolution(96, 96) ' libgdiplus reports 0 dpi for a JPEG without resolution: the usual 96
         ' Footer pictures are sized from pixels and dpi only, without fitting them to the page.
         Dim width As Integer = CInt((CSng(img.Width) / img.HorizontalResolution) * 914400)
         Dim lenght As Integer = CInt((CSng(img.Height) / img.VerticalResolution) * 914400)
@@ -1599,6 +1600,7 @@ Public Class C_Docx
 
 
         Dim img As Image = Image.FromStream(New MemoryStream(FileData, 0, FileData.Length))
+        If img.HorizontalResolution = 0 Then CType(img, Bitmap).SetResolution(96, 96) ' libgdiplus reports 0 dpi for a JPEG without resolution: the usual 96
         ' Pixel size divided by the image's own dpi gives inches, and 914400 EMU make one inch.
         ' Example: 600 px at 96 dpi -> 6.25 in -> 5715000 EMU.
         Dim width As Integer = CInt((CSng(img.Width) / img.HorizontalResolution) * 914400)
@@ -1677,6 +1679,7 @@ Public Class C_Docx
         ' An empty array or a single byte gives an empty centred cell instead of a picture.
         If Not UBound(FileData) > 0 Then Return Me.CellCenter("")
         Dim img As Image = Image.FromStream(New MemoryStream(FileData, 0, FileData.Length))
+        If img.HorizontalResolution = 0 Then CType(img, Bitmap).SetResolution(96, 96) ' libgdiplus reports 0 dpi for a JPEG without resolution: the usual 96
         Dim width As Integer = CInt((CSng(img.Width) / img.HorizontalResolution) * 914400)
         Dim lenght As Integer = CInt((CSng(img.Height) / img.VerticalResolution) * 914400)
         img = Nothing

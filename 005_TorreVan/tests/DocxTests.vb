@@ -91,6 +91,26 @@ Public Class DocxTests
     End Sub
 
     <Fact>
+    Public Sub PicturesFromJpegWithoutResolutionAt96Dpi()
+        Dim jpg As Byte()
+        Using bmp As New System.Drawing.Bitmap(96, 48), ms As New MemoryStream()
+            bmp.Save(ms, System.Drawing.Imaging.ImageFormat.Jpeg) ' Mono writes no resolution into it
+            jpg = ms.ToArray()
+        End Using
+        Dim d = NewDoc()
+        d.TableNew(10, 0, 100)
+        d.TableAddRow(d.CellTextPicture(jpg, ImagePartType.Jpeg), d.CellTextPicture(jpg, ImagePartType.Jpeg, 50, 0), d.CellTextPicture(50, jpg, ImagePartType.Jpeg))
+        d.TableSave()
+        d.TableNew(8, 0, 100)
+        d.TableAddRow(d.CellTextPictureFooter(jpg, ImagePartType.Jpeg))
+        d.TableSaveAsFooter()
+        Using wd = Save(d)
+            Assert.Equal({914400L, 457200L, 457200L}, wd.MainDocumentPart.Document.Body.Descendants(Of DocumentFormat.OpenXml.Drawing.Wordprocessing.Extent).Select(Function(e) e.Cx.Value))
+            Assert.Equal(457200L, wd.MainDocumentPart.FooterParts.Single().Footer.Descendants(Of DocumentFormat.OpenXml.Drawing.Wordprocessing.Extent).Single().Cy.Value)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub WatermarkInHeader()
         Dim d = NewDoc()
         d.TableNew(8, 0, 100)
