@@ -231,7 +231,11 @@ Public Class MsgBoxForm
             MyStreamWriter.Close()
 
             'start the ‘txt’ file with notepad
-            System.Diagnostics.Process.Start("notepad.exe", FileName)
+            If Environment.OSVersion.Platform = PlatformID.Win32NT Then
+                System.Diagnostics.Process.Start("notepad.exe", FileName)
+            Else ' no Notepad outside Windows: xdg-open, with '/' in the path (Mono drops a '\' in the arguments)
+                System.Diagnostics.Process.Start("xdg-open", """" & FileName.Replace("\", "/") & """")
+            End If
         Catch
             ' Any failure in writing the file or starting Notepad lands here.
             MsgBox("Notepad.exe könnte nicht geöffnet werden.")

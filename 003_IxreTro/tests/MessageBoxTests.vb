@@ -22,6 +22,32 @@ Public Class MessageBoxTests
     End Sub
 
     <Fact>
+    Public Sub LargeBox_DetailsSavesTheLongTextAndOpensIt()
+        ' The desktop's "open with" (xdg-open) stands in as a script that only notes what it is asked to open.
+        Dim dir = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath, "ixretro-" & Guid.NewGuid.ToString("N"))).FullName
+        IO.File.WriteAllText(dir & "/xdg-open", "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & dir & "/opened.txt""" & vbLf)
+        Diagnostics.Process.Start("chmod", "+x " & dir & "/xdg-open").WaitForExit()
+        Dim path = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", dir & ":" & path)
+        WhenShown(Of MsgBoxForm)(Sub(f)
+                                     f.bNotepad.PerformClick()
+                                     f.btn1.PerformClick()
+                                 End Sub)
+        ' Where opening fails, the click shows a message box: closed after 10 s, so the test fails instead of waiting.
+        Dim watchdog As New Timer With {.Interval = 10000, .Enabled = True}
+        AddHandler watchdog.Tick, Sub() Application.OpenForms.OfType(Of Form).Last.Close()
+        ucMssgBox.ucMssgBox("Fehler", "Fehler", ucMssgBox.ucMssgBoxTyp.Fehler, "DE", dir, 100, "Fehlerbeschreibung")
+        watchdog.Dispose()
+        Environment.SetEnvironmentVariable("PATH", path)
+        Dim until = Now.AddSeconds(10)
+        Do Until IO.File.Exists(dir & "/opened.txt") OrElse Now > until : Threading.Thread.Sleep(100) : Loop
+        Dim opened = IO.File.ReadAllText(dir & "/opened.txt").Trim
+        Assert.Matches("^" & dir & "/Err_.*\.txt$", opened)
+        Assert.Equal("Fehlerbeschreibung", IO.File.ReadAllText(opened).Trim)
+        IO.Directory.Delete(dir, True)
+    End Sub
+
+    <Fact>
     Public Sub ShortBox_TitlesPerTypeAndOwnButtonTexts()
         Dim titles As New List(Of String)
         For Each typ In {ucMssgBox.ucMssgBoxTyp.Info, ucMssgBox.ucMssgBoxTyp.OKOnly}
