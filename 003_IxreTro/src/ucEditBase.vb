@@ -257,6 +257,9 @@ Public Class ucEditBase
         Editor.SetBounds(x, y, w, If(IsMultiline, Math.Max(Height - y, 20), Editor.PreferredSize.Height))
     End Sub
 
+    ' The parts are placed by DoLayout on each resize; a form's auto-scaling (Mono's fonts differ) would scale them once more, out of the control.
+    Protected Overrides ReadOnly Property ScaleChildren As Boolean = False
+
     Protected Overrides Sub OnResize(e As EventArgs)
         MyBase.OnResize(e)
         DoLayout()

@@ -87,4 +87,20 @@ Public Class EditorTests
             Assert.True(Inner(Of TextBox)(h).ReadOnly)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub Checkbox_AlignRight_TickBoxInsideTheControlOnAScaledForm()
+        ' As on 004's upgrade dialog: a form scaled to its font, the tick box right of the caption.
+        Dim c As New ucCheckbox With {.Size = New Size(476, 40), .ValueAlignRight = True, .ValueCaption = "Diese Meldung nicht mehr anzeigen", .ValueZoom = 140}
+        Using f As New Form
+            f.SuspendLayout()
+            f.AutoScaleDimensions = New SizeF(6, 13)
+            f.AutoScaleMode = AutoScaleMode.Font
+            f.Controls.Add(c)
+            f.ResumeLayout()
+            f.Show()
+            Application.DoEvents()
+            Assert.True(c.ClientRectangle.Contains(Inner(Of CheckBox)(c).Bounds), c.ClientRectangle.ToString & Inner(Of CheckBox)(c).Bounds.ToString)
+        End Using
+    End Sub
 End Class
