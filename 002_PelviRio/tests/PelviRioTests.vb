@@ -52,34 +52,30 @@ Public Class PelviRioTests
         Directory.Delete(dir, True)
     End Sub
 
-    <Fact>
-    Public Sub MailClient_SendsHtmlViewInItsOwnPartNextToTheAttachment()
+    ''' <summary>Sends data with a small attachment to a sink and returns the mail as the sink got it.</summary>
+    Shared Function SentWithAttachment(data As C_MailData) As String
         Dim dir = TempDir()
-        Dim data As New C_MailData("driver@example.org") With {.MailSubject = "Lieferschein 4712"}
-        File.WriteAllText(Path.Combine(dir, "Ladeliste.csv"), "Polter;Menge")
-        data.AddAttachemnt(Path.Combine(dir, "Ladeliste.csv"))
-        data.ConvertBodyToView("<h3>Polter P-17</h3>")
-        Using sink As New SmtpSink()
-            Assert.True(NewClient(sink.Port, data).SendEmail())
-            Dim mail = sink.Mails(1).Single
-            ' the HTML stands in a part of its own (after a boundary line and its headers), the attachment after it
-            Assert.Matches("(?si)\n--[^\n]*\ncontent-type: text/html[^\n]*\n([^\n]+\n)*\r?\n<h3>Polter P-17</h3>.*\n--.*filename=Ladeliste\.csv", mail)
-        End Using
-        Directory.Delete(dir, True)
-    End Sub
-
-    <Fact>
-    Public Sub MailClient_SendsAttachmentsWithoutBody()
-        Dim dir = TempDir()
-        Dim data As New C_MailData("driver@example.org") With {.MailSubject = "Ladeliste"}
         File.WriteAllText(Path.Combine(dir, "Ladeliste.csv"), "Polter;Menge")
         data.AddAttachemnt(Path.Combine(dir, "Ladeliste.csv"))
         Using sink As New SmtpSink()
             Dim client = NewClient(sink.Port, data)
             Assert.True(client.SendEmail(), client.ErrorMessage)
-            Assert.Contains("filename=Ladeliste.csv", sink.Mails(1).Single)
+            SentWithAttachment = sink.Mails(1).Single
         End Using
         Directory.Delete(dir, True)
+    End Function
+
+    <Fact>
+    Public Sub MailClient_SendsHtmlViewInItsOwnPartNextToTheAttachment()
+        Dim data As New C_MailData("driver@example.org") With {.MailSubject = "Lieferschein 4712"}
+        data.ConvertBodyToView("<h3>Polter P-17</h3>")
+        ' the HTML stands in a part of its own (after a boundary line and its headers), the attachment after it
+        Assert.Matches("(?si)\n--[^\n]*\ncontent-type: text/html[^\n]*\n([^\n]+\n)*\r?\n<h3>Polter P-17</h3>.*\n--.*filename=Ladeliste\.csv", SentWithAttachment(data))
+    End Sub
+
+    <Fact>
+    Public Sub MailClient_SendsAttachmentsWithoutBody()
+        Assert.Contains("filename=Ladeliste.csv", SentWithAttachment(New C_MailData("driver@example.org") With {.MailSubject = "Ladeliste"}))
     End Sub
 
     <Fact>
