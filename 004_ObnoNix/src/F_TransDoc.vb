@@ -283,7 +283,7 @@ Public Class F_TransDoc
                     Dim strfile As String = C_Help.GetDefaultPath() & gvDoc.GetDataRow(gvDoc.FocusedRowHandle)("NAME").ToString
                     Dim binaryData() As Byte = Convert.FromBase64String(dRows(0)("DOKUMENT_FILE"))
                     File.WriteAllBytes(strfile, binaryData)
-                    Process.Start(strfile)
+                    Process.Start(C_Shell.OpenInfo(strfile))
                 Catch ex As Exception
                     C_MssgBox.ucMssgBox("Fehler: " & vbNewLine & ex.Message, C_MssgBox.ucMssgBoxTyp.Fehler, "", "")
                 End Try

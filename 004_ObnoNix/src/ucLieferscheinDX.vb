@@ -496,8 +496,8 @@ Public Class ucLieferscheinDX
         ' instead.
         If System.IO.File.Exists("googleEarth.kml") And MyMarkerCount > 0 Then
             Dim MyProcess As New Process
+            MyProcess.StartInfo = C_Shell.OpenInfo("googleEarth.kml")
             With MyProcess.StartInfo
-                .FileName = "googleEarth.kml"
                 .WindowStyle = ProcessWindowStyle.Normal
             End With
             MyProcess.Start()
@@ -521,7 +521,7 @@ Public Class ucLieferscheinDX
             PID = gvLieferschein.GetDataRow(gvLieferschein.FocusedRowHandle).Item("PID").ToString
         End If
         C_Maps.ovl_write(PID, myDataSet)
-        Top50.StartInfo.FileName = My.Settings.XOLPath + "\DispTrans.ovl"
+        Top50.StartInfo = C_Shell.OpenInfo(My.Settings.XOLPath + "\DispTrans.ovl")
         Top50.Start()
     End Sub
     '*******************************************************************************
@@ -547,8 +547,8 @@ Public Class ucLieferscheinDX
                     If ((InStr(MyTable.Rows(iRows).Item("KOORDINATE_X").ToString, ",") = 0 Or InStr(MyTable.Rows(iRows).Item("KOORDINATE_Y").ToString, ",") = 0) And (InStr(MyTable.Rows(iRows).Item("KOORDINATE_X").ToString, ".") = 0 Or InStr(MyTable.Rows(iRows).Item("KOORDINATE_Y").ToString, ".") = 0)) Then
                         C_Maps.CH1903_WGS84(CInt(MyTable.Rows(iRows).Item("KOORDINATE_X")), CInt(MyTable.Rows(iRows).Item("KOORDINATE_Y")), Nord, Ost)
                     Else
-                        Nord = CDbl(Replace(MyTable.Rows(iRows).Item("KOORDINATE_X").ToString, ",", "."))
-                        Ost = CDbl(Replace(MyTable.Rows(iRows).Item("KOORDINATE_Y").ToString, ",", "."))
+                        Nord = CDbl(Replace(MyTable.Rows(iRows).Item("KOORDINATE_X").ToString, ".", ","))
+                        Ost = CDbl(Replace(MyTable.Rows(iRows).Item("KOORDINATE_Y").ToString, ".", ","))
                     End If
                     ' Nord becomes X and Ost becomes Y of the station, each as the fixed-point
                     ' string from Nav_Coordinate, converted to Integer.
