@@ -119,9 +119,19 @@ Public Class C_DataSet
     ''' Sync through Disp_Trans: EINSTELLUNGEN and AUFTRAG_TRANSPORT (with TRANSPORT_DOKUMENTE) go up,
     ''' the returned tables (DISPOSITION, lookups, ...) replace those of ds, which is then saved.
     ''' bolAuto: timer run, silent; delivery notes go up only with SyncNLUpload = "1". With
-    ''' LieferscheinSync = "1" only confirmed notes (SYNC = 1) go up.
+    ''' LieferscheinSync = "1" only confirmed notes (SYNC = 1) go up; a manual sync first lets the user
+    ''' choose them (SYNC follows the choice, Fertig set there is stored).
     ''' </summary>
     Public Shared Function LoadData(ByVal ds As DataSet, Optional ByVal bolAuto As Boolean = False) As Boolean
+        If Not bolAuto AndAlso My.Settings.LieferscheinSync = "1" AndAlso ds.Tables.Contains("AUFTRAG_TRANSPORT") AndAlso ds.Tables("AUFTRAG_TRANSPORT").Rows.Count > 0 Then
+            SaveDs(DataFile, ds)
+            Dim strNr As String = ""
+            If Not C_Help.ChooseLieferschein(strNr, ds, True) Then Return False
+            LoadDs(DataFile, ds)
+            For Each r As DataRow In ds.Tables("AUFTRAG_TRANSPORT").Rows
+                r("SYNC") = If(Split(strNr, ",").Contains(r("LIEFERSCHEIN_NR").ToString), 1, 0)
+            Next
+        End If
         Create_EINSTELUNGEN(ds)
         Dim dsUp As New DataSet(ds.DataSetName)
         dsUp.Tables.Add(ds.Tables("EINSTELLUNGEN").Copy())
