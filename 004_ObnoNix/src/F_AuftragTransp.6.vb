@@ -75,6 +75,7 @@ Partial Public Class F_AuftragTransp
         Next
         gvTransport.MoveLast()
         ID_DISP = Trim(Split(IDs, ",")(0))
+        If dt.Rows.Count > 0 Then Me.Text = "Transport             (Menge: " & Format(dt.Compute("SUM(TRANS_KUBATUR)", ""), "0.00") & ")"
     End Sub
 
     Private Sub AddDisposition(ByVal IDs As String)
@@ -131,8 +132,7 @@ Partial Public Class F_AuftragTransp
     End Sub
 
     ''' <summary>
-    ''' Writes the note to AUFTRAG_TRANSPORT: number and date to all its rows, the head fields to the
-    ''' focused row (to all rows with LieferscheinKopfCopy "1" or several piles at once), the
+    ''' Writes the note to AUFTRAG_TRANSPORT: number, date, head fields and flags to all its rows, the
     ''' quantities of the focused row from the editors and of new rows from the grid. The pile's
     ''' REST_KUBATUR becomes the rest left after this transport (GetRestMenge adds the own amount back).
     ''' </summary>
@@ -157,22 +157,20 @@ Partial Public Class F_AuftragTransp
             Dim bolThis As Boolean = rowG Is rowFocus
             rowAT("LIEFERSCHEIN_NR") = uctLieferschein.Value
             rowAT("ABFUHRDATUM") = IIf(IsDate(ucdAbfuhrdatum.Value), ucdAbfuhrdatum.Value, DBNull.Value)
-            If bolThis OrElse bolMultiLine OrElse My.Settings.LieferscheinKopfCopy = "1" Then
-                rowAT("BAHNHOF") = uctBahnhof.Value
-                rowAT("WAGGON_NR") = uctWaggon.Value
-                rowAT("LKWNR") = uctKennzeichen.Value
-                rowAT("NR_PROT") = uctProtokoll.Value
-                rowAT("ID_ADR_SW") = DbValue(uchSagewerk.ValueID)
-                rowAT("ID_VERTRAG_SW") = DbValue(uchVertragSW.ValueID)
-                rowAT("ID_WALDLAGER") = DbValue(uchWaldlager.ValueID)
-                rowAT("FREITEXT1") = uctKaufNr.Value
-                rowAT("FREITEXT2") = uctListe.Value
-                rowAT("FREITEXT3") = uctBMLieferant.Value
-                rowAT("FREITEXT4") = uctLagerPlatz.Value
-                ' Without the setting a note counts as finished / to be synchronised (as RefreshGrid reads it).
-                rowAT("FERTIG") = IIf(My.Settings.LieferscheinFertig = "1" AndAlso Not bciFertig.Checked, 0, 1)
-                rowAT("SYNC") = IIf(My.Settings.LieferscheinSync = "1" AndAlso Not bciSync.Checked, 0, 1)
-            End If
+            rowAT("BAHNHOF") = uctBahnhof.Value
+            rowAT("WAGGON_NR") = uctWaggon.Value
+            rowAT("LKWNR") = uctKennzeichen.Value
+            rowAT("NR_PROT") = uctProtokoll.Value
+            rowAT("ID_ADR_SW") = DbValue(uchSagewerk.ValueID)
+            rowAT("ID_VERTRAG_SW") = DbValue(uchVertragSW.ValueID)
+            rowAT("ID_WALDLAGER") = DbValue(uchWaldlager.ValueID)
+            rowAT("FREITEXT1") = uctKaufNr.Value
+            rowAT("FREITEXT2") = uctListe.Value
+            rowAT("FREITEXT3") = uctBMLieferant.Value
+            rowAT("FREITEXT4") = uctLagerPlatz.Value
+            ' Without the setting a note counts as finished / to be synchronised (as RefreshGrid reads it).
+            rowAT("FERTIG") = IIf(My.Settings.LieferscheinFertig = "1" AndAlso Not bciFertig.Checked, 0, 1)
+            rowAT("SYNC") = IIf(My.Settings.LieferscheinSync = "1" AndAlso Not bciSync.Checked, 0, 1)
             If bolThis AndAlso Not bolMultiLine Then
                 rowAT("KUBATUR") = c_format.to_decimal(ucnKubatur.Value)
                 rowAT("REST_KUBATUR") = c_format.to_decimal(ucnRest.Value)
