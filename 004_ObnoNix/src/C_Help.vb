@@ -15,7 +15,8 @@ Public Class C_Help
         C_DataSet.LoadDs(C_DataSet.DataFile, ds)
         Dim bolChanged As Boolean = Not File.Exists(C_DataSet.DataFile)
         For Each dt As DataTable In C_DataSet.SchemaDs.Tables
-            If C_DataSet.EnsureTable(ds, dt.TableName, dt) Then bolChanged = True
+            'POLTER_DOKUMENTE entsteht erst beim ersten Herunterladen der Polter-Anhänge
+            If dt.TableName <> "POLTER_DOKUMENTE" AndAlso C_DataSet.EnsureTable(ds, dt.TableName, dt) Then bolChanged = True
         Next
         If ds.Tables("EINSTELLUNGEN").Rows.Count = 0 Then
             C_DataSet.Create_EINSTELUNGEN(ds)
