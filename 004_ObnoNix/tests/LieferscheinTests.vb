@@ -25,7 +25,7 @@ Public Module Stand
         GetType(C_Settings).Assembly.GetType("ObnoNix.AppMgr").GetMethod("FillDefaultPaths", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
         If svc Is Nothing Then StartService()
         ServiceData(3)
-        Dim keep = {"Service", "Benutzer", "Passwort", "LKWNR", "SyncNLDownload", "SyncNLInterval", "LieferscheinCreateMulti", "LogiballPfad", "XOLPath", "SwissMap", "Top50Map", "GPSTrack", "GPSPort", "GPSBaudRate", "GPSTrackInterval", "GMap", "LieferscheinFertig"}.ToDictionary(Function(k) k, Function(k) S(k))
+        Dim keep = {"Service", "Benutzer", "Passwort", "LKWNR", "SyncNLDownload", "SyncNLInterval", "LieferscheinCreateMulti", "LogiballPfad", "XOLPath", "SwissMap", "Top50Map", "GPSTrack", "GPSPort", "GPSBaudRate", "GPSTrackInterval", "GMap", "LieferscheinFertig", "LieferscheinSync"}.ToDictionary(Function(k) k, Function(k) S(k))
         S("Service") = url & "/NetServiceWcf/Service.svc" : S("Benutzer") = "fahrer" : S("Passwort") = "geheim" : S("LKWNR") = "LKW 7"
         If setup IsNot Nothing Then setup()
         Try
@@ -188,16 +188,18 @@ Public Class LieferscheinTests
     <Fact> Public Sub NewNoteFromTickedPilesOneFormOrOneEach()
         For Each multi In {"1", "0"}
             Dim forms As Integer = 0
+            Dim title As String = ""
             Dim m = multi
             List(Sub(f)
                      S("LieferscheinCreateMulti") = m
                      Tick(f, 4, 9)
                      Click(f, "bbiNeu")
                  End Sub, Function(o)
-                              If TypeOf o Is F_AuftragTransp Then forms += 1
+                              If TypeOf o Is F_AuftragTransp Then forms += 1 : title = o.Text
                               Return ""
                           End Function)
             Assert.Equal(If(multi = "1", 1, 2), forms)
+            If multi = "1" Then Assert.Contains("Menge: 40,00", title)   ' both piles' rest
         Next
     End Sub
 
@@ -249,16 +251,53 @@ Public Class LieferscheinTests
                  Click(f, "bbiAddPolter")
              End Sub, Function(o)
                           If TypeOf o Is F_GridHelp Then chooser += 1 : Click(o, "bbiOK") : Return "keep"
-                          If TypeOf o Is F_AuftragTransp Then forms += 1
+                          If TypeOf o Is F_AuftragTransp Then
+                              forms += 1
+                              M(o, "uctBahnhof").Value = "Bhf Süd"
+                              Click(o, "bbiSpeichern")
+                          End If
                           Return ""
                       End Function, setup:=Sub() S("LieferscheinFertig") = "0")
         Assert.Equal(1, chooser)
         Assert.Equal(1, forms)
+        ' head fields and flags on both rows of the note
+        Assert.Equal({"Bhf Süd 1", "Bhf Süd 1"}, Local().Tables("AUFTRAG_TRANSPORT").Rows.Cast(Of DataRow).Select(Function(r) r("BAHNHOF") & " " & r("FERTIG")).ToArray)
+    End Sub
+
+    <Fact> Public Sub ManualSyncSendsTheChosenNotesOnly()
+        Dim ticks As Boolean() = Nothing
+        List(Sub(f)
+                 C_DataSet.Create_AUFTRAG_TRANSPORT(f.myDataSet)
+                 For Each n In {"L-1", "L-2"}
+                     Dim at = f.myDataSet.Tables("AUFTRAG_TRANSPORT").NewRow
+                     at("GUID") = Guid.NewGuid.ToString : at("LIEFERSCHEIN_NR") = n : at("ID_DISPOSITION") = 10 : at("KUBATUR") = 5 : at("FERTIG") = 0 : at("SYNC") = If(n = "L-1", 1, 0)
+                     f.myDataSet.Tables("AUFTRAG_TRANSPORT").Rows.Add(at)
+                 Next
+                 Click(f, "bbiSync")
+             End Sub, Function(o)
+                          If Not TypeOf o Is F_GridHelp Then Return ""
+                          Dim dt As DataTable = CType(M(o, "gcHelp"), DevExpress.XtraGrid.GridControl).DataSource
+                          ticks = dt.Rows.Cast(Of DataRow).Select(Function(r) CBool(r("AUSWAHL"))).ToArray
+                          dt.Rows(0)("AUSWAHL") = False
+                          dt.Rows(1)("AUSWAHL") = True : dt.Rows(1)("TRANS_FERTIG") = True
+                          Click(o, "bbiOK")
+                          Return "keep"
+                      End Function, setup:=Sub()
+                                             S("LieferscheinSync") = "1" : S("LieferscheinFertig") = "1"
+                                         End Sub)
+        Assert.Equal({True, False}, ticks)   ' preset from SYNC
+        Dim up As New DataSet
+        up.ReadXml(Directory.GetFiles(Path.Combine(SvcData, "received")).OrderBy(Function(x) x).Last, XmlReadMode.ReadSchema)
+        Assert.Equal({"L-2"}, up.Tables("AUFTRAG_TRANSPORT").Rows.Cast(Of DataRow).Select(Function(r) r("LIEFERSCHEIN_NR").ToString).ToArray)
+        Assert.Equal({"L-1 0 0", "L-2 1 1"}, Local().Tables("AUFTRAG_TRANSPORT").Rows.Cast(Of DataRow).Select(Function(r) r("LIEFERSCHEIN_NR") & " " & r("SYNC") & " " & r("FERTIG")).ToArray)
     End Sub
 
     <Fact> Public Sub PileAttachmentsDownloadedAndOpened()
         Dim flags As Boolean() = Nothing
         Dim seen = List(Sub(f)
+                            ' the data file as the start-up step completes it: the first download asks nothing
+                            C_Help.Reinstall_DispTransDataStructure()
+                            C_DataSet.LoadDs(C_DataSet.DataFile, f.myDataSet)
                             Click(f, "bbiPolterDocSync")
                             flags = {4, 9, 15}.Select(Function(p) CBool(Row(f, p)("IST_ANHANG_POL"))).ToArray
                             Dim d As New F_DispDokumenten
@@ -272,6 +311,7 @@ Public Class LieferscheinTests
                                      Return ""
                                  End Function)
         Assert.Equal({True, True, False}, flags)
+        Assert.DoesNotContain(seen, Function(x) x.Contains("erneut"))
         Assert.Equal({4, 9}, Local().Tables("POLTER_DOKUMENTE").Rows.Cast(Of DataRow).Select(Function(r) CInt(r("ID_POLTER"))).ToArray)
         ' The pile's zip is unpacked and its file opened; the button of the disposition's attachment opens its list.
         Assert.Equal("Plan Polter 4", File.ReadAllText(Path.Combine(C_Help.GetDruckDirectory, "plan4.txt")))
@@ -385,28 +425,68 @@ Public Class LieferscheinTests
         Dim sent = File.ReadAllLines(record).SkipWhile(Function(l) Not l.StartsWith("NAVIGATETON")).ToArray
         Assert.Equal({"NAVIGATETON 0 0 0 0,1,0 2", "STATION 8500000 47300000", "STATION 7438637 46951081"}, sent)
         Assert.Contains("COUNT 2", File.ReadAllText(Path.Combine(nav, "UserData", "DispTrans.lpd")))
+        ' the Disposition page sends the same stations for the same piles (to the navigator now connected)
+        File.Delete(record)
+        DispoPage(Sub(uc, v)
+                      For Each r As DataRow In CType(M(uc, "gcLieferschein").DataSource, DataTable).Select("PID IN (4, 9)") : r("AUSWAHL") = True : Next
+                      Click(uc, "bbiLogiballImport")
+                  End Sub)
+        Assert.Equal(sent, File.ReadAllLines(record))
     End Sub
 
-    <Fact> Public Sub ModulesOfTheMainWindow()
-        Dim rows As Integer
-        Dim detail As String = ""
+    ''' <summary>The main window's Disposition page (ucLieferscheinDX); act runs on it.</summary>
+    Private Shared Sub DispoPage(act As Action(Of Control, DevExpress.XtraBars.Docking2010.Views.WindowsUI.WindowsUIView), Optional setup As Action = Nothing)
         Job(Sub()
                 Dim t As New F_Tiles("")
                 t.Show()
                 Dim v = t.WindowsUIView
                 v.Controller.Activate(v.ContentContainers(1))
                 Assert.True(WaitFor(Function() TypeOf v.Documents(0).Control Is ucLieferscheinDX, 10))
-                Dim uc = v.Documents(0).Control
-                rows = CType(M(uc, "gcLieferschein").DataSource, DataTable).Rows.Count
-                M(uc, "gvLieferschein").FocusedRowHandle = 1
-                CallM(uc, "gvLieferschein_DoubleClick", uc, EventArgs.Empty)
-                Assert.True(WaitFor(Function() TypeOf v.Documents(2).Control Is ucDetailPolter, 10))
-                detail = M(v.Documents(2).Control, "lcPolterDetail2").Text
+                act(v.Documents(0).Control, v)
                 t.Close()
-            End Sub)
+            End Sub, setup:=setup)
+    End Sub
+
+    <Fact> Public Sub ModulesOfTheMainWindow()
+        Dim rows As Integer
+        Dim detail As String = ""
+        DispoPage(Sub(uc, v)
+                      rows = CType(M(uc, "gcLieferschein").DataSource, DataTable).Rows.Count
+                      M(uc, "gvLieferschein").FocusedRowHandle = 1
+                      CallM(uc, "gvLieferschein_DoubleClick", uc, EventArgs.Empty)
+                      Assert.True(WaitFor(Function() TypeOf v.Documents(2).Control Is ucDetailPolter, 10))
+                      detail = M(v.Documents(2).Control, "lcPolterDetail2").Text
+                  End Sub)
         Assert.Equal(3, rows)
         Assert.Contains("STKL: <b>L2</b>", detail)
         Assert.Contains("Datum: <b>" & Date.Today.AddDays(-2).ToString("dd.MM.yyyy") & "</b>", detail)
+    End Sub
+
+    <Fact> Public Sub FilesOpenedFromTheDispositionPageAndFromANote()
+        File.Delete(Stand.Opened)
+        Dim xol = Path.Combine(Stand.Dir, "xolDX")
+        Directory.CreateDirectory(xol)
+        DispoPage(Sub(uc, v)
+                      M(uc, "gvLieferschein").FocusedRowHandle = 1
+                      Click(uc, "bbiGoogleEarth")
+                      Click(uc, "bbiTop50")
+                  End Sub, Sub() S("XOLPath") = xol)
+        ' a note's file, opened from the note's photos and files
+        Job(Sub()
+                C_Help.Reinstall_DispTransDataStructure()
+                Dim ds = Local()
+                Dim png As New MemoryStream
+                Using b As New Bitmap(4, 4) : b.Save(png, Imaging.ImageFormat.Png) : End Using
+                ds.Tables("TRANSPORT_DOKUMENTE").Rows.Add("T1", "L-9", Guid.NewGuid.ToString, "foto9.png", Convert.ToBase64String(png.ToArray))
+                C_DataSet.SaveDs(C_DataSet.DataFile, ds)
+                Dim d As New F_TransDoc
+                d.Run("L-9", "T1")
+                d.Dispose()
+            End Sub, Function(o)
+                         If TypeOf o Is F_TransDoc Then Click(o, "bbiOpen")
+                         Return ""
+                     End Function)
+        Assert.True(WasOpened("googleEarth.kml") AndAlso WasOpened("xolDX/DispTrans.ovl") AndAlso WasOpened("foto9.png"))
     End Sub
 
 End Class
