@@ -189,7 +189,10 @@ Public Class JobTests
                   Application.DoEvents()
                   GetType(F_Tiles).GetMethod("RunJob", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(t, {"SYNC"})
                   t.Dispose()
-              End Sub)
+              End Sub, Function(o)
+                           If TypeOf o Is F_GridHelp Then Click(o, "bbiOK") : Return "keep"   ' the chooser: the notes ticked from SYNC
+                           Return ""
+                       End Function)
         S("LieferscheinSync") = "0"
         Assert.Equal("L1", String.Join(",", TestServer.Uploaded.Tables("AUFTRAG_TRANSPORT").Rows.Cast(Of DataRow).Select(Function(r) r("LIEFERSCHEIN_NR"))))
         Assert.Equal("fahrer", TestServer.Uploaded.Tables("EINSTELLUNGEN").Rows(0)("BENUTZERNAME"))

@@ -78,7 +78,7 @@ Public Class RuleTests
         C_DataSet.LoadDs(C_DataSet.DataFile, ds)
         Assert.Equal(42, ds.Tables("DISPOSITION").Rows(0)("ID"))
         Assert.True(ds.Tables("DISPOSITION").Columns.Contains("KOORDINATE_X"))
-        Assert.True(ds.Tables.Contains("AUFTRAG_TRANSPORT") AndAlso ds.Tables.Contains("POLTER_DOKUMENTE"))
+        Assert.True(ds.Tables.Contains("AUFTRAG_TRANSPORT") AndAlso Not ds.Tables.Contains("POLTER_DOKUMENTE"))   ' the latter comes with the first download
         Assert.Equal(1, ds.Tables("EINSTELLUNGEN").Rows.Count)
     End Sub
 
