@@ -750,8 +750,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
             End If
         End Sub
 
+        ' marks the grid for repainting only: a paint raises RowStyle, whose handlers may call this again
         Public Sub RefreshData()
-            Dgv?.Refresh()
+            Dgv?.Invalidate()
         End Sub
 
         Public Sub PopulateColumns()
