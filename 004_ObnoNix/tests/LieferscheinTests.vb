@@ -122,8 +122,43 @@ Public Module Stand
         Return Grid(f).Select("PID = " & pid)(0)
     End Function
 
+    ''' <summary>A user's click on the tick box of each pile (a pile named twice is ticked and unticked).</summary>
     Public Sub Tick(f As F_Lieferschein, ParamArray pids As Integer())
-        For Each p In pids : Row(f, p)("AUSWAHL") = True : Next
+        For Each p In pids : ClickCell(f, p, "AUSWAHL") : Next
+    End Sub
+
+    ''' <summary>
+    ''' A user's click (clicks 2: double-click) on the cell of the pile's field, in its middle or on its right edge (where a
+    ''' cell's button is): the grid scrolled there by its bar, the pointer moved there, and the mouse events in the order
+    ''' WinForms raises them on the control under the pointer (the grid, or an editor it opened there).
+    ''' </summary>
+    Public Sub ClickCell(f As F_Lieferschein, pid As Integer, field As String, Optional clicks As Integer = 1, Optional right As Boolean = False)
+        Dim g = CType(M(f, "gcLieferschein"), Control).Controls.OfType(Of DataGridView).First
+        Dim r = g.Rows.Cast(Of DataGridViewRow).First(Function(x) CInt(CType(x.DataBoundItem, DataRowView)("PID")) = pid)
+        Dim c = g.Columns.Cast(Of DataGridViewColumn).First(Function(x) x.DataPropertyName = field)
+        Dim rc = g.GetCellDisplayRectangle(c.Index, r.Index, False)
+        If rc.Right > g.ClientSize.Width Then
+            Dim bar = g.Controls.OfType(Of HScrollBar).First
+            Dim v = Math.Min(bar.Value + rc.X - g.RowHeadersWidth, bar.Maximum - bar.LargeChange + 1)
+            bar.Value = v
+            CallM(bar, "OnScroll", New ScrollEventArgs(ScrollEventType.ThumbPosition, v))
+            rc = g.GetCellDisplayRectangle(c.Index, r.Index, False)
+        End If
+        Dim at = g.PointToScreen(New Point(If(right, rc.Right - 4, rc.X + rc.Width \ 2), rc.Y + rc.Height \ 2))
+        Cursor.Position = at
+        For i = 1 To clicks
+            Dim target As Control = g
+            Do While target.GetChildAtPoint(target.PointToClient(at)) IsNot Nothing
+                target = target.GetChildAtPoint(target.PointToClient(at))
+            Loop
+            Dim p = target.PointToClient(at)
+            Dim e As New MouseEventArgs(MouseButtons.Left, i, p.X, p.Y, 0)
+            CallM(target, "OnMouseDown", e)
+            CallM(target, If(i = 1, "OnClick", "OnDoubleClick"), e)
+            CallM(target, If(i = 1, "OnMouseClick", "OnMouseDoubleClick"), e)
+            CallM(target, "OnMouseUp", e)
+        Next
+        Application.DoEvents()
     End Sub
 
     Public Sub Click(f As Object, item As String)
@@ -192,7 +227,7 @@ Public Class LieferscheinTests
             Dim m = multi
             List(Sub(f)
                      S("LieferscheinCreateMulti") = m
-                     Tick(f, 4, 9)
+                     Tick(f, 4, 15, 9, 15)
                      Click(f, "bbiNeu")
                  End Sub, Function(o)
                               If TypeOf o Is F_AuftragTransp Then forms += 1 : title = o.Text
@@ -300,12 +335,8 @@ Public Class LieferscheinTests
                             C_DataSet.LoadDs(C_DataSet.DataFile, f.myDataSet)
                             Click(f, "bbiPolterDocSync")
                             flags = {4, 9, 15}.Select(Function(p) CBool(Row(f, p)("IST_ANHANG_POL"))).ToArray
-                            Dim d As New F_DispDokumenten
-                            d.Run("4", "POLTER")
-                            d.Dispose()
-                            M(f, "gvLieferschein").FocusedRowHandle = 0
-                            Dim be = CType(M(f, "riBe"), DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit)
-                            CallM(be, "OnButtonClick", be, Nothing)
+                            ClickCell(f, 4, "ANHANG_POL", clicks:=2)
+                            ClickCell(f, 4, "ANHANG", right:=True)
                         End Sub, Function(o)
                                      If TypeOf o Is F_DispDokumenten Then Click(o, "bbiOpen")
                                      Return ""
@@ -313,9 +344,10 @@ Public Class LieferscheinTests
         Assert.Equal({True, True, False}, flags)
         Assert.DoesNotContain(seen, Function(x) x.Contains("erneut"))
         Assert.Equal({4, 9}, Local().Tables("POLTER_DOKUMENTE").Rows.Cast(Of DataRow).Select(Function(r) CInt(r("ID_POLTER"))).ToArray)
-        ' The pile's zip is unpacked and its file opened; the button of the disposition's attachment opens its list.
+        ' A double-click on the pile's attachment cell opens its list: the zip is unpacked and its file opened. The button of
+        ' the disposition's attachment cell opens its list.
         Assert.Equal("Plan Polter 4", File.ReadAllText(Path.Combine(C_Help.GetDruckDirectory, "plan4.txt")))
-        Assert.Equal(2, seen.Where(Function(x) x.StartsWith("F_DispDokumenten")).Count)
+        Assert.Equal({"4 POLTER", "10 DISP"}, seen.Where(Function(x) x.StartsWith("F_DispDokumenten")).Select(Function(x) Text.RegularExpressions.Regex.Match(x, "\d+ (POLTER|DISP)").Value).ToArray)
         Assert.Equal("Lieferung 4", File.ReadAllText(Path.Combine(C_Help.GetDruckDirectory, "lieferung.txt")))
         Assert.True(WasOpened("plan4.txt") AndAlso WasOpened("lieferung.txt"))
     End Sub

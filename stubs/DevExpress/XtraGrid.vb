@@ -439,7 +439,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                                             If col IsNot Nothing Then FocusedColumn = col
                                             If col IsNot Nothing AndAlso (Not OptionsBehavior.Editable OrElse Not col.OptionsColumn.AllowEdit OrElse col.OptionsColumn.ReadOnly) Then c.Cancel = True
                                             Dim item = GetRowCellEdit(HandleOf(e.RowIndex), col)
-                                            If item IsNot Nothing AndAlso item.ReadOnly Then c.Cancel = True
+                                            If item IsNot Nothing AndAlso item.ReadOnly OrElse CellButtonEdit(e.RowIndex, e.ColumnIndex) IsNot Nothing Then c.Cancel = True
                                             If Not c.Cancel Then RaiseEvent ShowingEditor(Me, c)
                                             e.Cancel = c.Cancel
                                             _editOld = g.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
@@ -488,7 +488,23 @@ Namespace DevExpress.XtraGrid.Views.Grid
                                                  End Sub
             AddHandler g.CellMouseClick, Sub(s, e)
                                              If e.Button = MouseButtons.Right AndAlso e.RowIndex >= 0 Then ShowMenu(GridMenuType.Row, ColumnOf(e.ColumnIndex), g.PointToClient(Control.MousePosition))
+                                             If e.Button <> MouseButtons.Left OrElse e.ColumnIndex < 0 Then Return
+                                             Dim item = CellButtonEdit(e.RowIndex, e.ColumnIndex)
+                                             Dim sz = g.Rows(e.RowIndex).Cells(e.ColumnIndex).Size
+                                             If item IsNot Nothing AndAlso ButtonBounds(New Rectangle(Point.Empty, sz)).Contains(e.Location) Then item.OnButtonClick(Me)
                                          End Sub
+            AddHandler g.CellPainting, Sub(s, e)
+                                           If e.ColumnIndex < 0 Then Return
+                                           Dim item = CellButtonEdit(e.RowIndex, e.ColumnIndex)
+                                           If item Is Nothing Then Return
+                                           e.Paint(e.ClipBounds, DataGridViewPaintParts.All)
+                                           Dim b = ButtonBounds(e.CellBounds)
+                                           ControlPaint.DrawButton(e.Graphics, b, ButtonState.Normal)
+                                           Dim img = item.Buttons.Select(Function(x) x.ImageOptions?.Image).LastOrDefault(Function(x) x IsNot Nothing)
+                                           b.Inflate(-3, -3)
+                                           If img IsNot Nothing Then e.Graphics.DrawImage(img, b) Else TextRenderer.DrawText(e.Graphics, "...", g.Font, b, Color.Black)
+                                           e.Handled = True
+                                       End Sub
             AddHandler g.SelectionChanged, Sub()
                                                If _syncing Then Return
                                                _selected.Clear()
@@ -499,6 +515,18 @@ Namespace DevExpress.XtraGrid.Views.Grid
             AddHandler grid.FindBox.TextChanged, Sub() ApplyFindFilter(grid.FindBox.Text)
             Bind()
         End Sub
+
+        ''' <summary>The button editor that CustomRowCellEdit gives a text cell, when its text is not edited: the cell shows its button.</summary>
+        Private Function CellButtonEdit(gridRow As Integer, gridColumn As Integer) As RepositoryItemButtonEdit
+            If gridRow < 0 OrElse TypeOf Dgv.Rows(gridRow).Cells(gridColumn) Is DataGridViewButtonCell Then Return Nothing
+            Dim item = TryCast(GetRowCellEdit(HandleOf(gridRow), ColumnOf(gridColumn)), RepositoryItemButtonEdit)
+            Return If(item IsNot Nothing AndAlso item.TextEditStyle <> XtraEditors.Controls.TextEditStyles.Standard, item, Nothing)
+        End Function
+
+        Private Shared Function ButtonBounds(cell As Rectangle) As Rectangle
+            Dim w = Math.Min(cell.Height, cell.Width)
+            Return New Rectangle(cell.Right - w, cell.Top, w - 1, cell.Height - 1)
+        End Function
 
         Private Sub RaiseChanging(cell As DataGridViewCell)
             RaiseEvent CellValueChanging(Me, New CellValueChangedEventArgs(HandleOf(cell.RowIndex), ColumnOf(cell.ColumnIndex), cell.EditedFormattedValue))
