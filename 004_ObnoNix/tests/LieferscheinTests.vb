@@ -382,6 +382,14 @@ Public Class LieferscheinTests
             Assert.True(New FileInfo(Path.Combine(druck, "Export." & ext)).Length > 0, ext)
         Next
         Assert.Contains("P9", File.ReadAllText(Path.Combine(druck, "Export.txt")))
+        ' The PDF (OptionsPrint.AutoWidth False): the columns keep their widths and go on over further pages, each value whole.
+        Dim pdf = Process.Start(New ProcessStartInfo("pdftotext", """" & Path.Combine(druck, "Export.pdf") & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim text = pdf.StandardOutput.ReadToEnd()
+        pdf.WaitForExit()
+        Assert.True(text.Split(ChrW(12)).Length > 3, text)
+        For Each v In {"PolterNr", "P15", "Bem 15", "SaegeV", "PEFC", "0711"}
+            Assert.Contains(v, text)
+        Next
         Assert.True({"pdf", "xlsx", "html", "txt", "mht", "xls", "rtf"}.All(Function(x) WasOpened("Export." & x)))
     End Sub
 
