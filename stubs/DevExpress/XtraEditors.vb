@@ -609,18 +609,49 @@ Namespace DevExpress.XtraEditors
         End Property
     End Class
 
+    ''' <summary>A message box whose buttons carry the texts of Localizer.Active.</summary>
     Public Class XtraMessageBox
         Public Shared Function Show(text As String) As DialogResult
-            Return MessageBox.Show(text)
+            Return Show(text, "")
         End Function
         Public Shared Function Show(text As String, caption As String) As DialogResult
-            Return MessageBox.Show(text, caption)
+            Return Show(text, caption, MessageBoxButtons.OK, MessageBoxIcon.None)
         End Function
         Public Shared Function Show(text As String, caption As String, buttons As MessageBoxButtons, icon As MessageBoxIcon) As DialogResult
-            Return MessageBox.Show(text, caption, buttons, icon)
+            Return Show(text, caption, buttons, icon, MessageBoxDefaultButton.Button1)
         End Function
         Public Shared Function Show(text As String, caption As String, buttons As MessageBoxButtons, icon As MessageBoxIcon, defaultButton As MessageBoxDefaultButton) As DialogResult
-            Return MessageBox.Show(text, caption, buttons, icon, defaultButton)
+            Dim results = If(buttons = MessageBoxButtons.YesNoCancel, {DialogResult.Yes, DialogResult.No, DialogResult.Cancel},
+                          If(buttons = MessageBoxButtons.YesNo, {DialogResult.Yes, DialogResult.No},
+                          If(buttons = MessageBoxButtons.OKCancel, {DialogResult.OK, DialogResult.Cancel},
+                          If(buttons = MessageBoxButtons.RetryCancel, {DialogResult.Retry, DialogResult.Cancel},
+                          If(buttons = MessageBoxButtons.AbortRetryIgnore, {DialogResult.Abort, DialogResult.Retry, DialogResult.Ignore}, {DialogResult.OK})))))
+            Dim sign = If(icon = MessageBoxIcon.Error, SystemIcons.Error, If(icon = MessageBoxIcon.Question, SystemIcons.Question,
+                       If(icon = MessageBoxIcon.Warning, SystemIcons.Warning, If(icon = MessageBoxIcon.Information, SystemIcons.Information, Nothing))))
+            Using f As New Form With {.Text = caption, .FormBorderStyle = FormBorderStyle.FixedDialog, .StartPosition = FormStartPosition.CenterScreen,
+                                      .MinimizeBox = False, .MaximizeBox = False, .ShowInTaskbar = False}
+                Dim x = 16
+                If sign IsNot Nothing Then f.Controls.Add(New PictureBox With {.Image = sign.ToBitmap(), .Bounds = New Rectangle(16, 16, 32, 32)}) : x = 60
+                Dim label As New Label With {.Text = text, .AutoSize = True, .MaximumSize = New Size(500, 0), .Location = New Point(x, 20)}
+                f.Controls.Add(label)
+                Dim bs = results.Select(Function(r) New Button With {.DialogResult = r,
+                    .Text = Localizer.Active.GetLocalizedString(CType([Enum].Parse(GetType(StringId), "MsgBox" & r.ToString()), StringId))}).ToList()   ' StringId MsgBoxOK for OK, ...
+                bs.ForEach(Sub(b) b.Size = New Size(Math.Max(80, TextRenderer.MeasureText(b.Text, b.Font).Width + 20), 26))
+                Dim top = Math.Max(label.Bottom, 48) + 16
+                f.ClientSize = New Size(Math.Max(label.Right + 16, bs.Sum(Function(b) b.Width + 8) + 16), top + 38)
+                Dim right = f.ClientSize.Width - 16
+                For Each b In Enumerable.Reverse(bs)
+                    b.Location = New Point(right - b.Width, top) : right -= b.Width + 8
+                    f.Controls.Add(b)
+                    If b.DialogResult = DialogResult.Cancel OrElse bs.Count = 1 Then f.CancelButton = b
+                Next
+                Dim def = bs(Math.Min(defaultButton \ 256, bs.Count - 1))
+                f.AcceptButton = def
+                AddHandler f.Shown, Sub() def.Focus()
+                ' closed without a button: the last button's answer, as a box without Cancel gives no other
+                AddHandler f.FormClosing, Sub() If f.DialogResult = DialogResult.None Then f.DialogResult = results.Last()
+                Return f.ShowDialog()
+            End Using
         End Function
     End Class
 
