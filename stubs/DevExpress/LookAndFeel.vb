@@ -5,7 +5,6 @@ Namespace DevExpress.LookAndFeel
         Public Shared ReadOnly Property [Default] As New UserLookAndFeel()
         Public Property SkinName As String = "DevExpress Style" Implements Skins.ISkinProvider.SkinName
         Public Property UseDefaultLookAndFeel As Boolean = True
-        Public Property UseWindowsXPTheme As Boolean
         Public Property Style As LookAndFeelStyle = LookAndFeelStyle.Skin
         Public ReadOnly Property ActiveSkinName As String
             Get

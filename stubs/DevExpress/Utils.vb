@@ -13,9 +13,7 @@ Namespace DevExpress.Utils
             Me.Owner = owner
         End Sub
         Public Property BackColor2 As Color
-        Public Property BorderColor As Color
         Public Property Image As Image
-        Public Property GradientMode As Drawing2D.LinearGradientMode
         Public ReadOnly Property Options As Object = New DxBag()
         Public ReadOnly Property TextOptions As Object = New DxBag()
         Public Property Font As Font
@@ -89,15 +87,6 @@ Namespace DevExpress.Utils
         NoWrap
     End Enum
 
-    Public Enum Trimming
-        [Default]
-        None
-        Character
-        Word
-        EllipsisCharacter
-        EllipsisWord
-        EllipsisPath
-    End Enum
 
     Public Enum GroupStyle
         [Default]
@@ -232,7 +221,6 @@ Namespace DevExpress.Utils
         Public ReadOnly Property Options As Object = New DxBag()
         Public ReadOnly Property FlyoutPanelState As New FlyoutPanelState()
         Public ReadOnly Property Appearance As New AppearanceObject(Me)
-        Public ReadOnly Property OptionsButtonPanel As Object = New DxBag()
         Public Sub New()
             Visible = False
             BorderStyle = Windows.Forms.BorderStyle.FixedSingle
@@ -295,15 +283,8 @@ Namespace DevExpress.Utils.Menu
         Private ReadOnly _click As EventHandler
         Public Sub New()
         End Sub
-        Public Sub New(caption As String)
-            Me.Caption = caption
-        End Sub
         Public Sub New(caption As String, click As EventHandler)
             Me.Caption = caption : _click = click
-        End Sub
-        Public Sub New(caption As String, click As EventHandler, image As Image)
-            Me.New(caption, click)
-            Me.Image = image
         End Sub
         Public Property Caption As String
         Public Property Tag As Object
@@ -329,9 +310,6 @@ Namespace DevExpress.Utils.Menu
     Public Class DXSubMenuItem
         Inherits DXMenuItem
         Public Sub New()
-        End Sub
-        Public Sub New(caption As String)
-            MyBase.New(caption)
         End Sub
         Public ReadOnly Property Items As New DXMenuItemCollection()
         Friend Overrides Function ToItem() As ToolStripItem

@@ -235,9 +235,6 @@ Namespace DevExpress.XtraBars
         Public Event CheckedChanged As ItemClickEventHandler
         Public Sub New()
         End Sub
-        Public Sub New(manager As BarManager, caption As String)
-            MyBase.New(manager, caption)
-        End Sub
         Public Property CheckBoxVisibility As CheckBoxVisibility
         Public Property Checked As Boolean
             Get
@@ -302,10 +299,6 @@ Namespace DevExpress.XtraBars
         Public Sub New()
             ItemLinks = New BarItemLinkCollection()
         End Sub
-        Public Sub New(manager As BarManager, caption As String)
-            MyBase.New(manager, caption)
-            ItemLinks = New BarItemLinkCollection()
-        End Sub
         Public ReadOnly Property ItemLinks As BarItemLinkCollection
         Public ReadOnly Property MenuAppearance As Object = New DxBag()
         Public Property MenuDrawMode As MenuDrawMode
@@ -338,9 +331,6 @@ Namespace DevExpress.XtraBars
     Public Class LinkPersistInfo
         Public Sub New(item As BarItem)
             Me.Item = item
-        End Sub
-        Public Sub New(item As BarItem, beginGroup As Boolean)
-            Me.Item = item : Me.BeginGroup = beginGroup
         End Sub
         Public ReadOnly Property Item As BarItem
         Public ReadOnly Property BeginGroup As Boolean

@@ -13,7 +13,6 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property AutoHeight As Boolean = True
         Public Property AllowFocused As Boolean = True
         Public Property BorderStyle As BorderStyles
-        Public Property NullText As String
         Public Property AllowHtmlDraw As DefaultBoolean
         Public Property ContextMenuStrip As ContextMenuStrip
         Public Property Tag As Object
@@ -72,8 +71,6 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property MaxLength As Integer
         Public Property ValidateOnEnterKey As Boolean
         Public Property PasswordChar As Char
-        Public Property UseSystemPasswordChar As Boolean
-        Public Property CharacterCasing As CharacterCasing
     End Class
 
     Public Class RepositoryItemButtonEdit
@@ -111,7 +108,6 @@ Namespace DevExpress.XtraEditors.Repository
     Public Class RepositoryItemImageComboBox
         Inherits RepositoryItemComboBox
         Public Shadows ReadOnly Property Items As New ImageComboBoxItemCollection()
-        Public Property SmallImages As Object
         Public Property LargeImages As Object
         Public Sub New()
             TextEditStyle = TextEditStyles.DisableTextEditor
@@ -131,7 +127,6 @@ Namespace DevExpress.XtraEditors.Repository
     Public Class RepositoryItemCheckedComboBoxEdit
         Inherits RepositoryItemComboBox
         Public Shadows ReadOnly Property Items As New List(Of CheckedListBoxItem)
-        Public Property SeparatorChar As Char = ","c
     End Class
 
     Public Class RepositoryItemLookUpEdit
@@ -140,7 +135,6 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property DataSource As Object
         Public Property DisplayMember As String
         Public Property ValueMember As String
-        Public Property ShowHeader As Boolean = True
         Public Property ShowFooter As Boolean = True
     End Class
 
@@ -149,7 +143,6 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property MinValue As Decimal
         Public Property MaxValue As Decimal
         Public Property IsFloatValue As Boolean = True
-        Public Property Increment As Decimal = 1D
     End Class
 
     Public Class RepositoryItemPageNumberEdit
@@ -161,17 +154,12 @@ Namespace DevExpress.XtraEditors.Repository
         Private _caption As String = ""
         Public Property ValueChecked As Object = True
         Public Property ValueUnchecked As Object = False
-        Public Property ValueGrayed As Object
         Public Property CheckStyle As CheckStyles
         Public Property PictureChecked As Image
         Public Property PictureUnchecked As Image
-        Public Property PictureGrayed As Image
         Public Property Images As Object
         Public Property ImageIndexChecked As Integer = -1
         Public Property ImageIndexUnchecked As Integer = -1
-        Public Property ImageIndexGrayed As Integer = -1
-        Public Property GlyphAlignment As HorzAlignment
-        Public Property AllowGrayed As Boolean
         Public Event CheckedChanged As EventHandler
         Public Property Caption As String
             Get
@@ -197,10 +185,8 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property PictureStoreMode As PictureStoreMode
         Public Property ShowCameraMenuItem As CameraMenuItemVisibility
         Public Property InitialImage As Image
-        Public Property ErrorImage As Image
         Public Property ZoomAccelerationFactor As Double = 1
         Public Property ShowMenu As Boolean = True
-        Public Property ShowZoomSubMenu As DefaultBoolean
     End Class
 
     Public Class RepositoryItemTrackBar
@@ -209,9 +195,6 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property Maximum As Integer = 10
         Public Property Orientation As Orientation = Orientation.Horizontal
         Public Property ShowLabels As Boolean
-        Public Property TickFrequency As Integer = 1
-        Public Property SmallChange As Integer = 1
-        Public Property LargeChange As Integer = 5
         Public Property TickStyle As TickStyle = TickStyle.BottomRight
         Public ReadOnly Property Labels As New TrackBarLabelCollection()
         Public ReadOnly Property LabelAppearance As New AppearanceObject()
@@ -219,9 +202,6 @@ Namespace DevExpress.XtraEditors.Repository
 
     Public Class TrackBarLabel
         Public Sub New()
-        End Sub
-        Public Sub New(label As String, value As Integer)
-            Me.Label = label : Me.Value = value
         End Sub
         Public Property Label As String
         Public Property Value As Integer
@@ -239,7 +219,6 @@ Namespace DevExpress.XtraEditors.Repository
         Inherits RepositoryItem
         Public Property Minimum As Integer
         Public Property Maximum As Integer = 100
-        Public Property ShowTitle As Boolean
     End Class
 
     Public Class RepositoryItemMarqueeProgressBar

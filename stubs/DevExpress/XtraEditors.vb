@@ -10,7 +10,6 @@ Namespace DevExpress.XtraEditors
         Inherits Form
         Public ReadOnly Property LookAndFeel As New UserLookAndFeel()
         Public Property AllowFormGlass As DefaultBoolean
-        Public Property FormBorderEffect As Object
         Public ReadOnly Property IconOptions As Object = New DxBag()
         Public ReadOnly Property Appearance As New AppearanceObject(Me)
     End Class
@@ -28,18 +27,6 @@ Namespace DevExpress.XtraEditors
         End Sub
     End Class
 
-    Public Class PanelControl
-        Inherits Panel
-        Implements ISupportInitialize
-        Private Sub InitBegin() Implements ISupportInitialize.BeginInit
-        End Sub
-        Private Sub InitEnd() Implements ISupportInitialize.EndInit
-        End Sub
-        Public ReadOnly Property LookAndFeel As New UserLookAndFeel()
-        Public ReadOnly Property Appearance As New AppearanceObject(Me)
-        Public Shadows Property BorderStyle As BorderStyles
-    End Class
-
     Public Class GroupControl
         Inherits GroupBox
         Implements ISupportInitialize
@@ -53,7 +40,6 @@ Namespace DevExpress.XtraEditors
         Public ReadOnly Property Appearance As New AppearanceObject(Me)
         Public ReadOnly Property AppearanceCaption As New AppearanceObject()
         Public Property BorderStyle As BorderStyles
-        Public Property CaptionLocation As Locations
         Public Property UseDisabledStatePainter As Boolean = True
         Public Property ShowCaption As Boolean
             Get
@@ -89,7 +75,6 @@ Namespace DevExpress.XtraEditors
         End Sub
         Public ReadOnly Property LookAndFeel As New UserLookAndFeel()
         Public Property Horizontal As Boolean = True
-        Public Property CollapsePanel As Object
         Public Property PanelVisibility As SplitPanelVisibility
             Get
                 Return _visibility
@@ -661,10 +646,7 @@ Namespace DevExpress.XtraEditors
         Public Shared Property ColumnAutoFilterMode As ColumnAutoFilterMode
         Public Shared Property AllowPixelScrolling As DefaultBoolean
         Public Shared Property AllowAutoFilterConditionChange As DefaultBoolean
-        Public Shared Property TouchUIMode As DefaultBoolean
         Public Shared Sub EnableFormSkins()
-        End Sub
-        Public Shared Sub SetDPIAware()
         End Sub
     End Class
 
@@ -894,9 +876,6 @@ Namespace DevExpress.XtraEditors.Controls
             Me.New(description, value)
             Me.ImageIndex = imageIndex
         End Sub
-        Public Sub New(value As Object)
-            Me.New(If(value, "").ToString(), value)
-        End Sub
         Public Property Description As String
         Public Property ImageIndex As Integer = -1
         Public Overrides Function ToString() As String
@@ -920,9 +899,6 @@ Namespace DevExpress.XtraEditors.Controls
         Public Sub New(value As Object, Optional description As String = Nothing, Optional checkState As CheckState = CheckState.Unchecked)
             Me.Value = value : Me.Description = description : Me.CheckState = checkState
         End Sub
-        Public Sub New(value As Object, isChecked As Boolean)
-            Me.New(value, Nothing, If(isChecked, CheckState.Checked, CheckState.Unchecked))
-        End Sub
         Public Property Value As Object
         Public Property Description As String
         Public Property CheckState As CheckState
@@ -937,10 +913,6 @@ Namespace DevExpress.XtraEditors.Controls
         End Sub
         Public Sub New(fieldName As String, Optional caption As String = Nothing, Optional width As Integer = 20)
             Me.FieldName = fieldName : Me.Caption = caption : Me.Width = width
-        End Sub
-        Public Sub New(fieldName As String, caption As String, width As Integer, formatType As FormatType, formatString As String, visible As Boolean, alignment As HorzAlignment)
-            Me.New(fieldName, caption, width)
-            Me.Visible = visible
         End Sub
         Public Property FieldName As String
         Public Property Caption As String

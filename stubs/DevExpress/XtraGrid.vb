@@ -17,7 +17,6 @@ Namespace DevExpress.XtraGrid
         Implements ISupportInitialize
         Public Const InvalidRowHandle As Integer = Integer.MinValue
         Public Const NewItemRowHandle As Integer = Integer.MinValue + 1
-        Public Const AutoFilterRowHandle As Integer = Integer.MinValue + 2
         Friend ReadOnly Grid As New DataGridView With {.Dock = DockStyle.Fill, .AutoGenerateColumns = False, .SelectionMode = DataGridViewSelectionMode.FullRowSelect,
             .AllowUserToAddRows = False, .AllowUserToDeleteRows = False, .RowHeadersWidth = 24, .BackgroundColor = SystemColors.Window}
         Friend ReadOnly FindBox As New TextBox With {.Name = "FindControl", .Dock = DockStyle.Top, .Visible = False}
@@ -94,7 +93,6 @@ Namespace DevExpress.XtraGrid
 
     Public Class GridLevelNode
         Public ReadOnly Property Nodes As New GridLevelNodeCollection()
-        Public Property LevelTemplate As BaseView
         Public Property RelationName As String
     End Class
 
@@ -121,8 +119,6 @@ Namespace DevExpress.XtraGrid.Columns
         Public Property Fixed As FixedStyle
         Public Property ColumnEdit As RepositoryItem
         Public Property ToolTip As String
-        Public Property MinWidth As Integer
-        Public Property MaxWidth As Integer
         Public Property UnboundType As Data.UnboundColumnType
         Public Property SortOrder As Data.ColumnSortOrder
         Public Property Tag As Object
@@ -199,12 +195,10 @@ Namespace DevExpress.XtraGrid.Columns
         Public Property AllowGroup As DefaultBoolean = DefaultBoolean.Default
         Public Property AllowSort As DefaultBoolean = DefaultBoolean.Default
         Public Property AllowMove As Boolean = True
-        Public Property AllowSize As Boolean = True
         Public Property [ReadOnly] As Boolean
         Public Property ShowCaption As Boolean = True
         Public Property ShowInCustomizationForm As Boolean = True
         Public Property TabStop As Boolean = True
-        Public Property FixedWidth As Boolean
     End Class
 
     Public Class GridColumnCollection
@@ -264,7 +258,6 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Property ViewCaption As String
         Public Property BorderStyle As XtraEditors.Controls.BorderStyles
         Public ReadOnly Property Appearance As Object = New DxBag()
-        Public ReadOnly Property AppearancePrint As Object = New DxBag()
         Public Event Click As EventHandler
         Public Event DoubleClick As EventHandler
         Public Event KeyDown As KeyEventHandler
@@ -345,7 +338,6 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Property Graphics As Graphics
         Public Property Bounds As Rectangle
         Public Property Handled As Boolean
-        Public Property DisplayText As String
         Public ReadOnly Property Appearance As New AppearanceObject()
     End Class
 
@@ -376,23 +368,12 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public ReadOnly Property OptionsMenu As Object = New DxBag()
         Public ReadOnly Property OptionsNavigation As Object = New DxBag()
         Public ReadOnly Property OptionsPrint As Object = New DxBag()
-        Public ReadOnly Property OptionsDetail As Object = New DxBag()
-        Public ReadOnly Property OptionsLayout As Object = New DxBag()
-        Public ReadOnly Property OptionsHint As Object = New DxBag()
-        Public ReadOnly Property OptionsClipboard As Object = New DxBag()
         Public ReadOnly Property OptionsFilter As Object = New DxBag()
         Public Property FocusRectStyle As DrawFocusRectStyle
         Public Property VertScrollVisibility As ScrollVisibility = ScrollVisibility.Auto
-        Public Property HorzScrollVisibility As ScrollVisibility = ScrollVisibility.Auto
         Public Property HorzScrollStep As Integer
         Public Property PreviewFieldName As String
         Public Property RowHeight As Integer = -1
-        Public Property ActiveFilterEnabled As Boolean = True
-        Public Property FixedLineWidth As Integer = 2
-        Public Property PaintStyleName As String
-        Public Property LevelIndent As Integer
-        Public Property PreviewIndent As Integer
-        Public Property DetailHeight As Integer
         Public Property FocusedColumn As GridColumn
         Public Event FocusedRowChanged As FocusedRowChangedEventHandler
         Public Event CellValueChanged As CellValueChangedEventHandler
@@ -409,10 +390,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Columns = New GridColumnCollection(Me)
         End Sub
 
-        Public Sub New(grid As GridControl)
-            Me.New()
-            GridControl = grid
-        End Sub
 
         Private ReadOnly Property Dgv As DataGridView
             Get
@@ -1083,17 +1060,12 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Property ShowSearchNavButtons As Boolean = True
         Public Property SearchInPreview As Boolean
         Public Property FindFilterColumns As String = "*"
-        Public Property FindNullPrompt As String
     End Class
 
     Public Class GridOptionsSelection
         Public Property MultiSelect As Boolean
         Public Property MultiSelectMode As GridMultiSelectMode
         Public Property EnableAppearanceFocusedCell As Boolean = True
-        Public Property EnableAppearanceFocusedRow As Boolean = True
-        Public Property EnableAppearanceHideSelection As Boolean = True
-        Public Property InvertSelection As Boolean
-        Public Property UseIndicatorForSelection As Boolean = True
     End Class
 
     Public Class GridOptionsView
@@ -1106,23 +1078,13 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Property ShowIndicator As Boolean = True
         Public Property ShowViewCaption As Boolean
         Public Property ShowGroupExpandCollapseButtons As Boolean = True
-        Public Property ShowHorizontalLines As DefaultBoolean
-        Public Property ShowVerticalLines As DefaultBoolean
-        Public Property EnableAppearanceEvenRow As Boolean
-        Public Property EnableAppearanceOddRow As Boolean
-        Public Property RowAutoHeight As Boolean
         Public Property NewItemRowPosition As NewItemRowPosition
         Public Property GroupFooterShowMode As GroupFooterShowMode
-        Public Property ShowButtonMode As Object
     End Class
 
     Public Class GridOptionsBehavior
         Public Property Editable As Boolean = True
         Public Property [ReadOnly] As Boolean
-        Public Property AutoPopulateColumns As Boolean = True
-        Public Property AllowIncrementalSearch As Boolean
-        Public Property EditorShowMode As Object
-        Public Property AutoExpandAllGroups As Boolean
     End Class
 
     Public Class GridOptionsCustomization
@@ -1131,8 +1093,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Property AllowGroup As Boolean = True
         Public Property AllowQuickHideColumns As Boolean = True
         Public Property AllowSort As Boolean = True
-        Public Property AllowColumnResizing As Boolean = True
-        Public Property AllowRowSizing As Boolean
     End Class
 
     Public Enum GridMultiSelectMode
@@ -1186,7 +1146,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Sub
         Public ReadOnly Property RowHandle As Integer
         Public ReadOnly Property Appearance As New AppearanceObject()
-        Public Property HighPriority As Boolean
     End Class
     Public Delegate Sub RowStyleEventHandler(sender As Object, e As RowStyleEventArgs)
 
@@ -1223,16 +1182,6 @@ Namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
         Public ReadOnly Property InRow As Boolean
             Get
                 Return HitTest = GridHitTest.RowCell OrElse HitTest = GridHitTest.RowIndicator OrElse HitTest = GridHitTest.Row
-            End Get
-        End Property
-        Public ReadOnly Property InRowCell As Boolean
-            Get
-                Return HitTest = GridHitTest.RowCell
-            End Get
-        End Property
-        Public ReadOnly Property InColumn As Boolean
-            Get
-                Return HitTest = GridHitTest.Column
             End Get
         End Property
     End Class

@@ -10,7 +10,6 @@ Namespace DevExpress.XtraLayout
         Public ReadOnly Property LookAndFeel As New LookAndFeel.UserLookAndFeel()
         Public ReadOnly Property OptionsCustomizationForm As Object = New DxBag()
         Public ReadOnly Property OptionsView As Object = New DxBag()
-        Public ReadOnly Property OptionsFocus As Object = New DxBag()
         Public ReadOnly Property Appearance As New AppearanceObject(Me)
         Public Property AllowCustomization As Boolean = True
         Public Sub New()
@@ -50,8 +49,6 @@ Namespace DevExpress.XtraLayout
         Public Property Padding As New Utils.Padding(5)
         Public Property Spacing As New Utils.Padding(0)
         Public Property Visibility As Utils.LayoutVisibility
-        Public ReadOnly Property AppearanceItemCaption As Object = New DxBag()
-        Public ReadOnly Property OptionsToolTip As Object = New DxBag()
         Friend MustOverride Sub Arrange(host As Control, origin As Point)
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
@@ -100,8 +97,6 @@ Namespace DevExpress.XtraLayout
         Public Property EnableIndentsWithoutBorders As DefaultBoolean
         Public Property GroupStyle As GroupStyle
         Public Property LayoutMode As Utils.LayoutMode
-        Public ReadOnly Property AppearanceGroup As Object = New DxBag()
-        Public ReadOnly Property OptionsItemText As Object = New DxBag()
         Friend Overrides Sub Arrange(host As Control, origin As Point)
             Dim o As New Point(origin.X + Location.X, origin.Y + Location.Y)
             If GroupBordersVisible AndAlso TextVisible AndAlso Not String.IsNullOrEmpty(Text) Then
@@ -166,7 +161,6 @@ Namespace DevExpress.XtraTab
         Public ReadOnly Property LookAndFeel As New LookAndFeel.UserLookAndFeel()
         Public Property HeaderLocation As TabHeaderLocation
         Public Property HeaderOrientation As TabOrientation
-        Public Property ShowTabHeader As DefaultBoolean
         Public Shadows ReadOnly Property TabPages As New XtraTabPageCollection(Me)
         Public Property SelectedTabPage As XtraTabPage
             Get
@@ -239,7 +233,6 @@ Namespace DevExpress.XtraTab
         Friend Owner As XtraTabControl
         Public ReadOnly Property Appearance As Object = New DxBag()
         Public Property Image As Image
-        Public Property TooltipTitle As String
         Public Property PageEnabled As Boolean
             Get
                 Return Enabled
@@ -284,7 +277,6 @@ Namespace DevExpress.XtraNavBar
         Public ReadOnly Property LookAndFeel As New LookAndFeel.UserLookAndFeel()
         Public Property ActiveGroup As NavBarGroup
         Public Property PaintStyleKind As NavBarViewKind
-        Public Property StoreDefaultPaintStyleName As Boolean
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
         Public Sub EndInit() Implements ISupportInitialize.EndInit
@@ -300,7 +292,6 @@ Namespace DevExpress.XtraNavBar
         End Sub
         Public Property ExpandedWidth As Integer
         Public Property ShowOverflowPanel As Boolean = True
-        Public Property ShowExpandButton As Boolean = True
         Public Property NavPaneState As NavPaneState
             Get
                 Return _state

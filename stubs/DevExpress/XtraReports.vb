@@ -226,10 +226,7 @@ Namespace DevExpress.XtraReports.UI
         Public Property Version As String
         Public Property ScriptLanguage As ScriptLanguage
         Public Property Landscape As Boolean
-        Public Property PaperKind As Printing.PaperKind = Printing.PaperKind.A4
         Public Property Margins As New Printing.Margins(100, 100, 100, 100)
-        Public Property PageWidth As Integer = 827
-        Public Property PageHeight As Integer = 1169
         Public Property Dpi As Single = 100
         Public ReadOnly Property Bands As New List(Of Band)
         Public ReadOnly Property StyleSheet As New List(Of XRControlStyle)
@@ -531,9 +528,6 @@ Namespace DevExpress.XtraReports.UI
     ''' <summary>Prints or previews a report.</summary>
     Public Class ReportPrintTool
         Private ReadOnly _report As XtraReport
-        Public Sub New(report As XtraReport)
-            _report = report
-        End Sub
         Public Sub New(report As XtraReport, createDocument As Boolean)
             _report = report
             If createDocument Then report.CreateDocument()
@@ -551,9 +545,6 @@ Namespace DevExpress.XtraReports.UI
         Public Sub ShowRibbonPreviewDialog()
             PreviewRibbonForm.DocumentViewer.DocumentSource = _report
             PreviewRibbonForm.ShowDialog()
-        End Sub
-        Public Sub ShowPreviewDialog()
-            ShowRibbonPreviewDialog()
         End Sub
     End Class
 End Namespace

@@ -43,7 +43,6 @@ Namespace DevExpress.XtraWaitForm
         Public ReadOnly Property AppearanceDescription As New Utils.AppearanceObject(_description)
         Public Shadows Property BorderStyle As XtraEditors.Controls.BorderStyles
         Public Property ShowCaption As Boolean = True
-        Public Property ShowDescription As Boolean = True
         Public Sub New()
             Padding = New Padding(8)
             Controls.Add(_bar) : Controls.Add(_description) : Controls.Add(_caption)

@@ -23,8 +23,6 @@ Public Interface INetService
     Function CheckProjectVersion(Application As String, Version As String, ByRef NewVersion As String) As String
     <OperationContract(Action:=Act & "ProjectUpgrade", ReplyAction:=Act & "ProjectUpgradeResponse")>
     Function ProjectUpgrade(Application As String, UpgVersion As String) As Byte()
-    <OperationContract(Action:=Act & "GetData", ReplyAction:=Act & "GetDataResponse")>
-    Function GetData(value As Integer) As String
 End Interface
 
 <ServiceContract(Name:="IService", [Namespace]:=Ns)>
@@ -116,10 +114,6 @@ Public Class NetService
         Dim f As String = Path.Combine(DataFolder, "upgrade", Path.GetFileName(UpgVersion))
         If Not Path.GetFileName(UpgVersion).StartsWith(Application & "_") OrElse Not File.Exists(f) Then Return Nothing
         Return File.ReadAllBytes(f)
-    End Function
-
-    Public Function GetData(value As Integer) As String Implements INetService.GetData
-        Return "You entered: " & value
     End Function
 
     Private Shared Function Errors(text As String) As DataSet
