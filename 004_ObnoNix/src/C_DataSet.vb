@@ -123,6 +123,11 @@ Public Class C_DataSet
     ''' choose them (SYNC follows the choice, Fertig set there is stored).
     ''' </summary>
     Public Shared Function LoadData(ByVal ds As DataSet, Optional ByVal bolAuto As Boolean = False) As Boolean
+        'Nur Einstellungen (Login): zuerst die Datei laden wie die Kachel Sync, damit ungesendete Lieferscheine mitgehen und bleiben
+        If Not ds.Tables.Contains("AUFTRAG_TRANSPORT") Then
+            LoadDs(DataFile, ds)
+            WebServiceSettings_Save(ds)
+        End If
         If Not bolAuto AndAlso My.Settings.LieferscheinSync = "1" AndAlso ds.Tables.Contains("AUFTRAG_TRANSPORT") AndAlso ds.Tables("AUFTRAG_TRANSPORT").Rows.Count > 0 Then
             SaveDs(DataFile, ds)
             Dim strNr As String = ""

@@ -244,4 +244,18 @@ Public Class JobTests
         Assert.Equal(1, rows)
         Assert.Contains(seen, Function(x) x.StartsWith("F_Lieferschein"))
     End Sub
+
+    <Fact>
+    Public Sub LoginSync_SendsAndKeepsUnsentNote()
+        ' Stand.Job syncs as the web login does: a new DataSet with the web service settings only
+        Job(Sub() Application.DoEvents(), setup:=Sub()
+                                                     Dim ds = Data()
+                                                     ds.Tables("AUFTRAG_TRANSPORT").Rows.Add("g-login", "L-900", Date.Today, 1, 2D)
+                                                     C_DataSet.SaveDs(C_DataSet.DataFile, ds)
+                                                 End Sub)
+        Dim up As New DataSet
+        up.ReadXml(Directory.GetFiles(Path.Combine(SvcData, "received")).Max, XmlReadMode.ReadSchema)
+        Assert.Single(up.Tables("AUFTRAG_TRANSPORT").Select("LIEFERSCHEIN_NR = 'L-900'"))
+        Assert.Single(Data().Tables("AUFTRAG_TRANSPORT").Select("LIEFERSCHEIN_NR = 'L-900'"))
+    End Sub
 End Class

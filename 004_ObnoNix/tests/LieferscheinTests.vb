@@ -339,6 +339,8 @@ Public Class LieferscheinTests
                             ClickCell(f, 4, "ANHANG", right:=True)
                         End Sub, Function(o)
                                      If TypeOf o Is F_DispDokumenten Then Click(o, "bbiOpen")
+                                     ' the data file keeps the piles' attachments of earlier runs: download again
+                                     If Texts(o).Contains("erneut herunterladen") Then M(o, {"btn1", "btn2", "btn3"}.First(Function(b) M(o, b).Text = "&Yes")).PerformClick() : Return "keep"
                                      Return ""
                                  End Function)
         Assert.Equal({True, True, False}, flags)
