@@ -10,6 +10,7 @@ Public Class C_Licence
 
     'Prüft die gespeicherte Lizenz und liefert Schlüssel und Firmendaten (entschlüsselt)
     Public Function Lizenz(ByRef Key As String, ByRef Name As String, ByRef Strasse As String, ByRef PLZ As String, ByRef Ort As String) As Boolean
+        Key = "" : Name = "" : Strasse = "" : PLZ = "" : Ort = ""
         Dim strKey As String = C_Settings.Setting("LIZENZ_KEY")
         If strKey = "" Then Return False
         Try

@@ -258,4 +258,26 @@ Public Class JobTests
         Assert.Single(up.Tables("AUFTRAG_TRANSPORT").Select("LIEFERSCHEIN_NR = 'L-900'"))
         Assert.Single(Data().Tables("AUFTRAG_TRANSPORT").Select("LIEFERSCHEIN_NR = 'L-900'"))
     End Sub
+
+    <Fact>
+    Public Sub LicenceDialog_WithoutLicence_IsEmpty_AndTheRequestIsRefused()
+        Dim request As String = Nothing, shown = "", refusal = ""
+        Job(Sub() Call New F_Settings().Lizenz(),
+            Function(f)
+                If TypeOf f Is F_LizenzFirma Then
+                    request = String.Join("|", {"uctName", "uctStrasse", "uctPLZ", "uctOrt"}.Select(Function(n) M(f, n).Value))
+                    M(f, "uctName").Value = "Holz AG" : M(f, "uctStrasse").Value = "Weg 1" : M(f, "uctPLZ").Value = "3000" : M(f, "uctOrt").Value = "Bern"
+                    M(f, "bOK").PerformClick()
+                    Return "keep"
+                End If
+                If Not TypeOf f Is F_Settings Then refusal = Texts(f) : Return ""
+                If request Is Nothing Then Return "wait"
+                shown = String.Join("|", {"lcFirma_KEY", "lcFirma_Name", "lcFirma_Strasse", "lcFirma_PLZORT"}.Select(Function(n) M(f, n).Text))
+                Return ""
+            End Function)
+        Assert.Equal("|||", request)
+        Assert.Equal("|||", shown)
+        Assert.Contains("[002]", refusal)
+        Assert.Equal("", C_Settings.Setting("LIZENZ_KEY"))
+    End Sub
 End Class

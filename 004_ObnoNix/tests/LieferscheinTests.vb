@@ -25,8 +25,8 @@ Public Module Stand
         GetType(C_Settings).Assembly.GetType("ObnoNix.AppMgr").GetMethod("FillDefaultPaths", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
         If svc Is Nothing Then StartService()
         ServiceData(3)
-        Dim keep = {"Service", "Benutzer", "Passwort", "LKWNR", "SyncNLDownload", "SyncNLInterval", "LieferscheinCreateMulti", "LogiballPfad", "XOLPath", "SwissMap", "Top50Map", "GPSTrack", "GPSPort", "GPSBaudRate", "GPSTrackInterval", "GMap", "LieferscheinFertig", "LieferscheinSync"}.ToDictionary(Function(k) k, Function(k) S(k))
-        S("Service") = url & "/NetServiceWcf/Service.svc" : S("Benutzer") = "fahrer" : S("Passwort") = "geheim" : S("LKWNR") = "LKW 7"
+        Dim keep = {"Service", "Licence_Service", "Benutzer", "Passwort", "LKWNR", "SyncNLDownload", "SyncNLInterval", "LieferscheinCreateMulti", "LogiballPfad", "XOLPath", "SwissMap", "Top50Map", "GPSTrack", "GPSPort", "GPSBaudRate", "GPSTrackInterval", "GMap", "LieferscheinFertig", "LieferscheinSync"}.ToDictionary(Function(k) k, Function(k) S(k))
+        S("Service") = url & "/NetServiceWcf/Service.svc" : S("Licence_Service") = url & "/Licence/Service.svc" : S("Benutzer") = "fahrer" : S("Passwort") = "geheim" : S("LKWNR") = "LKW 7"
         If setup IsNot Nothing Then setup()
         Try
             RunUi(Sub()
