@@ -173,6 +173,7 @@ Partial Public Class F_Settings
             RefreshMail()
             RefreshKarten()
             RefreshLizenz()
+            RefreshSyncEinstellungen()
             RefreshAndereEinstellungen()
         End If
 

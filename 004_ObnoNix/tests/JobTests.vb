@@ -280,4 +280,32 @@ Public Class JobTests
         Assert.Contains("[002]", refusal)
         Assert.Equal("", C_Settings.Setting("LIZENZ_KEY"))
     End Sub
+
+    <Fact>
+    Public Sub SettingsImport_ShowsTheImportedSyncInterval()
+        Dim import = Path.Combine(Path.GetTempPath, "obnonix-import-" & Guid.NewGuid.ToString("N") & ".xml")
+        Dim x = XDocument.Load(C_Settings.strSettingPath())
+        x.Root.Element("SyncNLInterval").Value = "300"
+        x.Save(import)
+        RunUi(Sub() Call New F_Settings().Run(),
+              Function(f)
+                  If TypeOf f Is F_Settings Then
+                      M(f, "xtcEinstellungen").SelectedTabPage = M(f, "xtpErweiterungen")
+                      M(f, "bbiBearbeiten").PerformClick()
+                      M(f, "sbImportSettings").PerformClick()
+                      M(f, "xtcEinstellungen").SelectedTabPage = M(f, "xtpSync")
+                      M(f, "bbiBearbeiten").PerformClick()
+                      M(f, "bbiSpeichern").PerformClick()
+                      Return ""
+                  End If
+                  If f.GetType.Name <> "DialogForm" Then Return ""
+                  ' the file dialog (Mono's own form): the name typed and opened
+                  Dim d As FileDialog = M(f, "owner")
+                  CType(M(d, "fileNameComboBox"), ComboBox).Text = import
+                  CType(M(d, "openSaveButton"), Button).PerformClick()
+                  Return "keep"
+              End Function)
+        File.Delete(import)
+        Assert.Equal("300", XmlSetting("SyncNLInterval"))
+    End Sub
 End Class
