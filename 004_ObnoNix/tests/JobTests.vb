@@ -308,4 +308,21 @@ Public Class JobTests
         File.Delete(import)
         Assert.Equal("300", XmlSetting("SyncNLInterval"))
     End Sub
+
+    <Fact>
+    Public Sub UpgradeDialog_ShowsTheVersionOfTheServicesPackage()
+        Dim link = "", text = ""
+        Job(Sub()
+                Directory.CreateDirectory(Path.Combine(SvcData, "upgrade"))
+                File.WriteAllBytes(Path.Combine(SvcData, "upgrade", "ObnoNix_9_9_9_9.zip"), {})
+                Assert.True(C_Upgrade.CheckUpgrade(link))
+                Call New F_UpgradeDisp().Run(link)
+                Directory.Delete(Path.Combine(SvcData, "upgrade"), True)
+            End Sub, Function(f)
+                         text = M(f, "lcText").Text
+                         Return ""
+                     End Function)
+        Assert.Equal("ObnoNix_9_9_9_9.zip", link)
+        Assert.Contains("Version (9.9.9.9)", text)
+    End Sub
 End Class

@@ -2,7 +2,7 @@
 '   users.txt                       known users, "user;password" a line (CheckUser, and every call with a user)
 '   Disp_Trans.xml                  DataSet with schema: DISPOSITION and the lookup tables Disp_Trans answers with
 '   documents\<TYPE>\<ID>\<file>    the documents GetNetLogistikDocuments answers with (e.g. POLTER\4\plan.zip)
-'   upgrade\<Application>_<version digits>.zip   the packages of CheckProjectVersion/ProjectUpgrade
+'   upgrade\<Application>_<a>_<b>_<c>_<d>.zip   the packages of CheckProjectVersion/ProjectUpgrade (e.g. ObnoNix_1_0_0_1.zip)
 ' and stored there: received\ (the DataSets Disp_Trans receives), gps\ (the uploaded GPS tracks).
 Public Module Contracts
     Public Const Ns As String = "http://tempuri.org/"
@@ -94,17 +94,19 @@ Public Class NetService
     End Function
 
     ''' <summary>
-    ''' The highest version digits of upgrade\&lt;Application&gt;_&lt;digits&gt;.zip; NewVersion gets
-    ''' that file's name when it is newer than Version, else "".
+    ''' The highest version of upgrade\&lt;Application&gt;_&lt;a&gt;_&lt;b&gt;_&lt;c&gt;_&lt;d&gt;.zip, answered as its digits
+    ''' (1_0_0_1: "1001", as the program sends Version); NewVersion gets that file's name when it is newer than
+    ''' Version, else "".
     ''' </summary>
     Public Function CheckProjectVersion(Application As String, Version As String, ByRef NewVersion As String) As String Implements INetService.CheckProjectVersion
         NewVersion = ""
         Dim dir As String = Path.Combine(DataFolder, "upgrade")
         If Not Directory.Exists(dir) Then Return ""
         Dim best = Directory.GetFiles(dir, Application & "_*.zip").Select(Function(f) Path.GetFileName(f)).
-            Select(Function(n) New With {.Name = n, .Digits = n.Substring(Application.Length + 1, n.Length - Application.Length - 5)}).
-            Where(Function(v) v.Digits <> "" AndAlso v.Digits.All(AddressOf Char.IsDigit)).
-            OrderByDescending(Function(v) CLng(v.Digits)).FirstOrDefault()
+            Select(Function(n) New With {.Name = n, .Parts = n.Substring(Application.Length + 1, n.Length - Application.Length - 5).Split("_"c)}).
+            Where(Function(v) v.Parts.Length = 4 AndAlso v.Parts.All(Function(p) p <> "" AndAlso p.All(AddressOf Char.IsDigit))).
+            Select(Function(v) New With {v.Name, .Version = New System.Version(String.Join(".", v.Parts)), .Digits = String.Join("", v.Parts)}).
+            OrderByDescending(Function(v) v.Version).FirstOrDefault()
         If best Is Nothing Then Return ""
         If CLng(best.Digits) > If(IsNumeric(Version), CLng(Version), 0) Then NewVersion = best.Name
         Return best.Digits
