@@ -86,6 +86,9 @@ Class AppMgr
 
         C_Help.Reinstall_DispTransDataStructure()
 
+        'Netsecurity Protokoll setzen
+        C_Help.SetNetSecurityProtocol()
+
         '-------------------------------------
         'Wenn Loginfenster = 1 dann Loginfenster laden
         '-------------------------------------
@@ -119,9 +122,6 @@ Class AppMgr
                 Next
             End If
         End If
-
-        'Netsecurity Protokoll setzen
-        C_Help.SetNetSecurityProtocol()
 
         '------------------------------------------
         'Auf Version überprüfen

@@ -81,7 +81,6 @@ Public Module Host
         If started Then Return
         started = True
         ThreadPool.SetMinThreads(64, 64)
-        Net.ServicePointManager.MaxServicePointIdleTime = 1   ' Mono's WCF client hangs on a reused kept-alive connection
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", Path.Combine(Path.GetTempPath(), "obnonix-tests-" & Guid.NewGuid.ToString("N")))
         Clean()
         ' The desktop's "open with" (xdg-open) stands in as a script that only notes what it is asked to open.
