@@ -25,6 +25,8 @@ Public Module Stand
         GetType(C_Settings).Assembly.GetType("ObnoNix.AppMgr").GetMethod("FillDefaultPaths", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
         If svc Is Nothing Then StartService()
         ServiceData(3)
+        File.Delete(C_DataSet.DataFile)   ' each job begins with the data file as a first start leaves it
+        C_Help.Reinstall_DispTransDataStructure()
         Dim keep = {"Service", "Licence_Service", "Benutzer", "Passwort", "LKWNR", "SyncNLDownload", "SyncNLInterval", "LieferscheinCreateMulti", "LogiballPfad", "XOLPath", "SwissMap", "Top50Map", "GPSTrack", "GPSPort", "GPSBaudRate", "GPSTrackInterval", "GMap", "LieferscheinFertig", "LieferscheinSync"}.ToDictionary(Function(k) k, Function(k) S(k))
         S("Service") = url & "/NetServiceWcf/Service.svc" : S("Licence_Service") = url & "/Licence/Service.svc" : S("Benutzer") = "fahrer" : S("Passwort") = "geheim" : S("LKWNR") = "LKW 7"
         If setup IsNot Nothing Then setup()
@@ -330,21 +332,16 @@ Public Class LieferscheinTests
     <Fact> Public Sub PileAttachmentsDownloadedAndOpened()
         Dim flags As Boolean() = Nothing
         Dim seen = List(Sub(f)
-                            ' the data file as the start-up step completes it: the first download asks nothing
-                            C_Help.Reinstall_DispTransDataStructure()
-                            C_DataSet.LoadDs(C_DataSet.DataFile, f.myDataSet)
                             Click(f, "bbiPolterDocSync")
                             flags = {4, 9, 15}.Select(Function(p) CBool(Row(f, p)("IST_ANHANG_POL"))).ToArray
                             ClickCell(f, 4, "ANHANG_POL", clicks:=2)
                             ClickCell(f, 4, "ANHANG", right:=True)
                         End Sub, Function(o)
                                      If TypeOf o Is F_DispDokumenten Then Click(o, "bbiOpen")
-                                     ' the data file keeps the piles' attachments of earlier runs: download again
-                                     If Texts(o).Contains("erneut herunterladen") Then M(o, {"btn1", "btn2", "btn3"}.First(Function(b) M(o, b).Text = "&Yes")).PerformClick() : Return "keep"
                                      Return ""
                                  End Function)
         Assert.Equal({True, True, False}, flags)
-        Assert.DoesNotContain(seen, Function(x) x.Contains("erneut"))
+        Assert.DoesNotContain(seen, Function(x) x.Contains("erneut"))   ' the first download asks nothing
         Assert.Equal({4, 9}, Local().Tables("POLTER_DOKUMENTE").Rows.Cast(Of DataRow).Select(Function(r) CInt(r("ID_POLTER"))).ToArray)
         ' A double-click on the pile's attachment cell opens its list: the zip is unpacked and its file opened. The button of
         ' the disposition's attachment cell opens its list.
