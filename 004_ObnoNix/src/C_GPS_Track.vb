@@ -254,8 +254,8 @@ Public Class C_GPS_Track
   Private Function ReceiveGpsData() As Boolean
     isProcesRun = True
     ' The sensor and the serial port are read in parallel, and the first read to finish is the one
-    ' logged. isProcesRun stays True until that continuation runs, so gpsTimer ticks in the
-    ' meantime start no second read.
+    ' logged, unless it has no valid position: then the first valid one of both is. isProcesRun
+    ' stays True until that continuation runs, so gpsTimer ticks in the meantime start no second read.
     Dim taskSource As Threading.Tasks.Task(Of GpsData)() = {
         Threading.Tasks.Task(Of GpsData).Factory.StartNew(Function() gps.ReadFromSensor(True)),
         Threading.Tasks.Task(Of GpsData).Factory.StartNew(Function() gps.ReadFromGPSPort())}
@@ -267,6 +267,7 @@ Public Class C_GPS_Track
     Threading.Tasks.Task.Factory.ContinueWhenAny(taskSource, Sub(winnerTask As Threading.Tasks.Task(Of GpsData))
                                                                boolReturn = True
                                                                Dim result As GpsData = winnerTask.Result
+                                                               If Not result.IsValid Then result = If(taskSource.Select(Function(t) t.Result).FirstOrDefault(Function(d) d.IsValid), result)
                                                                Call WriteGPSTrackLog(result)
                                                                gps.CurrentData = result.Clone
                                                                cancelTokenSource.Cancel()

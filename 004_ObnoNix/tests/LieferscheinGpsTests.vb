@@ -13,24 +13,33 @@ Public Class LieferscheinGpsTests
         Return GPSReader.Instance
     End Function
 
+    ' A receiver on a serial port (socat's pseudo-terminal pair: one end is the port, NMEA lines go into the other),
+    ' at the position "ddmm.mmm,N,dddmm.mmm,E"; the result stops it.
+    Private Shared Function Receiver(dev As String, pos As String) As Action
+        Dim feed = Path.Combine(Path.GetTempPath(), "gpsfeed" & Guid.NewGuid.ToString("N"))
+        Dim socat = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=" & dev & " pty,raw,echo=0,link=" & feed) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+        Dim stopFeed As Boolean
+        Assert.True(WaitFor(Function() File.Exists(dev) AndAlso File.Exists(feed), 10))
+        Dim feeder As New Thread(Sub()
+                                     Using w As New StreamWriter(feed)
+                                         Do Until stopFeed
+                                             w.Write("$GPGGA,123519," & pos & ",1,08,0.9,545.4,M,46.9,M,,*47" & vbCrLf & "$GPGSA,A,3,04,05,,09,12,,,24,,,,,2.5,1.3,2.1*39" & vbCrLf)
+                                             w.Flush() : Thread.Sleep(200)
+                                         Loop
+                                     End Using
+                                 End Sub) With {.IsBackground = True}
+        feeder.Start()
+        Return Sub()
+                   stopFeed = True
+                   socat.Kill()
+               End Sub
+    End Function
+
     <Fact> Public Sub PositionFromSerialNmeaPort()
         Host.Start()
         Dim dev = "/dev/ttyUSB" & New Random().Next(40, 99)
-        Dim feed = Path.Combine(Path.GetTempPath(), "gpsfeed" & Guid.NewGuid.ToString("N"))
-        ' socat's pseudo-terminal pair is the receiver: one end is the port, NMEA lines go into the other.
-        Dim socat = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=" & dev & " pty,raw,echo=0,link=" & feed) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
-        Dim stopFeed As Boolean
+        Dim stopFeed = Receiver(dev, "4807.038,N,01131.000,E")
         Try
-            Assert.True(WaitFor(Function() File.Exists(dev) AndAlso File.Exists(feed), 10))
-            Dim feeder As New Thread(Sub()
-                                         Using w As New StreamWriter(feed)
-                                             Do Until stopFeed
-                                                 w.Write("$GPGGA,123519,4807.038,N,01131.000,E,1,08,0.9,545.4,M,46.9,M,,*47" & vbCrLf & "$GPGSA,A,3,04,05,,09,12,,,24,,,,,2.5,1.3,2.1*39" & vbCrLf)
-                                                 w.Flush() : Thread.Sleep(200)
-                                             Loop
-                                         End Using
-                                     End Sub) With {.IsBackground = True}
-            feeder.Start()
             S("GPSPort") = dev : S("GPSBaudRate") = "4800"
             Dim g = NewReader()
             Assert.True(g.AllowReadFromCOM)
@@ -40,13 +49,38 @@ Public Class LieferscheinGpsTests
             Assert.Equal(11.516667, d.GpsPosition.Lng, 4)
             Assert.True(d.IsValid)
         Finally
-            stopFeed = True
             S("GPSPort") = ""
-            socat.Kill()
+            stopFeed()
         End Try
         ' No port and no location device: no source for tracking.
         Environment.SetEnvironmentVariable("OBNONIX_GPS_FILE", Nothing)
         Assert.False(NewReader().AllowReadGPS)
+    End Sub
+
+    ' GPSTrack = 1 and a receiver on the GPS port, no location device: the list's tracking stores the port's position.
+    <Fact> Public Sub TrackFromSerialPortWhenTheListOpens()
+        Dim buffer = Path.Combine(Application.StartupPath, "GpsTrack_DispTrans.xml")
+        Dim dev = "/dev/ttyUSB" & New Random().Next(40, 99)
+        Dim stopFeed = Receiver(dev, "4722.680,N,00832.400,E")
+        Dim pos As GMap.NET.PointLatLng
+        Try
+            File.Delete(buffer)
+            Environment.SetEnvironmentVariable("OBNONIX_GPS_FILE", Nothing)
+            List(Sub(f)
+                     WaitFor(Function() Not GPSReader.Instance.GeoPosition.IsEmpty, 30)
+                     pos = GPSReader.Instance.GeoPosition
+                 End Sub, setup:=Sub()
+                                     S("GPSTrack") = "1" : S("GPSPort") = dev : S("GPSTrackInterval") = "5"
+                                     NewReader()
+                                 End Sub)
+        Finally
+            stopFeed()
+        End Try
+        Assert.Equal(47.378, pos.Lat, 4)
+        Dim p = XDocument.Load(buffer).Descendants("GPS_TRACK").First
+        Assert.Equal("GPSPORT", p.Element("GPS_SOURCE").Value)
+        Assert.Equal(8.54, Xml.XmlConvert.ToDouble(p.Element("COORD_X").Value), 4)
+        NewReader()
     End Sub
 
     ' The location device reads its positions from the file named by OBNONIX_GPS_FILE.
