@@ -440,6 +440,23 @@ Public Class LieferscheinTests
         Assert.Equal(1, focused)
     End Sub
 
+    <Fact> Public Sub AddressSearchOnTheMap()
+        Dim found As GMap.NET.PointLatLng
+        Dim seen = List(Sub(f)
+                            CType(M(f, "bbiGmap"), DevExpress.XtraBars.BarCheckItem).Checked = True
+                            CallM(M(f, "peSearch"), "OnClick", EventArgs.Empty)   ' the search box opens
+                            M(f, "uctSerach").Value = "bern"
+                            CType(M(f, "sbSerach"), Button).PerformClick()
+                            found = M(f, "gmcMap").Position
+                            CallM(M(f, "peSearch"), "OnClick", EventArgs.Empty)
+                            M(f, "uctSerach").Value = "Atlantis"
+                            CType(M(f, "sbSerach"), Button).PerformClick()
+                        End Sub, setup:=Sub() S("GMap") = "OpenStreetMap")
+        Assert.Equal(46.948, found.Lat, 3)      ' Bern in the stand-in's places file
+        Assert.Equal(7.4474, found.Lng, 3)
+        Assert.Contains("Koordinaten können nicht gefunden", String.Join(" ", seen))
+    End Sub
+
     <Fact> Public Sub TickedPilesSentToTheNavigator()
         Dim nav = Path.Combine(Stand.Dir, "navigator")
         Directory.CreateDirectory(Path.Combine(nav, "Data")) : Directory.CreateDirectory(Path.Combine(nav, "UserData"))

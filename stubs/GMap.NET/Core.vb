@@ -1,5 +1,5 @@
 ' Stand-in for GMap.NET core types (PointLatLng, RectLatLng, access modes, map manager, geocoding, providers):
-' no tiles and no network, only what 004_ObnoNix calls.
+' no tiles and no network, only what 004_ObnoNix calls; addresses are found in the places file places.txt.
 Namespace GMap.NET
 
     Public Structure PointLatLng
@@ -132,10 +132,26 @@ Namespace GMap.NET.MapProviders
             MyBase.New("OpenStreetMap")
         End Sub
 
-        ''' <summary>Geocoding needs the provider's server; the stand-in has no network, so no address is found.</summary>
+        ''' <summary>
+        ''' Geocoding from the places file beside this library (places.txt, lines "name;latitude;longitude" with a
+        ''' decimal point, "#" a comment): the place so named (case ignored), else the first whose name holds the keywords.
+        ''' </summary>
         Public Function GetPoint(keywords As String, ByRef status As GeoCoderStatusCode) As PointLatLng? Implements GeocodingProvider.GetPoint
-            status = GeoCoderStatusCode.G_GEO_SERVER_ERROR
-            Return Nothing
+            Dim file = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(OpenStreetMapProvider).Assembly.Location), "places.txt")
+            If Not IO.File.Exists(file) Then
+                status = GeoCoderStatusCode.G_GEO_SERVER_ERROR
+                Return Nothing
+            End If
+            Dim key = keywords.Trim
+            Dim places = IO.File.ReadAllLines(file).Where(Function(l) Not l.StartsWith("#") AndAlso l.Split(";"c).Length >= 3).Select(Function(l) l.Split(";"c)).ToList
+            Dim hit = If(places.FirstOrDefault(Function(f) String.Equals(f(0).Trim, key, StringComparison.OrdinalIgnoreCase)),
+                         places.FirstOrDefault(Function(f) f(0).IndexOf(key, StringComparison.OrdinalIgnoreCase) >= 0))
+            If hit Is Nothing Then
+                status = GeoCoderStatusCode.G_GEO_UNKNOWN_ADDRESS
+                Return Nothing
+            End If
+            status = GeoCoderStatusCode.G_GEO_SUCCESS
+            Return New PointLatLng(Double.Parse(hit(1), Globalization.CultureInfo.InvariantCulture), Double.Parse(hit(2), Globalization.CultureInfo.InvariantCulture))
         End Function
     End Class
 
