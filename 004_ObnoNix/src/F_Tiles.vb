@@ -49,7 +49,7 @@ Public Class F_Tiles
     End Sub
 
     Private Function NewTile(ByVal strJob As String, ByVal strCaption As String, ByVal img As Image, ByVal target As Page) As Tile
-        Dim t As New Tile With {.Tag = strJob, .ActivationTarget = target, .Document = target?.Document}
+        Dim t As New Tile With {.Tag = strJob, .ActivationTarget = target, .Document = If(target IsNot Nothing, target.Document, Nothing)}
         t.Elements.Add(New TileItemElement With {.Text = strCaption, .Image = img})
         Return t
     End Function

@@ -219,7 +219,8 @@ Public Class GPSReader
                     If (readInterwalSeconds < 15) Then
                         readInterwalSeconds = readInterwalSeconds + 1
                     End If
-                    sp.Close() : rdDevice?.Close()
+                    sp.Close()
+                    If rdDevice IsNot Nothing Then rdDevice.Close()
                     WriteErrLog("GPSPORT", "No GPS daata")
                     Return result
                 Else
@@ -333,7 +334,8 @@ Public Class GPSReader
                         WriteErrLog("GPSPORT", "Read data error: " & ex.Message)
                     End Try
                 End If
-                sp.Close() : rdDevice?.Close()
+                sp.Close()
+                If rdDevice IsNot Nothing Then rdDevice.Close()
             Else
                 Threading.Thread.Sleep((ReadingInterwalSeconds + 3) * 1000)      ' (+musí aspoň raz za 3 sec.)
             End If
