@@ -133,8 +133,8 @@ Namespace GMap.NET.MapProviders
         End Sub
 
         ''' <summary>
-        ''' Geocoding from the places file beside this library (places.txt, lines "name;latitude;longitude" with a
-        ''' decimal point, "#" a comment): the place so named (case ignored), else the first whose name holds the keywords.
+        ''' Geocoding from the places file beside this library (places.txt, lines "postcode name;latitude;longitude" with
+        ''' a decimal point, "#" a comment): the place so named (case ignored), else the first whose name holds the keywords.
         ''' </summary>
         Public Function GetPoint(keywords As String, ByRef status As GeoCoderStatusCode) As PointLatLng? Implements GeocodingProvider.GetPoint
             Dim file = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(OpenStreetMapProvider).Assembly.Location), "places.txt")
