@@ -841,7 +841,7 @@ Partial Public Class C_ExcelWriter
         ' target cell decides storage: with ApplyNumberFormat set, the text is written as a raw
         ' value. Otherwise numeric text becomes a number and anything else a plain string.
         Dim cell1 As Cell = InsertCellInWorksheet(CellReference, worksheetPart)
-        Dim sFormatCell As CellFormat = CType(spreadSheet.WorkbookPart.WorkbookStylesPart.Stylesheet.CellFormats.ElementAt(If(cell1.StyleIndex?.Value, 0)), CellFormat)
+        Dim sFormatCell As CellFormat = CType(spreadSheet.WorkbookPart.WorkbookStylesPart.Stylesheet.CellFormats.ElementAt(If(IsNothing(cell1.StyleIndex), 0, cell1.StyleIndex.Value)), CellFormat)
         If IsNothing(sFormatCell.ApplyNumberFormat) = False AndAlso sFormatCell.ApplyNumberFormat.Value Then
             'cell - set value separately
             If InStr(text, ".") <> 0 AndAlso InStrRev(text, ".") <> 0 AndAlso InStr(text, ".") <> InStrRev(text, ".") Then
