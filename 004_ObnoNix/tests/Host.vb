@@ -1,98 +1,27 @@
+Imports System.IO.Compression
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Reflection
-Imports System.ServiceModel
 Imports System.Threading
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-' The web services as the tests need them (test doubles on 127.0.0.1, free ports): the dispatch service
-' (MidetorNetService contract) answers from the fields below; the licence service always refuses.
-<ServiceContract(Namespace:="http://tempuri.org/", Name:="IService")>
-Public Interface INetTest
-    <OperationContract> Function CheckUser(ByVal UserName As String, ByVal Password As String) As Integer
-    <OperationContract> Function Disp_Trans(ByVal ds As DataSet) As DataSet
-    <OperationContract> Function GetNetLogistikDocuments(ByVal UserName As String, ByVal Password As String, ByVal strIDs As String, ByVal strType As String) As DataSet
-    <OperationContract> Function CheckProjectVersion(ByVal Application As String, ByVal Version As String, ByRef NewVersion As String) As String
-    <OperationContract> Function ProjectUpgrade(ByVal Application As String, ByVal UpgVersion As String) As Byte()
-End Interface
-
-<ServiceContract(Namespace:="http://tempuri.org/", Name:="IService")>
-Public Interface ILicTest
-    <OperationContract> Function LizenzKeyAnfordern(ByVal x_user As String, ByVal x_pwd As String, ByVal x_localData As String, ByRef x_status As String) As String
-    <OperationContract> Function GetData(ByVal value As Integer) As String
-End Interface
-
-<ServiceBehavior(InstanceContextMode:=InstanceContextMode.Single, ConcurrencyMode:=ConcurrencyMode.Multiple, UseSynchronizationContext:=False)>
-Public Class TestServer
-    Implements INetTest, ILicTest
-    Public Shared Users As New Dictionary(Of String, String) From {{"fahrer", "geheim"}}
-    Public Shared Answer As DataSet
-    Public Shared Uploaded As DataSet
-    Public Shared OnlineVersion As String = "0"
-    Public Shared NewVersion As String = ""
-    Public Shared Package As Byte()
-    Public Shared LicenceRequests As Integer
-
-    Public Function CheckUser(UserName As String, Password As String) As Integer Implements INetTest.CheckUser
-        Return If(Users.ContainsKey(UserName) AndAlso Users(UserName) = Password, 1, 0)
-    End Function
-    Public Function Disp_Trans(ds As DataSet) As DataSet Implements INetTest.Disp_Trans
-        Uploaded = ds
-        Return Answer
-    End Function
-    Public Function GetNetLogistikDocuments(UserName As String, Password As String, strIDs As String, strType As String) As DataSet Implements INetTest.GetNetLogistikDocuments
-        Dim ds As New DataSet("DOCS")
-        Dim t = ds.Tables.Add("POLTER_DOKUMENTE")
-        t.Columns.Add("ID", GetType(Integer)) : t.Columns.Add("ID_POLTER", GetType(Integer)) : t.Columns.Add("DOKUMENT") : t.Columns.Add("DOKUMENT_FILE", GetType(Byte()))
-        For Each pid In strIDs.Split(","c)
-            t.Rows.Add(t.Rows.Count + 1, CInt(pid), strType & pid & ".txt", New Byte() {1, 2, 3})
-        Next
-        Return ds
-    End Function
-    Public Function CheckProjectVersion(Application As String, Version As String, ByRef NewVersion As String) As String Implements INetTest.CheckProjectVersion
-        NewVersion = TestServer.NewVersion
-        Return OnlineVersion
-    End Function
-    Public Function ProjectUpgrade(Application As String, UpgVersion As String) As Byte() Implements INetTest.ProjectUpgrade
-        Return Package
-    End Function
-    Public Function LizenzKeyAnfordern(x_user As String, x_pwd As String, x_localData As String, ByRef x_status As String) As String Implements ILicTest.LizenzKeyAnfordern
-        LicenceRequests += 1
-        x_status = "001"
-        Return ""
-    End Function
-    Public Function GetData(value As Integer) As String Implements ILicTest.GetData
-        Return "You entered: " & value
-    End Function
-End Class
-
 ''' <summary>
 ''' Start-up steps before the licence gate, once per test run: a fresh settings folder (XDG_DATA_HOME),
 ''' the data files of the program folder (Application.StartupPath, the runner's folder) removed, the
-''' services started and My.Settings pointed at them.
+''' service stand-in (stubs/MidetorService) started on a free port with its data folder Stand.SvcData
+''' and My.Settings pointed at it.
 ''' </summary>
 Public Module Host
     Private started As Boolean
-    Private hosts As New List(Of ServiceHost)
-    Public ServiceUrl, LicenceUrl As String
+    Private svc As Process
 
     Public Sub Start()
         If started Then Return
         started = True
-        ThreadPool.SetMinThreads(64, 64)
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", Path.Combine(Path.GetTempPath(), "obnonix-tests-" & Guid.NewGuid.ToString("N")))
         Clean()
-        ' The desktop's "open with" (xdg-open) stands in as a script that only notes what it is asked to open.
-        Dim tools = Path.Combine(Environment.GetEnvironmentVariable("XDG_DATA_HOME"), "bin")
-        Directory.CreateDirectory(tools)
-        File.WriteAllText(Path.Combine(tools, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & Path.Combine(tools, "opened.txt") & """" & vbLf)
-        Process.Start("chmod", "+x """ & Path.Combine(tools, "xdg-open") & """").WaitForExit()
-        Environment.SetEnvironmentVariable("PATH", tools & ":" & Environment.GetEnvironmentVariable("PATH"))
-        ServiceUrl = Open(GetType(INetTest), "Service.svc")
-        LicenceUrl = Open(GetType(ILicTest), "Licence.svc")
-        S("Service") = ServiceUrl
-        S("Licence_Service") = LicenceUrl
+        StartService()
         ' AppMgr.Main up to the licence gate (the dialogs and the upgrade check are the tests' own)
         ObnoNix.C_Settings.CheckSettingsDirectory()
         ObnoNix.C_Settings.CheckSettingsFile()
@@ -106,7 +35,9 @@ Public Module Host
         S("CheckVersion") = "0"
         ObnoNix.C_Settings.Settings_speichern()
         AddHandler AppDomain.CurrentDomain.DomainUnload, Sub()
-                                                             hosts.ForEach(Sub(h) h.Abort())
+                                                             svc.StandardInput.Close()
+                                                             If Not svc.WaitForExit(5000) Then svc.Kill()
+                                                             Directory.Delete(Stand.Dir, True)
                                                              Clean()
                                                          End Sub
     End Sub
@@ -120,17 +51,51 @@ Public Module Host
         Next
     End Sub
 
-    Private Function Open(contract As Type, name As String) As String
+    Private Sub StartService()
+        ' The desktop's "open with" (xdg-open) stands in as a script that lists what it is asked to open.
+        Directory.CreateDirectory(Path.Combine(Stand.Dir, "bin"))
+        File.WriteAllText(Path.Combine(Stand.Dir, "bin", "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & Opened & """" & vbLf)
+        Process.Start("chmod", "+x """ & Path.Combine(Stand.Dir, "bin", "xdg-open") & """").WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", Path.Combine(Stand.Dir, "bin") & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Directory.CreateDirectory(SvcData)
+        File.WriteAllText(Path.Combine(SvcData, "users.txt"), "fahrer;geheim" & vbLf)
         Dim l As New TcpListener(IPAddress.Loopback, 0)
         l.Start()
         Dim port = CType(l.LocalEndpoint, IPEndPoint).Port
         l.Stop()
-        Dim url = "http://127.0.0.1:" & port & "/" & name
-        Dim h As New ServiceHost(New TestServer, New Uri(url))
-        h.AddServiceEndpoint(contract, New BasicHttpBinding With {.MaxReceivedMessageSize = Integer.MaxValue}, "")
-        h.Open()
-        hosts.Add(h)
-        Return url
+        svc = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Bin, "MidetorService.exe") & """ " & port & " """ & SvcData & """") With {
+            .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True, .RedirectStandardError = True})
+        Dim up = svc.StandardOutput.ReadLineAsync()
+        Assert.True(up.Wait(30000) AndAlso up.Result.StartsWith("MidetorService on"), "service stand-in did not start")
+        S("Service") = "http://127.0.0.1:" & port & "/NetServiceWcf/Service.svc"
+        S("Licence_Service") = "http://127.0.0.1:" & port & "/Licence/Service.svc"
+    End Sub
+
+    ''' <summary>The text of a written file as bytes in Latin-1, with the parts of an .xlsx, the base64 parts of an .mht and the inflated streams of a PDF.</summary>
+    Public Function FileText(file As String) As String
+        Dim b = IO.File.ReadAllBytes(file), s = Text.Encoding.GetEncoding(28591).GetString(b), sb As New Text.StringBuilder(s)
+        For Each part In s.Split({"Content-Transfer-Encoding: base64"}, StringSplitOptions.None).Skip(1)
+            part = part.Substring(part.IndexOf(vbCrLf & vbCrLf))
+            sb.Append(Text.Encoding.UTF8.GetString(Convert.FromBase64String(part.Substring(0, part.IndexOf("--")))))
+        Next
+        If file.EndsWith(".xlsx") Then
+            Using z As New ZipArchive(New MemoryStream(b))
+                For Each e In z.Entries
+                    Using rd As New StreamReader(e.Open()) : sb.Append(rd.ReadToEnd) : End Using
+                Next
+            End Using
+        End If
+        Dim i = s.IndexOf("stream" & vbLf)
+        Do While i >= 0
+            Try
+                Using z As New DeflateStream(New MemoryStream(b, i + 9, s.IndexOf("endstream", i) - i - 9), CompressionMode.Decompress), rd As New StreamReader(z, Text.Encoding.GetEncoding(28591))
+                    sb.Append(rd.ReadToEnd)
+                End Using
+            Catch ex As Exception
+            End Try
+            i = s.IndexOf("stream" & vbLf, i + 1)
+        Loop
+        Return sb.ToString
     End Function
 
     ''' <summary>My.Settings of ObnoNix (a Friend class there).</summary>

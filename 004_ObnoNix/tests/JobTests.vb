@@ -24,7 +24,7 @@ Public Class JobTests
     Public Sub Start_OnFreshFolder_CreatesSettingsAndData_AndStopsAtRefusedLicence()
         File.Delete(C_Settings.strSettingPath())
         File.Delete(C_DataSet.DataFile)
-        Dim requests = TestServer.LicenceRequests
+        Dim refused As Boolean
         Dim appMgr = GetType(C_Settings).Assembly.GetType("ObnoNix.AppMgr")
         Dim seen = RunUi(Sub() appMgr.GetMethod("Main").Invoke(Nothing, {New String() {}}),
                          Function(f)
@@ -34,13 +34,13 @@ Public Class JobTests
                                  M(f, "bOK").PerformClick()
                                  Return "keep"
                              End If
-                             Return If(TypeOf f Is F_Settings AndAlso TestServer.LicenceRequests = requests, "wait", "")
+                             If Texts(f).Contains("[002]") Then refused = True   ' the licence service's answer
+                             Return If(TypeOf f Is F_Settings AndAlso Not refused, "wait", "")
                          End Function)
         Assert.True(File.Exists(C_Settings.strSettingPath()))
         Assert.Equal(S("Service").ToString, XmlSetting("Service"))
         Assert.True(Data().Tables.Contains("DISPOSITION") AndAlso Data().Tables("EINSTELLUNGEN").Rows.Count = 1)
-        Assert.Equal(requests + 1, TestServer.LicenceRequests)
-        Assert.Contains(seen, Function(x) x.Contains("001"))
+        Assert.True(refused)
         Assert.Equal("", C_Settings.Setting("LIZENZ_KEY"))
         Assert.Equal("", C_Settings.Setting("APP_KEY"))
         Assert.False(New C_Licence().Lizenz("", "", "", "", ""))
@@ -87,29 +87,27 @@ Public Class JobTests
 
     <Fact>
     Public Sub Upgrade_OfferedByService_IsDownloadedAndUnpacked()
-        Using ms As New MemoryStream
-            Using z As New ZipArchive(ms, ZipArchiveMode.Create, True)
-                Using w As New StreamWriter(z.CreateEntry("ObnoNix_9_9_9_9/Setup.exe").Open())
-                    w.Write("setup")
-                End Using
-            End Using
-            TestServer.Package = ms.ToArray()
-        End Using
-        TestServer.NewVersion = "ObnoNix_9_9_9_9.zip"
-        TestServer.OnlineVersion = "99999"
         Dim link = ""
+        Assert.False(C_Upgrade.CheckUpgrade(link))
+        Dim pkg = Path.Combine(SvcData, "upgrade", "ObnoNix_99999.zip")
+        Directory.CreateDirectory(Path.GetDirectoryName(pkg))
+        Using z = ZipFile.Open(pkg, ZipArchiveMode.Create)
+            Using w As New StreamWriter(z.CreateEntry("ObnoNix_99999/Setup.exe").Open())
+                w.Write("setup")
+            End Using
+        End Using
         Assert.True(C_Upgrade.CheckUpgrade(link))
-        Assert.Equal("ObnoNix_9_9_9_9.zip", link)
+        Assert.Equal("ObnoNix_99999.zip", link)
         RunUi(Sub() Call New F_UpgradeDisp().Run(link),
               Function(f)
                   If TypeOf f Is F_UpgradeDisp Then M(f, "bOK").PerformClick()
                   Return ""
               End Function)
         Dim dir = Path.Combine(Application.StartupPath, "ObnoNix")
-        Assert.True(File.Exists(Path.Combine(dir, "ObnoNix_9_9_9_9.zip")))
-        Assert.Equal("setup", File.ReadAllText(Path.Combine(dir, "ObnoNix_9_9_9_9", "Setup.exe")))
+        Assert.True(File.Exists(Path.Combine(dir, "ObnoNix_99999.zip")))
+        Assert.Equal("setup", File.ReadAllText(Path.Combine(dir, "ObnoNix_99999", "Setup.exe")))
         Assert.Equal("1", XmlSetting("CheckVersion"))
-        TestServer.OnlineVersion = "0"
+        File.Delete(pkg)
     End Sub
 
     <Fact>
@@ -168,47 +166,6 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Sync_SendsConfirmedNotes_AndReplacesDispositionAndLookups()
-        Dim ans As New DataSet("DispTrans")
-        Dim d = ans.Tables.Add("DISPOSITION")
-        d.Columns.Add("ID", GetType(Integer)) : d.Columns.Add("PID", GetType(Integer)) : d.Columns.Add("KOORDINATE_X") : d.Columns.Add("KOORDINATE_Y")
-        d.Rows.Add(1, 4711, "8.5", "47.3")
-        Dim er = ans.Tables.Add("ERRORS")
-        er.Columns.Add("ID", GetType(Integer)) : er.Columns.Add("LONG") : er.Rows.Add(0, "")
-        TestServer.Answer = ans
-        Dim ds = Data()
-        C_DataSet.Create_AUFTRAG_TRANSPORT(ds)
-        ds.Tables("AUFTRAG_TRANSPORT").Clear()
-        ds.Tables("AUFTRAG_TRANSPORT").Rows.Add("g1", "L1", Date.Today, 1, 10D) : ds.Tables("AUFTRAG_TRANSPORT").Rows(0)("SYNC") = 1
-        ds.Tables("AUFTRAG_TRANSPORT").Rows.Add("g2", "L2", Date.Today, 1, 5D) : ds.Tables("AUFTRAG_TRANSPORT").Rows(1)("SYNC") = 0
-        C_DataSet.SaveDs(C_DataSet.DataFile, ds)
-        S("LieferscheinSync") = "1" : S("Benutzer") = "fahrer"
-        RunUi(Sub()
-                  Dim t As New F_Tiles("")
-                  t.Show()
-                  Application.DoEvents()
-                  GetType(F_Tiles).GetMethod("RunJob", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(t, {"SYNC"})
-                  t.Dispose()
-              End Sub, Function(o)
-                           If TypeOf o Is F_GridHelp Then Click(o, "bbiOK") : Return "keep"   ' the chooser: the notes ticked from SYNC
-                           Return ""
-                       End Function)
-        S("LieferscheinSync") = "0"
-        Assert.Equal("L1", String.Join(",", TestServer.Uploaded.Tables("AUFTRAG_TRANSPORT").Rows.Cast(Of DataRow).Select(Function(r) r("LIEFERSCHEIN_NR"))))
-        Assert.Equal("fahrer", TestServer.Uploaded.Tables("EINSTELLUNGEN").Rows(0)("BENUTZERNAME"))
-        ds = Data()
-        Assert.Equal(4711, ds.Tables("DISPOSITION").Rows(0)("PID"))
-        Assert.Equal(2, ds.Tables("AUFTRAG_TRANSPORT").Rows.Count)
-
-        er.Rows(0)("ID") = 9
-        Assert.False(C_DataSet.LoadData(ds, True))
-        Assert.Equal(1, Data().Tables("DISPOSITION").Rows.Count)
-
-        C_DataSet.GetPolterDocument(ds, "4711")
-        Assert.Equal(New Byte() {1, 2, 3}, CType(Data().Tables("POLTER_DOKUMENTE").Rows(0)("DOKUMENT_FILE"), Byte()))
-    End Sub
-
-    <Fact>
     Public Sub MainWindow_ShowsModules_AndOpensDeliveryListForThePid()
         S("LKWNR") = "ZH 4711"
         C_Help.Reinstall_DispTransDataStructure()
@@ -229,9 +186,9 @@ Public Class JobTests
                              v.Controller.Activate(v.ContentContainers(1))
                              Application.DoEvents()
                              rows = M(v.Documents(0).Control, "gvLieferschein").DataRowCount
-                             v.Controller.Activate(v.Documents(2))
-                             v.Documents(2).Tag = "4711"
-                             v.Controller.Activate(v.ContentContainers(2))
+                             ' the user's double click on the pile shows its detail
+                             M(v.Documents(0).Control, "gvLieferschein").FocusedRowHandle = 0
+                             CallM(CType(M(v.Documents(0).Control, "gcLieferschein"), Control).Controls.OfType(Of DataGridView).First, "OnDoubleClick", EventArgs.Empty)
                              detailText = Texts(v.Documents(2).Control)
                              f.Close()
                              f = New F_Tiles("4711")

@@ -1,21 +1,17 @@
 Imports System.Diagnostics
 Imports System.IO.Compression
-Imports System.Net
-Imports System.Net.Sockets
 Imports System.Reflection
 Imports System.Threading
 Imports ObnoNix
 
 ''' <summary>
-''' The service stand-in (stubs/MidetorService) as the delivery-list tests use it: started once on a
-''' free port with its own data folder, stopped when the test run ends.
+''' The service stand-in (stubs/MidetorService, started by Host.Start) as the tests use it: its data
+''' folder SvcData, which each test fills with what it needs.
 ''' </summary>
 Public Module Stand
     Public Dir As String = Path.Combine(Path.GetTempPath(), "obnonix-liefer-" & Guid.NewGuid.ToString("N"))
     Public SvcData As String = Path.Combine(Dir, "service")
     Public Opened As String = Path.Combine(Dir, "opened.txt")
-    Private svc As Process
-    Private url As String
 
     Public ReadOnly Property Bin As String = AppDomain.CurrentDomain.BaseDirectory
 
@@ -23,12 +19,11 @@ Public Module Stand
     Public Sub Job(act As Action, Optional onForm As Func(Of Form, String) = Nothing, Optional setup As Action = Nothing)
         Host.Start()
         GetType(C_Settings).Assembly.GetType("ObnoNix.AppMgr").GetMethod("FillDefaultPaths", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
-        If svc Is Nothing Then StartService()
         ServiceData(3)
         File.Delete(C_DataSet.DataFile)   ' each job begins with the data file as a first start leaves it
         C_Help.Reinstall_DispTransDataStructure()
-        Dim keep = {"Service", "Licence_Service", "Benutzer", "Passwort", "LKWNR", "SyncNLDownload", "SyncNLInterval", "LieferscheinCreateMulti", "LogiballPfad", "XOLPath", "SwissMap", "Top50Map", "GPSTrack", "GPSPort", "GPSBaudRate", "GPSTrackInterval", "GMap", "LieferscheinFertig", "LieferscheinSync"}.ToDictionary(Function(k) k, Function(k) S(k))
-        S("Service") = url & "/NetServiceWcf/Service.svc" : S("Licence_Service") = url & "/Licence/Service.svc" : S("Benutzer") = "fahrer" : S("Passwort") = "geheim" : S("LKWNR") = "LKW 7"
+        Dim keep = {"Service", "Benutzer", "Passwort", "LKWNR", "SyncNLDownload", "SyncNLInterval", "LieferscheinCreateMulti", "LogiballPfad", "XOLPath", "SwissMap", "Top50Map", "GPSTrack", "GPSPort", "GPSBaudRate", "GPSTrackInterval", "GMap", "LieferscheinFertig", "LieferscheinSync"}.ToDictionary(Function(k) k, Function(k) S(k))
+        S("Benutzer") = "fahrer" : S("Passwort") = "geheim" : S("LKWNR") = "LKW 7"
         If setup IsNot Nothing Then setup()
         Try
             RunUi(Sub()
@@ -56,36 +51,6 @@ Public Module Stand
                      End Function, setup)
         Return seen
     End Function
-
-    Private Sub StartService()
-        ' The desktop's "open with" (xdg-open) stands in as a script that lists what it is asked to open.
-        Directory.CreateDirectory(Path.Combine(Dir, "bin"))
-        File.WriteAllText(Path.Combine(Dir, "bin", "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & Opened & """" & vbLf)
-        Process.Start("chmod", "+x """ & Path.Combine(Dir, "bin", "xdg-open") & """").WaitForExit()
-        Environment.SetEnvironmentVariable("PATH", Path.Combine(Dir, "bin") & ":" & Environment.GetEnvironmentVariable("PATH"))
-        Directory.CreateDirectory(SvcData)
-        File.WriteAllText(Path.Combine(SvcData, "users.txt"), "fahrer;geheim" & vbLf)
-        Dim doc = Path.Combine(SvcData, "documents", "POLTER")
-        Directory.CreateDirectory(Path.Combine(doc, "4")) : Directory.CreateDirectory(Path.Combine(doc, "9"))
-        Using z = ZipFile.Open(Path.Combine(doc, "4", "plan.zip"), ZipArchiveMode.Create)
-            Using w As New StreamWriter(z.CreateEntry("plan4.txt").Open()) : w.Write("Plan Polter 4") : End Using
-        End Using
-        File.WriteAllText(Path.Combine(doc, "9", "foto9.txt"), "Foto 9")
-        Dim l As New TcpListener(IPAddress.Loopback, 0)
-        l.Start()
-        Dim port = CType(l.LocalEndpoint, IPEndPoint).Port
-        l.Stop()
-        url = "http://127.0.0.1:" & port
-        svc = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Bin, "MidetorService.exe") & """ " & port & " """ & SvcData & """") With {
-            .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True, .RedirectStandardError = True})
-        Dim up = svc.StandardOutput.ReadLineAsync()
-        Assert.True(up.Wait(30000) AndAlso up.Result.StartsWith("MidetorService on"), "service stand-in did not start")
-        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub()
-                                                             svc.StandardInput.Close()
-                                                             If Not svc.WaitForExit(5000) Then svc.Kill()
-                                                             Directory.Delete(Dir, True)
-                                                         End Sub
-    End Sub
 
     ''' <summary>
     ''' The service's dispositions: n piles with PIDs 4, 9, 15, 21, ...: 4 in degrees and overdue,
@@ -245,15 +210,21 @@ Public Class LieferscheinTests
         List(Sub(f)
                  before = Grid(f).Rows.Count
                  ServiceData(4)
+                 C_DataSet.Create_AUFTRAG_TRANSPORT(f.myDataSet)
+                 For Each nr In {"L-1", "L-2"}   ' a confirmed note and one not yet confirmed
+                     f.myDataSet.Tables("AUFTRAG_TRANSPORT").Rows.Add(nr, nr, Date.Today, 10, 5D)("SYNC") = If(nr = "L-1", 1, 0)
+                 Next
                  Click(f, "bbiSync")
                  afterButton = Grid(f).Rows.Count
-             End Sub)
+             End Sub, setup:=Sub() S("LieferscheinSync") = "1")
+        S("LieferscheinSync") = "0"
         Assert.Equal(3, before)
         Assert.Equal(4, afterButton)
-        ' What went up: the user in EINSTELLUNGEN, stored by the service.
+        ' What went up: the user in EINSTELLUNGEN and the confirmed note only, stored by the service.
         Dim up As New DataSet
         up.ReadXml(Directory.GetFiles(Path.Combine(SvcData, "received")).OrderBy(Function(x) x).Last, XmlReadMode.ReadSchema)
         Assert.Equal("fahrer", up.Tables("EINSTELLUNGEN").Rows(0)("BENUTZERNAME"))
+        Assert.Equal({"L-1"}, up.Tables("AUFTRAG_TRANSPORT").Rows.Cast(Of DataRow).Select(Function(r) r("LIEFERSCHEIN_NR").ToString).ToArray)
         ' By the timer (every second): the fifth pile arrives without a click.
         Dim byTimer As Boolean
         List(Sub(f)
@@ -330,6 +301,13 @@ Public Class LieferscheinTests
     End Sub
 
     <Fact> Public Sub PileAttachmentsDownloadedAndOpened()
+        Dim doc = Path.Combine(SvcData, "documents", "POLTER")
+        Directory.CreateDirectory(Path.Combine(doc, "4")) : Directory.CreateDirectory(Path.Combine(doc, "9"))
+        File.Delete(Path.Combine(doc, "4", "plan.zip"))
+        Using z = ZipFile.Open(Path.Combine(doc, "4", "plan.zip"), ZipArchiveMode.Create)
+            Using w As New StreamWriter(z.CreateEntry("plan4.txt").Open()) : w.Write("Plan Polter 4") : End Using
+        End Using
+        File.WriteAllText(Path.Combine(doc, "9", "foto9.txt"), "Foto 9")
         Dim flags As Boolean() = Nothing
         Dim seen = List(Sub(f)
                             Click(f, "bbiPolterDocSync")
@@ -355,7 +333,7 @@ Public Class LieferscheinTests
         Dim pids As New List(Of String)
         List(Sub(f)
                  M(f, "gvLieferschein").FocusedRowHandle = 0
-                 CallM(f, "OpenDetailForm")
+                 CallM(CType(M(f, "gcLieferschein"), Control).Controls.OfType(Of DataGridView).First, "OnDoubleClick", EventArgs.Empty)
              End Sub, Function(o)
                           If TypeOf o Is F_DetailPolter Then
                               pids.Add(M(o, "uctPID").Value)
@@ -378,9 +356,8 @@ Public Class LieferscheinTests
                         End Sub)
         Assert.NotEmpty(seen)   ' the preview
         For Each ext In {"pdf", "xlsx", "html", "txt", "mht", "xls", "rtf"}
-            Assert.True(New FileInfo(Path.Combine(druck, "Export." & ext)).Length > 0, ext)
+            Assert.True(FileText(Path.Combine(druck, "Export." & ext)).Contains("P9"), ext)
         Next
-        Assert.Contains("P9", File.ReadAllText(Path.Combine(druck, "Export.txt")))
         ' The PDF (OptionsPrint.AutoWidth False): the columns keep their widths and go on over further pages, each value whole.
         Dim pdf = Process.Start(New ProcessStartInfo("pdftotext", """" & Path.Combine(druck, "Export.pdf") & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Dim text = pdf.StandardOutput.ReadToEnd()
@@ -430,7 +407,10 @@ Public Class LieferscheinTests
                  CType(M(f, "bbiGmap"), DevExpress.XtraBars.BarCheckItem).Checked = True
                  markers = CType(M(f, "MyOverlay"), GMap.NET.WindowsForms.GMapOverlay).Markers.Where(Function(x) x.Tag.ToString <> "").ToList
                  M(f, "gvLieferschein").FocusedRowHandle = 0
-                 CallM(f, "gmcGMap_OnMarkerClick", markers.First(Function(x) x.Tag = "9"), New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+                 Dim map As GMap.NET.WindowsForms.GMapControl = M(f, "gmcMap")
+                 map.Refresh()   ' drawn, the markers know their place
+                 Dim at = markers.First(Function(x) x.Tag = "9").LocalArea
+                 CallM(map, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, at.X + at.Width \ 2, at.Y + at.Height \ 2, 0))
                  focused = M(f, "gvLieferschein").FocusedRowHandle
              End Sub, setup:=Sub() S("GMap") = "OpenStreetMap")
         Assert.Equal({"4", "9"}, markers.Select(Function(x) x.Tag.ToString).ToArray)
@@ -503,21 +483,6 @@ Public Class LieferscheinTests
             End Sub, setup:=setup)
     End Sub
 
-    <Fact> Public Sub ModulesOfTheMainWindow()
-        Dim rows As Integer
-        Dim detail As String = ""
-        DispoPage(Sub(uc, v)
-                      rows = CType(M(uc, "gcLieferschein").DataSource, DataTable).Rows.Count
-                      M(uc, "gvLieferschein").FocusedRowHandle = 1
-                      CallM(uc, "gvLieferschein_DoubleClick", uc, EventArgs.Empty)
-                      Assert.True(WaitFor(Function() TypeOf v.Documents(2).Control Is ucDetailPolter, 10))
-                      detail = M(v.Documents(2).Control, "lcPolterDetail2").Text
-                  End Sub)
-        Assert.Equal(3, rows)
-        Assert.Contains("STKL: <b>L2</b>", detail)
-        Assert.Contains("Datum: <b>" & Date.Today.AddDays(-2).ToString("dd.MM.yyyy") & "</b>", detail)
-    End Sub
-
     <Fact> Public Sub FilesOpenedFromTheDispositionPageAndFromANote()
         File.Delete(Stand.Opened)
         Dim xol = Path.Combine(Stand.Dir, "xolDX")
@@ -529,7 +494,6 @@ Public Class LieferscheinTests
                   End Sub, Sub() S("XOLPath") = xol)
         ' a note's file, opened from the note's photos and files
         Job(Sub()
-                C_Help.Reinstall_DispTransDataStructure()
                 Dim ds = Local()
                 Dim png As New MemoryStream
                 Using b As New Bitmap(4, 4) : b.Save(png, Imaging.ImageFormat.Png) : End Using

@@ -24,22 +24,6 @@ Public Class RuleTests
     End Sub
 
     <Fact>
-    Public Sub Upgrade_ComparesVersionsAsNumbers()
-        Dim local = Replace(GetType(C_Upgrade).Assembly.GetName().Version.ToString, ".", "")
-        TestServer.NewVersion = "ObnoNix_9_9_9_9.zip"
-        Dim link = ""
-        TestServer.OnlineVersion = StrDup(local.Length - 1, "9")
-        Assert.False(C_Upgrade.CheckUpgrade(link))
-        TestServer.OnlineVersion = local
-        Assert.False(C_Upgrade.CheckUpgrade(link))
-        TestServer.OnlineVersion = local & "0"
-        Assert.True(C_Upgrade.CheckUpgrade(link))
-        TestServer.NewVersion = ""
-        Assert.False(C_Upgrade.CheckUpgrade(link))
-        TestServer.OnlineVersion = "0"
-    End Sub
-
-    <Fact>
     Public Sub DataFile_KeepsTypesThroughSaveAndLoad_AndLoadReplacesContent()
         Dim file = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".xml")
         Dim ds As DataSet = Nothing

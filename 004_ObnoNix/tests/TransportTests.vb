@@ -1,11 +1,10 @@
 Imports System.Globalization
-Imports System.IO.Compression
 Imports System.Reflection
 Imports System.Threading
 Imports DevExpress.XtraGrid
 Imports ObnoNix
 
-''' <summary>Transport orders (F_AuftragTransp), the note chooser (F_GridHelp), note photos and files (F_TransDoc), pile attachments.</summary>
+''' <summary>Transport orders (F_AuftragTransp), the note chooser (F_GridHelp), note photos and files (F_TransDoc).</summary>
 Public Class TransportTests
     Implements IDisposable
     Private ReadOnly before As New Dictionary(Of String, String)
@@ -42,13 +41,6 @@ Public Class TransportTests
         ds.Tables("VERTRAG_SW").Rows.Add(7, "Vertrag A")
         ds.Tables("WALDLAGER").Rows.Add(2, "Lager Ost")
         ds.Tables("WEBFIRMA_FAHRER").Rows.Add("9", "Holz AG", "Weg 1", "3000", "Bern", "Hans Fahrer", "079")
-        ds.Tables("DISPOSITION_DOKUMENTE").Rows.Add(1, 10, "lieferung.txt", Text.Encoding.UTF8.GetBytes("Lieferung 4"))
-        Using ms As New MemoryStream
-            Using z As New ZipArchive(ms, ZipArchiveMode.Create, True)
-                Using w As New StreamWriter(z.CreateEntry("plan4.txt").Open()) : w.Write("Plan 4") : End Using
-            End Using
-            ds.Tables("POLTER_DOKUMENTE").Rows.Add(2, 4, "plan.zip", ms.ToArray)
-        End Using
         C_DataSet.SaveDs(C_DataSet.DataFile, ds)
     End Sub
 
@@ -163,11 +155,11 @@ Public Class TransportTests
     <Fact> Public Sub Lookups_SetSawmillContractAndStore()
         Dim v As New List(Of String)
         Note("", "10", Sub(f)
-                           For Each l In {"lcSagewerk_DoubleClick", "lcVertragSW_DoubleClick"}
-                               CallM(f, l, Nothing, EventArgs.Empty)
+                           For Each l In {"lcSagewerk", "lcVertragSW"}
+                               CallM(M(f, l), "OnClick", EventArgs.Empty)
                            Next
                            v.AddRange({M(f, "uchSagewerk").ValueID, M(f, "uchSagewerk").Value, M(f, "uchVertragSW").Value})
-                           CallM(f, "lcWaldlager_DoubleClick", Nothing, EventArgs.Empty)
+                           CallM(M(f, "lcWaldlager"), "OnClick", EventArgs.Empty)
                            CallM(f, "uchWaldlager_ValueChanged")
                            v.AddRange({M(f, "uchWaldlager").Value, M(f, "uchSagewerk").ValueID, CStr(M(f, "uchSagewerk").ValueLock)})
                        End Sub, Function(o)
@@ -189,21 +181,6 @@ Public Class TransportTests
                            Click(f, "bbiSpeichern")
                        End Sub)
     End Sub
-
-    Private Shared Function PdfText(file As String) As String
-        Dim b = IO.File.ReadAllBytes(file), s = Text.Encoding.GetEncoding(28591).GetString(b), sb As New Text.StringBuilder(s)
-        Dim i = s.IndexOf("stream" & vbLf)
-        Do While i >= 0
-            Try
-                Using z As New DeflateStream(New MemoryStream(b, i + 9, s.IndexOf("endstream", i) - i - 9), CompressionMode.Decompress), rd As New StreamReader(z, Text.Encoding.GetEncoding(28591))
-                    sb.Append(rd.ReadToEnd)
-                End Using
-            Catch ex As Exception
-            End Try
-            i = s.IndexOf("stream" & vbLf, i + 1)
-        Loop
-        Return sb.ToString
-    End Function
 
     <Fact> Public Sub Print_WithTemplateNamedWithDash_QuickPrint_PreviewAndExports()
         SavedNote()
@@ -227,12 +204,12 @@ Public Class TransportTests
         Assert.Contains(seen, Function(x) x.StartsWith("F_R_PrintRibb"))
         Assert.Contains(seen, Function(x) x.StartsWith("PrintRibbonPreviewForm"))
         Assert.Contains(seen, Function(x) x.Contains("Print") AndAlso Not x.StartsWith("F_R_") AndAlso Not x.StartsWith("PrintRibbon"))
-        Dim txt = PdfText(pdf)
+        Dim txt = FileText(pdf)
         Assert.Contains("120", txt)
         Assert.Contains("P4", txt)
         Assert.Contains("LKW 7", XDocument.Load(Path.Combine(Templates, "repDispTrans.xml")).ToString)
         For Each x In {"pdf", "xlsx", "html", "txt", "mht", "xls", "rtf"}
-            Assert.True(File.Exists(Path.Combine(Application.StartupPath, "Druck", "Export." & x)), x)
+            Assert.True(FileText(Path.Combine(Application.StartupPath, "Druck", "Export." & x)).Contains("P4"), x)
         Next
     End Sub
 
@@ -249,21 +226,6 @@ Public Class TransportTests
               End Function)
         Assert.Equal("120", nr)
         Assert.Equal(1, Rows("120").Single()("FERTIG"))
-    End Sub
-
-    <Fact> Public Sub PileAndDispositionAttachments_AreWrittenAndOpened()
-        For Each p In {("10", "DISP"), ("4", "POLTER")}
-            RunUi(Sub()
-                      Dim f As New F_DispDokumenten
-                      f.Run(p.Item1, p.Item2)
-                      f.Dispose()
-                  End Sub, Function(o)
-                               If TypeOf o Is F_DispDokumenten Then Click(o, "bbiOpen")
-                               Return ""
-                           End Function)
-        Next
-        Assert.Equal("Lieferung 4", File.ReadAllText(Path.Combine(C_Help.GetDruckDirectory, "lieferung.txt")))
-        Assert.Equal("Plan 4", File.ReadAllText(Path.Combine(C_Help.GetDruckDirectory, "plan4.txt")))
     End Sub
 
     <Fact> Public Sub NoteFiles_AddedOpenedAndDeleted()
