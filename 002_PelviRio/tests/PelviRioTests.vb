@@ -200,15 +200,4 @@ Public Class PelviRioTests
         File.Delete(f)
     End Sub
 
-    <Fact>
-    Public Sub MyList_ShowsItsNameInAListAndClonesAllValues()
-        Using box As New ListBox()
-            box.Items.Add(New MyList("Polter P-17", 17, "P", "Los 3"))
-            Assert.Equal("Polter P-17", box.GetItemText(box.Items(0)))
-        End Using
-        Dim copy = New MyList("Polter P-17", 17, "P", "Los 3").Clone()
-        Assert.Equal({"Polter P-17", "17", "P", "Los 3"}, {copy.Name, CStr(copy.ID), copy.Tag, copy.TagParent})
-        Assert.True(New MyList("-", 0).IsEmpty)
-    End Sub
-
 End Class

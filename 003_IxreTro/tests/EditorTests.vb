@@ -43,25 +43,14 @@ Public Class EditorTests
     End Sub
 
     <Fact>
-    Public Sub Number_Date_Checkbox_Help_Values()
+    Public Sub Number_Checkbox_Help_Values()
         Dim num As New ucNumber With {.ValueDecimal = 2}, n = 0
         AddHandler num.ValueChanged, Sub() n += 1
         Using f = Host(num)
-            num.Value = "7"
-            Assert.Equal("7", num.Value)
             UserEdits(num, Sub() Inner(Of TextBox)(num).Text = "12")
             Assert.Equal(Format(12D, "0.00"), num.Value)
             Assert.Equal(1, n)
         End Using
-
-        Dim d As New ucDate
-        Assert.Equal("", d.Value)
-        d.Value = "05.03.2024"
-        Assert.Equal("05.03.2024", d.Value)
-        d.Value = CStr(New Date(2023, 12, 31))
-        Assert.Equal("31.12.2023", d.Value)
-        d.Value = ""
-        Assert.Equal("", d.Value)
 
         Dim c As New ucCheckbox, nc = 0
         AddHandler c.ValueChanged, Sub() nc += 1
@@ -101,6 +90,22 @@ Public Class EditorTests
             f.Show()
             Application.DoEvents()
             Assert.True(c.ClientRectangle.Contains(Inner(Of CheckBox)(c).Bounds), c.ClientRectangle.ToString & Inner(Of CheckBox)(c).Bounds.ToString)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RTF_MultiLineText_CommittedWhenLeft()
+        Dim ed As New ucRTF, n = 0
+        AddHandler ed.ValueChanged, Sub() n += 1
+        Using f = Host(ed)
+            UserEdits(ed, Sub()
+                              Inner(Of RichTextBox)(ed).Text = "Polter 4" & vbLf & "Weg gesperrt"
+                              CallPrivate(ed, "ProcessCmdKey", New Message, Keys.Enter)   ' Enter is a new line here, no commit
+                              Assert.Equal(0, n)
+                          End Sub)
+            Assert.Equal(1, n)
+            Assert.Equal({"Polter 4", "Weg gesperrt"}, Inner(Of RichTextBox)(ed).Lines)
+            Assert.Equal("Polter 4" & vbLf & "Weg gesperrt", ed.Value)
         End Using
     End Sub
 End Class

@@ -44,7 +44,7 @@ Public Class LookupTests
         Dim gh As New GridHelp
         WhenShown(Of GridHelp)(Sub(f)
                                    For i = 1 To 3
-                                       CallPrivate(f, "ListView1_ColumnClick", f.ListView1, New ColumnClickEventArgs(1))
+                                       CallPrivate(f.ListView1, "OnColumnClick", New ColumnClickEventArgs(1))
                                        order.Add(Items(f) & " " & f.ListView1.Columns(1).Text)
                                    Next
                                    f.bCancel.PerformClick()
