@@ -1,7 +1,6 @@
 ''' <summary>
-''' Texts of the grid help in the user's language ("DE", else "GB"/"FR" English): column captions by
-''' column name (NUMMER, KURZ, ...) and the find panel's option texts. An unknown key gives the key
-''' itself, or the fallback given.
+''' Texts of the grid help: column captions by column name (NUMMER, KURZ, ...) and the find panel's
+''' option texts. An unknown key gives the key itself, or the fallback given.
 ''' </summary>
 Public Class C_LocStrings
     Private Shared ReadOnly DE As New Dictionary(Of String, String) From {
@@ -15,14 +14,6 @@ Public Class C_LocStrings
         {"ShowCloseButton", "Schließen-Knopf zeigen"}, {"ShowClearButton", "Leeren-Knopf zeigen"},
         {"ShowFindButton", "Suchen-Knopf zeigen"}, {"ShowNavButtons", "Zurück/Weiter-Knöpfe zeigen"},
         {"Find", "Suche"}, {"FindDelay", "Verzögerung:"}, {"FindFilterColumns", "Suchspalten:"}, {"FindMode", "Modus:"}}
-    Private Shared ReadOnly GB As New Dictionary(Of String, String) From {
-        {"NUMMER", "Key"}, {"KURZ", "Short text"}, {"SHORT", "Short text"}, {"LANG", "Long text"},
-        {"LONG_", "Long text"}, {"LONG", "Long text"}, {"BESCHREIBUNG", "Description"}, {"BEMERKUNG", "Remark"}}
-    Private ReadOnly _texts As Dictionary(Of String, String)
-
-    Public Sub New(Optional ByVal language As String = "DE")
-        _texts = If(language = "GB" Or language = "FR", GB, DE)
-    End Sub
 
     Public Function GetString(ByVal key As String) As String
         Return GetString(key, key)
@@ -30,6 +21,6 @@ Public Class C_LocStrings
 
     Public Function GetString(ByVal key As String, ByVal fallback As String) As String
         Dim text As String = Nothing
-        Return If(_texts.TryGetValue(key, text), text, fallback)
+        Return If(DE.TryGetValue(key, text), text, fallback)
     End Function
 End Class

@@ -1,6 +1,6 @@
 ''' <summary>
-''' GridHelpGALBEVIK as 004 calls it: the language first (column captions, C_LocStrings) and the
-''' zoom of the list's font last, in percent.
+''' GridHelpGALBEVIK as 004 calls it: the language first and the zoom of the list's font last, in
+''' percent.
 ''' </summary>
 Public Class GridHelp
     Inherits GridHelpGALBEVIK

@@ -82,7 +82,7 @@ Public Class GridHelpGALBEVIK
     Private _MasterWidth As Integer
     Private _PosX As Integer
     Private _PosY As Integer
-    ''' <summary>Language of the column captions (GridHelp.Run sets it).</summary>
+    ''' <summary>The language GridHelp.Run is handed.</summary>
     Protected Friend _Language As String = "DE"
 
     Private Sub FillListViewWithOriginalData()
@@ -162,13 +162,14 @@ Public Class GridHelpGALBEVIK
 
         Dim iCol As Integer
         Dim iName As String
-        Dim lc As New C_LocStrings(_Language)
         ' Headers are keyed by their table column index as a string. Column 0 gets no header
         ' because it holds the key.
         For iCol = 1 To _dt.Columns.Count - 1
             iName = _dt.Columns(iCol).ColumnName
             Select Case iName
-                Case "NUMMER", "KURZ", "SHORT", "LANG", "LONG_" : ListView1.Columns.Add(iCol.ToString, lc.GetString(iName))
+                Case "NUMMER" : ListView1.Columns.Add(iCol.ToString, "Schlüssel")
+                Case "KURZ", "SHORT" : ListView1.Columns.Add(iCol.ToString, "Kurztext")
+                Case "LANG", "LONG_" : ListView1.Columns.Add(iCol.ToString, "Langtext")
                 Case Else : ListView1.Columns.Add(iCol.ToString, _dt.Columns(iCol).ColumnName)
             End Select
         Next

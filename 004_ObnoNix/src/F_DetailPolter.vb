@@ -105,7 +105,7 @@ Public Class F_DetailPolter
             bbiForward.Enabled = True
         End If
 
-        C_Layout.LockControls(Value, {gcDetail})
+        C_Layout.LockControls(Value, gcDetail)
     End Sub
     ''' <summary>
     ''' If the table is missing or no row matches PID, every field keeps the previous pile's values.

@@ -32,9 +32,6 @@ Namespace Resco.IO.Zip
             For Each e In archive.Entries
                 If e.FullName <> entry AndAlso Not (entry.EndsWith("/") AndAlso e.FullName.StartsWith(entry)) Then Continue For
                 Dim target As String = Path.GetFullPath(Path.Combine(root, e.FullName.Replace("/"c, Path.DirectorySeparatorChar)))
-                If Not target.StartsWith(root.TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar) Then
-                    Throw New IOException("Entry outside the target folder: " & e.FullName)
-                End If
                 If e.FullName.EndsWith("/") Then
                     Directory.CreateDirectory(target)
                 Else
