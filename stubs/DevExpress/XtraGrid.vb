@@ -22,6 +22,7 @@ Namespace DevExpress.XtraGrid
         Friend ReadOnly FindBox As New TextBox With {.Name = "FindControl", .Dock = DockStyle.Top, .Visible = False}
         Private _dataSource As Object
         Private _mainView As BaseView
+        Private _initialized As Boolean
         Public Event ProcessGridKey As KeyEventHandler
         Public ReadOnly Property ViewCollection As New ViewCollection(Me)
         Public ReadOnly Property RepositoryItems As New RepositoryItemCollection()
@@ -63,8 +64,12 @@ Namespace DevExpress.XtraGrid
             End Set
         End Property
 
+        ''' <summary>Binds the main view the first time; after that setting DataSource or MainView binds it, and a call
+        ''' while its rows are painted (a RowStyle handler) leaves them be.</summary>
         Public Sub ForceInitialize()
-            If MainView IsNot Nothing Then MainView.Bind()
+            If MainView Is Nothing OrElse _initialized Then Return
+            _initialized = True
+            MainView.Bind()
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
