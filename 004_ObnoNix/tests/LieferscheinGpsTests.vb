@@ -104,6 +104,27 @@ Public Class LieferscheinGpsTests
         Environment.SetEnvironmentVariable("OBNONIX_GPS_FILE", Nothing)
     End Sub
 
+    <Fact> Public Sub PositionShownOnTheMapAndCentred()
+        Dim shown, centre As GMap.NET.PointLatLng
+        Dim left As Integer
+        Dim g = Device("47.5;8.7;5")   ' made on the test's thread: Mono's WinForms context posts only to the run's first UI thread
+        List(Sub(f)
+                 Assert.True(WaitFor(Function() Not g.GeoPosition.IsEmpty, 10))
+                 Click(f, "bbiGmap")
+                 Dim marks = CType(M(f, "MyOverlay"), GMap.NET.WindowsForms.GMapOverlay).Markers
+                 Click(f, "bbiGpsShow")
+                 shown = marks.Single(Function(x) x.Tag.ToString = "CURRENT_POS").Position
+                 Click(f, "bbiGPSCenter")
+                 centre = CType(M(f, "gmcMap"), GMap.NET.WindowsForms.GMapControl).Position
+                 Click(f, "bbiGpsShow")
+                 left = marks.Where(Function(x) x.Tag.ToString = "CURRENT_POS").Count
+             End Sub)
+        Environment.SetEnvironmentVariable("OBNONIX_GPS_FILE", Nothing)
+        Assert.Equal({47.5, 8.7}, {Math.Round(shown.Lat, 6), Math.Round(shown.Lng, 6)})
+        Assert.Equal(shown, centre)
+        Assert.Equal(0, left)
+    End Sub
+
     <Fact> Public Sub TrackIntoBufferAndUpload()
         Dim buffer = Path.Combine(Application.StartupPath, "GpsTrack_DispTrans.xml")
         Dim tracks As Integer

@@ -437,6 +437,54 @@ Public Class LieferscheinTests
         Assert.Contains("Koordinaten können nicht gefunden", String.Join(" ", seen))
     End Sub
 
+    <Fact> Public Sub MapMenuTicksAllNoneThePileAndTheStartPile()
+        Dim ticks As New List(Of String), green As New List(Of Boolean)
+        List(Sub(f)
+                 Dim gv = M(f, "gvLieferschein")
+                 Dim ticked = Function() String.Join(",", Grid(f).Rows.Cast(Of DataRow).Where(Function(r) r("AUSWAHL").Equals(True)).Select(Function(r) r("PID")))
+                 Click(f, "bbiAlleMarkieren") : ticks.Add(ticked())
+                 Click(f, "bbiKeineMarkieren") : ticks.Add(ticked())
+                 gv.FocusedRowHandle = 2
+                 Click(f, "bbiPolterZoom") : ticks.Add(ticked())
+                 ' The focused ticked pile becomes the start (its row green); chosen again, it is no longer.
+                 Tick(f, 4, 9)
+                 gv.FocusedRowHandle = 1
+                 Dim dgv = CType(M(f, "gcLieferschein"), Control).Controls.OfType(Of DataGridView).First
+                 For i = 1 To 2
+                     Click(f, "bbiStartPolter")
+                     dgv.Refresh()
+                     green.Add(dgv.Rows(1).DefaultCellStyle.BackColor = Color.LawnGreen)
+                 Next
+             End Sub)
+        Assert.Equal({"4,9,15", "", "15"}, ticks)
+        Assert.Equal({True, False}, green)
+    End Sub
+
+    <Fact> Public Sub TileCacheOfTheMarkedAreaInServerAndCacheModeOnly()
+        Dim mode As String = "", keep = S("GmapAccessMode")
+        Dim cleared As Boolean
+        Dim seen = List(Sub(f)
+                            Click(f, "bbiGmap")
+                            Click(f, "bbiCache")
+                            mode = S("GmapAccessMode")
+                            Click(f, "bbiAddCache")      ' offline only: refused
+                            Click(f, "bbiServerCache")
+                            Click(f, "bbiAddCache")      ' no area marked
+                            Dim map As GMap.NET.WindowsForms.GMapControl = M(f, "gmcMap")
+                            map.Zoom = 12
+                            map.SelectedArea = New GMap.NET.RectLatLng(47.4, 8.4, 0.2, 0.2)   ' as Alt-drag marks it
+                            Click(f, "bbiAddCache")
+                            cleared = map.SelectedArea.IsEmpty
+                        End Sub, setup:=Sub() S("GMap") = "OpenStreetMap")
+        S("GmapAccessMode") = keep
+        Assert.Equal("CACHE", mode)
+        Assert.Equal(4, seen.Count)
+        Assert.Contains("nur in der Zugriffsmodus", seen(0))
+        Assert.Contains("Markieren Sie", seen(1))
+        Assert.Contains("zoom 12", seen(2)) : Assert.Contains("zoom 14", seen(3))   ' from the current zoom up: 10 is left out
+        Assert.True(cleared)
+    End Sub
+
     <Fact> Public Sub TickedPilesSentToTheNavigator()
         Dim nav = Path.Combine(Stand.Dir, "navigator")
         Directory.CreateDirectory(Path.Combine(nav, "Data")) : Directory.CreateDirectory(Path.Combine(nav, "UserData"))
