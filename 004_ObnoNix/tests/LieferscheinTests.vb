@@ -15,7 +15,7 @@ Public Module Stand
 
     Public ReadOnly Property Bin As String = AppDomain.CurrentDomain.BaseDirectory
 
-    ''' <summary>Start-up steps and the stand-in; My.Settings point at it until the job ends.</summary>
+    ''' <summary>Start-up steps, the stand-in's dispositions and its user in My.Settings until the job ends.</summary>
     Public Sub Job(act As Action, Optional onForm As Func(Of Form, String) = Nothing, Optional setup As Action = Nothing)
         Host.Start()
         GetType(C_Settings).Assembly.GetType("ObnoNix.AppMgr").GetMethod("FillDefaultPaths", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
@@ -442,6 +442,7 @@ Public Class LieferscheinTests
         List(Sub(f)
                  Dim gv = M(f, "gvLieferschein")
                  Dim ticked = Function() String.Join(",", Grid(f).Rows.Cast(Of DataRow).Where(Function(r) r("AUSWAHL").Equals(True)).Select(Function(r) r("PID")))
+                 Click(f, "bbiGmap")   ' the map on: "Zoom Polter" is enabled with it
                  Click(f, "bbiAlleMarkieren") : ticks.Add(ticked())
                  Click(f, "bbiKeineMarkieren") : ticks.Add(ticked())
                  gv.FocusedRowHandle = 2
@@ -455,7 +456,7 @@ Public Class LieferscheinTests
                      dgv.Refresh()
                      green.Add(dgv.Rows(1).DefaultCellStyle.BackColor = Color.LawnGreen)
                  Next
-             End Sub)
+             End Sub, setup:=Sub() S("GMap") = "OpenStreetMap")
         Assert.Equal({"4,9,15", "", "15"}, ticks)
         Assert.Equal({True, False}, green)
     End Sub
