@@ -89,23 +89,25 @@ Public Class JobTests
     Public Sub Upgrade_OfferedByService_IsDownloadedAndUnpacked()
         Dim link = ""
         Assert.False(C_Upgrade.CheckUpgrade(link))
-        Dim pkg = Path.Combine(SvcData, "upgrade", "ObnoNix_99999.zip")
+        Dim pkg = Path.Combine(SvcData, "upgrade", "ObnoNix_9_9_9_9.zip")
         Directory.CreateDirectory(Path.GetDirectoryName(pkg))
         Using z = ZipFile.Open(pkg, ZipArchiveMode.Create)
-            Using w As New StreamWriter(z.CreateEntry("ObnoNix_99999/Setup.exe").Open())
+            Using w As New StreamWriter(z.CreateEntry("ObnoNix_9_9_9_9/Setup.exe").Open())
                 w.Write("setup")
             End Using
         End Using
         Assert.True(C_Upgrade.CheckUpgrade(link))
-        Assert.Equal("ObnoNix_99999.zip", link)
+        Assert.Equal("ObnoNix_9_9_9_9.zip", link)
+        Dim text = ""
         RunUi(Sub() Call New F_UpgradeDisp().Run(link),
               Function(f)
-                  If TypeOf f Is F_UpgradeDisp Then M(f, "bOK").PerformClick()
+                  If TypeOf f Is F_UpgradeDisp Then text = M(f, "lcText").Text : M(f, "bOK").PerformClick()
                   Return ""
               End Function)
+        Assert.Contains("Version (9.9.9.9)", text)
         Dim dir = Path.Combine(Application.StartupPath, "ObnoNix")
-        Assert.True(File.Exists(Path.Combine(dir, "ObnoNix_99999.zip")))
-        Assert.Equal("setup", File.ReadAllText(Path.Combine(dir, "ObnoNix_99999", "Setup.exe")))
+        Assert.True(File.Exists(Path.Combine(dir, "ObnoNix_9_9_9_9.zip")))
+        Assert.Equal("setup", File.ReadAllText(Path.Combine(dir, "ObnoNix_9_9_9_9", "Setup.exe")))
         Assert.Equal("1", XmlSetting("CheckVersion"))
         File.Delete(pkg)
     End Sub
@@ -264,22 +266,5 @@ Public Class JobTests
               End Function)
         File.Delete(import)
         Assert.Equal("300", XmlSetting("SyncNLInterval"))
-    End Sub
-
-    <Fact>
-    Public Sub UpgradeDialog_ShowsTheVersionOfTheServicesPackage()
-        Dim link = "", text = ""
-        Job(Sub()
-                Directory.CreateDirectory(Path.Combine(SvcData, "upgrade"))
-                File.WriteAllBytes(Path.Combine(SvcData, "upgrade", "ObnoNix_9_9_9_9.zip"), {})
-                Assert.True(C_Upgrade.CheckUpgrade(link))
-                Call New F_UpgradeDisp().Run(link)
-                Directory.Delete(Path.Combine(SvcData, "upgrade"), True)
-            End Sub, Function(f)
-                         text = M(f, "lcText").Text
-                         Return ""
-                     End Function)
-        Assert.Equal("ObnoNix_9_9_9_9.zip", link)
-        Assert.Contains("Version (9.9.9.9)", text)
     End Sub
 End Class

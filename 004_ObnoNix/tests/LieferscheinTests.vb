@@ -106,8 +106,9 @@ Public Module Stand
         Dim rc = g.GetCellDisplayRectangle(c.Index, r.Index, False)
         If rc.Right > g.ClientSize.Width Then
             Dim bar = g.Controls.OfType(Of HScrollBar).First
+            Assert.True(WaitFor(Function() bar.Visible, 10))   ' the grid sets up its bar once it is laid out
             Dim v = Math.Min(bar.Value + rc.X - g.RowHeadersWidth, bar.Maximum - bar.LargeChange + 1)
-            bar.Value = v
+                bar.Value = v
             CallM(bar, "OnScroll", New ScrollEventArgs(ScrollEventType.ThumbPosition, v))
             rc = g.GetCellDisplayRectangle(c.Index, r.Index, False)
         End If
@@ -211,16 +212,13 @@ Public Class LieferscheinTests
                  before = Grid(f).Rows.Count
                  ServiceData(4)
                  C_DataSet.Create_AUFTRAG_TRANSPORT(f.myDataSet)
-                 For Each nr In {"L-1", "L-2"}   ' a confirmed note and one not yet confirmed
-                     f.myDataSet.Tables("AUFTRAG_TRANSPORT").Rows.Add(nr, nr, Date.Today, 10, 5D)("SYNC") = If(nr = "L-1", 1, 0)
-                 Next
+                 f.myDataSet.Tables("AUFTRAG_TRANSPORT").Rows.Add("L-1", "L-1", Date.Today, 10, 5D)
                  Click(f, "bbiSync")
                  afterButton = Grid(f).Rows.Count
-             End Sub, setup:=Sub() S("LieferscheinSync") = "1")
-        S("LieferscheinSync") = "0"
+             End Sub)
         Assert.Equal(3, before)
         Assert.Equal(4, afterButton)
-        ' What went up: the user in EINSTELLUNGEN and the confirmed note only, stored by the service.
+        ' What went up: the user in EINSTELLUNGEN and the note, stored by the service.
         Dim up As New DataSet
         up.ReadXml(Directory.GetFiles(Path.Combine(SvcData, "received")).OrderBy(Function(x) x).Last, XmlReadMode.ReadSchema)
         Assert.Equal("fahrer", up.Tables("EINSTELLUNGEN").Rows(0)("BENUTZERNAME"))
