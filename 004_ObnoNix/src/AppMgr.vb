@@ -86,9 +86,6 @@ Class AppMgr
 
         C_Help.Reinstall_DispTransDataStructure()
 
-        'Netsecurity Protokoll setzen
-        C_Help.SetNetSecurityProtocol()
-
         '-------------------------------------
         'Wenn Loginfenster = 1 dann Loginfenster laden
         '-------------------------------------
@@ -122,6 +119,9 @@ Class AppMgr
                 Next
             End If
         End If
+
+        'Netsecurity Protokoll setzen
+        C_Help.SetNetSecurityProtocol()
 
         '------------------------------------------
         'Auf Version überprüfen

@@ -27,7 +27,6 @@ Public Class C_Help
 
     'NET_SECURITY_PROTOKOL: Werte von SecurityProtocolType durch ";" getrennt, "0" = Systemstandard
     Public Shared Sub SetNetSecurityProtocol()
-        ServicePointManager.MaxServicePointIdleTime = 1   ' Mono's WCF client hangs now and then on a reused kept-alive connection
         Dim intProt As Integer = 0
         For Each s As String In Split(My.Settings.NET_SECURITY_PROTOKOL, ";")
             If IsNumeric(s) Then intProt = intProt Or CInt(s)
