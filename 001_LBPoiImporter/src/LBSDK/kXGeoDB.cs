@@ -1173,8 +1173,13 @@ namespace LBSDK
 		[DllImport(strDllName, CharSet = CharSet.Unicode)]
 		public static extern IntPtr kGDB_Get_Backlink_Edge(IntPtr session, int pass, ref kGDB_NodeReference kGDB_NodeRef, int nEdgeIdx, ref bool bLastEdge); // (kHANDLE session, tUInt32 pass, kGDB_NodeReference *kGDB_NodeRef, tInt32 nEdgeIdx, tBool * bLastEdge)
 		
-		[DllImport(strDllName, CharSet = CharSet.Unicode)]
-		public static extern string kGDB_Get_Country(IntPtr session, int country); // (kHANDLE session, tUInt32 country)
+		[DllImport(strDllName, CharSet = CharSet.Unicode, EntryPoint = "kGDB_Get_Country")]
+		private static extern IntPtr kGDB_Get_Country_Ptr(IntPtr session, int country); // (kHANDLE session, tUInt32 country)
+
+		public static string kGDB_Get_Country(IntPtr session, int country) // (kHANDLE session, tUInt32 country)
+		{
+			return Marshal.PtrToStringUni(kGDB_Get_Country_Ptr(session, country));
+		}
 		
 		/// <summary>
 		/// count must not exceed countries.Length.
