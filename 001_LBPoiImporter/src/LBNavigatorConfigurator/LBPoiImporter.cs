@@ -536,7 +536,7 @@ namespace LBNavigatorConfigurator {
             if (a.Length < sourceColumnNames.Length)
                 return false;
 
-            poi.categoryName = Marshal.StringToHGlobalUni(a[iSourceColumns[0]]);
+            poi.categoryName = Marshal.StringToHGlobalUni(a[iSourceColumns[(int)enumColumnNames.CATEGORY_NAME]]);
             // NAME takes priority over POI_NAME when both columns are present.
             if (iSourceColumns[(int)enumColumnNames.NAME] != -1) {
                 poi.name = Marshal.StringToHGlobalUni(a[iSourceColumns[(int)enumColumnNames.NAME]]);

@@ -104,12 +104,9 @@ namespace LBPoiImporter
         {
             Version version = Assembly.GetExecutingAssembly().GetName().Version;
 
-            string versionString
-                = string.Format("{0}.{1}.{2}.{3}",
+            return string.Format("{0}.{1}.{2}.{3}",
                     version.Major, version.Minor,
                     version.Build, version.Revision);
-
-            return versionString;
         }
 
         static string GetResultMessage(LBPOIDB_RESULT result, int elements, int errors, string errorInfo)
@@ -246,13 +243,13 @@ namespace LBPoiImporter
             int elements = 0;
             string errorInfo = "";
             int errors = 0;
-            bool tooMuch = false;
-            int errorsConvert = 0;
-            int elementsConvert = 0;
+            bool cancelProgress = false;
+            int elementsEntryPoint = 0;
+            int elementsPoint = 0;
 
             // The file is generated only after a successful import. A failing import skips
             // generation and is reported through the same result message.
-            LBPOIDB_RESULT result = pif.AddPoiFile(inPathName, pim, ref tooMuch, ref elements, ref errorInfo, ref errors, ref elementsConvert, ref errorsConvert);
+            LBPOIDB_RESULT result = pif.AddPoiFile(inPathName, pim, ref cancelProgress, ref elements, ref errorInfo, ref errors, ref elementsPoint, ref elementsEntryPoint);
 
             if (result == LBPOIDB_RESULT.LBPOIDB_OK)
             {
