@@ -8,15 +8,11 @@ Imports System.Web.Configuration
 Public Class C_WebMail
 
     Public Shared Function send_email(ByVal pAdressTo As String, ByVal pSubject As String, ByVal pBody As String) As String
-        Dim sErreur As String = ""
-        sErreur = send_email(pAdressTo, "", "", pSubject, pBody, "")
-        Return sErreur
+        Return send_email(pAdressTo, "", "", pSubject, pBody, "")
     End Function
 
     Public Shared Function send_email(ByVal pAdressTo As String, ByVal pAdressCC As String, ByVal pSubject As String, ByVal pBody As String) As String
-        Dim sErreur As String = ""
-        sErreur = send_email(pAdressTo, "", pAdressCC, pSubject, pBody, "")
-        Return sErreur
+        Return send_email(pAdressTo, "", pAdressCC, pSubject, pBody, "")
     End Function
 
     Public Shared Function send_email(ByVal pAdressTo As String, ByVal pAdressFrom As String, ByVal pAadressCC As String, ByVal pSubject As String, ByVal pBody As String, ByVal pAttachementPath As String) As String

@@ -60,8 +60,7 @@ Public Class MyList
 
     Public Function Clone() As MyList
 
-        Dim NouvelElement As New MyList(Me._Name, Me._ID, Me._Tag, Me._TagParent)
-        Return NouvelElement
+        Return New MyList(Me._Name, Me._ID, Me._Tag, Me._TagParent)
     End Function
 
 

@@ -81,18 +81,18 @@ Public Class c_format
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Shared Function to_decimal(_strValue As String) As Decimal
-        Dim strValue As String
+        Dim decimalSeparator As String
         to_decimal = 0
         ' Format(0, "0.0") gives "0,0" or "0.0", so the second character is the culture decimal
         ' separator.
-        strValue = Mid(Format(0, "0.0"), 2, 1) 'The decimal separator according to the current culture.
+        decimalSeparator = Mid(Format(0, "0.0"), 2, 1) 'The decimal separator according to the current culture.
         If _strValue = "" Then
             to_decimal = 0
             Exit Function
         End If
         ' For any other separator the result stays 0; e.g. under a comma culture "3.5" becomes
         ' "3,5" and converts to 3.5.
-        Select Case strValue
+        Select Case decimalSeparator
             Case ","
                 to_decimal = Replace(_strValue, ".", ",")
             Case "."
@@ -357,10 +357,9 @@ Public Class c_format
         Dim listEmail As New List(Of String)
         Dim strCheckMail As String
 
-        Dim txtErrMail = strEmail
         ' Invalid addresses are dropped without a report, because strError from CheckEmail is not
         ' passed on.
-        strCheckMail = CheckEmail(txtErrMail)
+        strCheckMail = CheckEmail(strEmail)
         If strCheckMail <> "" Then
             Dim tmpMail = Split(strCheckMail, ";")
             For cnt = 0 To tmpMail.Count - 1
@@ -438,10 +437,8 @@ Public Class c_format
     End Function
 
     Shared Function replaceIlegallCharFilename(pFilename As String, pReplaceBy As String) As String
-        Dim strPath As String
         ' Each invalid character becomes pReplaceBy, e.g. "a:b?c" with "_" gives "a_b_c".
-        strPath = String.Join(pReplaceBy, pFilename.Split(System.IO.Path.GetInvalidFileNameChars()))
-        Return strPath
+        Return String.Join(pReplaceBy, pFilename.Split(System.IO.Path.GetInvalidFileNameChars()))
     End Function
     ''' <summary>
     ''' return string path with change env variables 

@@ -18,20 +18,20 @@ Public Class c_grid
 
     Public Shared Function dgvChbCol(Data As String, Header As String, Format As String) As DataGridViewCheckBoxColumn
 
-        Dim dgvChbTextBox As DataGridViewCheckBoxColumn
-        dgvChbTextBox = New DataGridViewCheckBoxColumn
-        dgvChbTextBox.DataPropertyName = Data
-        dgvChbTextBox.HeaderText = Header
+        Dim dgvCheckBox As DataGridViewCheckBoxColumn
+        dgvCheckBox = New DataGridViewCheckBoxColumn
+        dgvCheckBox.DataPropertyName = Data
+        dgvCheckBox.HeaderText = Header
 
         ' A new check box cell template is set explicitly.
-        dgvChbTextBox.CellTemplate = New DataGridViewCheckBoxCell
+        dgvCheckBox.CellTemplate = New DataGridViewCheckBoxCell
 
         ' A non-empty Format right aligns the check box column and applies the format.
         If Format <> "" Then
-            dgvChbTextBox.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-            dgvChbTextBox.DefaultCellStyle.Format = Format
+            dgvCheckBox.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+            dgvCheckBox.DefaultCellStyle.Format = Format
         End If
-        Return dgvChbTextBox
+        Return dgvCheckBox
     End Function
 
 End Class

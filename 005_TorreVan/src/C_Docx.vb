@@ -1317,9 +1317,9 @@ Public Class C_Docx
                         cp = CType(tc.ChildElements(i), TableCellProperties)
                         ' Pct widths are in fiftieths of a percent. Example: 25 % -> 5000 * 25 /
                         ' 100 = 1250.
-                        Dim vertical As New TableCellWidth() With {.Width = Convert.ToInt32((5000 * Percent / 100)), .Type = TableWidthUnitValues.Pct}
+                        Dim cellWidth As New TableCellWidth() With {.Width = Convert.ToInt32((5000 * Percent / 100)), .Type = TableWidthUnitValues.Pct}
                         cp.TableCellWidth = (
-                            vertical
+                            cellWidth
                         )
                 End Select
             Next
@@ -1464,18 +1464,18 @@ Public Class C_Docx
             )
         p.Append(pp)
 
-        p.Append(FieldCell("Seite" & ChrW(160)))
+        p.Append(FieldRun("Seite" & ChrW(160)))
         Dim sf As SimpleField = New SimpleField() With {.Instruction = "PAGE \* MERGEFORMAT"}
-        sf.Append(FieldCell("1"))
+        sf.Append(FieldRun("1"))
         p.Append(sf)
-        p.Append(FieldCell(ChrW(160) + "von" + ChrW(160)))
+        p.Append(FieldRun(ChrW(160) + "von" + ChrW(160)))
         sf = New SimpleField() With {.Instruction = "NUMPAGES \* MERGEFORMAT"}
-        sf.Append(FieldCell("1"))
+        sf.Append(FieldRun("1"))
 
         p.Append(sf)
         For i As Integer = 0 To p.ChildElements.Count - 1
             ' Every run, and the first run of each field, gets the table size in half-points and
-            ' bold if requested. FieldCell always supplies the RunProperties this needs.
+            ' bold if requested. FieldRun always supplies the RunProperties this needs.
             Dim SFSZ As New FontSize With {.Val = _TableFontSize * 2}
 
             Select Case p.ChildElements(i).GetType().Name
@@ -1504,7 +1504,7 @@ Public Class C_Docx
         Return tc
     End Function
 
-    Private Shared Function FieldCell(ByVal text As String) As Run
+    Private Shared Function FieldRun(ByVal text As String) As Run
         Dim r As New Run()
         Dim rpr As New RunProperties
 
@@ -1646,13 +1646,13 @@ Public Class C_Docx
         ' maxWidth and maxLenght are in hundredths of an inch, and 0 means no limit. Example:
         ' maxWidth 300 caps the width at 3 in = 2743200 EMU, and the height follows in proportion.
         If (maxWidth <> 0 AndAlso maxWidth < (width / 914400 * 100)) Then
-            lenght = CInt(CInt(lenght) / CDbl(width) * CInt(maxWidth) * 914400 / 100)
+            lenght = CInt(lenght / CDbl(width) * maxWidth * 914400 / 100)
             width = CInt(maxWidth * 914400L / 100)
         End If
         ' Runs after the width cap and can only shrink the width further, so the result stays
         ' within both limits and keeps the aspect ratio.
         If (maxLenght <> 0 AndAlso maxLenght < (lenght / 914400 * 100)) Then
-            width = CInt(CInt(width) / CDbl(lenght) * CInt(maxLenght) * 914400 / 100)
+            width = CInt(width / CDbl(lenght) * maxLenght * 914400 / 100)
             lenght = CInt(maxLenght * 914400L / 100)
         End If
 
@@ -1801,9 +1801,9 @@ Public Class C_Docx
                     Case "TableCellProperties"
                         cp = CType(tc.ChildElements(i), TableCellProperties)
                         ' Twips. Example: 2.5 cm -> 1417.
-                        Dim vertical As New TableCellWidth() With {.Width = dxa(WithInCm), .Type = TableWidthUnitValues.Dxa}
+                        Dim cellWidth As New TableCellWidth() With {.Width = dxa(WithInCm), .Type = TableWidthUnitValues.Dxa}
                         cp.TableCellWidth = (
-                            vertical
+                            cellWidth
                         )
                 End Select
             Next

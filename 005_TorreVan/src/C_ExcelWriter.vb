@@ -849,7 +849,7 @@ Partial Public Class C_ExcelWriter
                 text = ""
                 If UBound([aS]) = 2 Then
                     Try
-                        text = CDate(New Date([aS](2), [aS](1), [aS](0))).ToOADate.ToString
+                        text = New Date([aS](2), [aS](1), [aS](0)).ToOADate.ToString
                     Catch ex As Exception
                     End Try
                 End If
@@ -1108,15 +1108,15 @@ Partial Public Class C_ExcelWriter
     Private Function GetSheetPassword(ByVal password As String) As String
         Dim chStatic As Int32 = 0
 
-        Dim charByte = (CInt(password.Length()))
+        Dim passwordLength = password.Length
 
-        If charByte = 0 Then
+        If passwordLength = 0 Then
             Return chStatic.ToString("X")
         End If
 
         ' Characters are folded in from last to first; running the loop forward gives a different
         ' hash.
-        For index As Int32 = (charByte - 1) To 0 Step -1
+        For index As Int32 = (passwordLength - 1) To 0 Step -1
             ' Rotates left within 15 bits, with bit 14 wrapping to bit 0, so 0x4001 becomes
             ' 0x0003.
             chStatic = (((chStatic >> 14) And &H1) Or ((chStatic << 1) And &H7FFF))
@@ -1127,7 +1127,7 @@ Partial Public Class C_ExcelWriter
         ' after the constant.
         chStatic = (((chStatic >> 14) And &H1) Or ((chStatic << 1) And &H7FFF))
         chStatic = (chStatic Xor &HCE4B)
-        chStatic = (chStatic Xor charByte)
+        chStatic = (chStatic Xor passwordLength)
 
         Return chStatic.ToString("X")
     End Function
