@@ -89,10 +89,10 @@ Public Class GridHelpGALBEVIK
         Dim iValue As String
         Dim item As ListViewItem
         Dim dr As DataRow
-        Dim initASI As Boolean = False
+        Dim recordOriginalItems As Boolean = False
         ' The unfiltered item list is captured only on the first fill after Run cleared it, so
         ' refilling after the filter is emptied adds no duplicates.
-        If _originalListViewItems.Count <= 0 Then initASI = True
+        If _originalListViewItems.Count <= 0 Then recordOriginalItems = True
         For i As Integer = 0 To _dt.Rows.Count - 1
             item = New ListViewItem
             dr = _dt.Rows(i)
@@ -114,7 +114,7 @@ Public Class GridHelpGALBEVIK
                 End If
             Next
             ListView1.Items.Add(item)
-            If initASI Then _originalListViewItems.Add(item)
+            If recordOriginalItems Then _originalListViewItems.Add(item)
         Next
         If Not ListView1.Items.Count = 0 Then
             ' select entry within list view

@@ -73,7 +73,6 @@ Public Class ListViewComparer
 		Dim dt2 As DateTime
 		Dim lng1 As Double
 		Dim lng2 As Double
-		Dim returnVal As Integer
 
 		Dim lvSortOrder = lvItem1.ListView.Sorting
 
@@ -92,21 +91,18 @@ Public Class ListViewComparer
 			' Both values must parse as dates, using the current culture; otherwise try
 			' numbers, then text.
 			If DateTime.TryParse(str2, dt2) Then
-				returnVal = dt1.CompareTo(dt2) * nSortOrder
-				Return returnVal
+				Return dt1.CompareTo(dt2) * nSortOrder
 			End If
 		End If
 
 		' Compare the two items as number
 		If Double.TryParse(str1, lng1) Then
 			If Double.TryParse(str2, lng2) Then
-				returnVal = lng1.CompareTo(lng2) * nSortOrder
-				Return returnVal
+				Return lng1.CompareTo(lng2) * nSortOrder
 			End If
 		End If
 		' Compare the two items as string
-		returnVal = [String].Compare(str1, str2) * nSortOrder
 		' String.Compare here is case-sensitive and culture-aware.
-		Return returnVal
+		Return [String].Compare(str1, str2) * nSortOrder
 	End Function
 End Class

@@ -110,7 +110,7 @@ Public Class MsgBoxForm
         End If
 
         ' Schriftgröße
-        SetSizeValue1()
+        ApplyZoom()
 
         Call ShowDialog()
 
@@ -123,11 +123,11 @@ Public Class MsgBoxForm
         ' type 1 (OK).
         If _retAction = 0 Then
             If _Typ = MsgBoxTyp.Sicher Then
-                _retAction = 7
+                _retAction = MsgBoxResult.No
             ElseIf _Typ = MsgBoxTyp.SicherAbrech Then
-                _retAction = 2
+                _retAction = MsgBoxResult.Cancel
             Else
-                _retAction = 1
+                _retAction = MsgBoxResult.Ok
             End If
         End If
     End Sub
@@ -193,11 +193,11 @@ Public Class MsgBoxForm
     Private Sub btn1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn1.Click
         Select Case _Typ
             Case MsgBoxTyp.Sicher
-                _retAction = 7
+                _retAction = MsgBoxResult.No
             Case MsgBoxTyp.SicherAbrech
-                _retAction = 2
+                _retAction = MsgBoxResult.Cancel
             Case Else
-                _retAction = 1
+                _retAction = MsgBoxResult.Ok
         End Select
         Call Me.Close()
     End Sub
@@ -205,9 +205,9 @@ Public Class MsgBoxForm
     Private Sub btn2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn2.Click
         Select Case _Typ
             Case MsgBoxTyp.Sicher
-                _retAction = 6
+                _retAction = MsgBoxResult.Yes
             Case MsgBoxTyp.SicherAbrech
-                _retAction = 7
+                _retAction = MsgBoxResult.No
         End Select
         Call Me.Close()
     End Sub
@@ -243,7 +243,7 @@ Public Class MsgBoxForm
 
     End Sub
 
-    Private Sub SetSizeValue1()
+    Private Sub ApplyZoom()
         If _ValueZoom = 0 Then Return
 
         ' The scale is 1 + 1.1·(zoom−100)/100. Zoom 150 gives 8.25·1.55 ≈ 12.8 pt. ValueZoom must
@@ -289,7 +289,7 @@ Public Class MsgBoxForm
     Private Sub btn3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn3.Click
         Select Case _Typ
             Case MsgBoxTyp.SicherAbrech
-                _retAction = 6
+                _retAction = MsgBoxResult.Yes
         End Select
         Call Me.Close()
     End Sub

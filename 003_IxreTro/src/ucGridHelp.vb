@@ -110,8 +110,6 @@ Public Class ucGridHelp
     ''' visible columns, which exist only after the table is bound.
     ''' </summary>
     Public Function Run(pValueID As String, pDt As DataTable, pModelValue As String) As Boolean
-        Dim bOK As Boolean = False
-
         _ValueID = pValueID
         _dt = pDt
         _ModelValue = pModelValue
@@ -119,7 +117,7 @@ Public Class ucGridHelp
         RefreshGrid()
         InitData(GetColumn)
 
-        Return bOK
+        Return False
 
     End Function
 
@@ -329,7 +327,7 @@ Public Class ucGridHelp
     ''' Replaces the whole column header menu with a single reset item, so the standard sort and
     ''' filter entries are not offered.
     ''' </summary>
-    Private Sub gvMain_PopupMenuShowing(sender As Object, e As PopupMenuShowingEventArgs) Handles gvHelp.PopupMenuShowing
+    Private Sub gvHelp_PopupMenuShowing(sender As Object, e As PopupMenuShowingEventArgs) Handles gvHelp.PopupMenuShowing
         If e.MenuType = GridMenuType.Column Then
             Dim menu As GridViewColumnMenu = e.Menu
             menu.Items.Clear()
