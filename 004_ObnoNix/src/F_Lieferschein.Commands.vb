@@ -78,13 +78,13 @@ Partial Public Class F_Lieferschein
         ' The sync timer is stopped while the transport form runs, so no sync tick fires in the
         ' meantime. The interval is set again from AutoSync on restart, e.g. AutoSync 30 gives
         ' 30000 ms.
-        Dim strSync As Boolean = C_DataSet.AutoSync > 0
-        If strSync Then syncTimer.Stop()
+        Dim bolSync As Boolean = C_DataSet.AutoSync > 0
+        If bolSync Then syncTimer.Stop()
         Dim ok As Boolean
         Dim frmTransp As New F_AuftragTransp
         ok = frmTransp.Run(lieferNr, DispositionID)
         frmTransp.Dispose()
-        If strSync Then
+        If bolSync Then
             syncTimer.Interval = C_DataSet.AutoSync * 1000
             syncTimer.Start()
         End If

@@ -128,8 +128,6 @@ Partial Public Class F_Lieferschein
     ''' before connecting.
     ''' </summary>
     Public Sub StartLogibal(ByVal strLogiballPath As String)
-        Dim p As New System.Diagnostics.Process()
-
         System.Diagnostics.Process.Start(strLogiballPath & "\LogiballImport.cmd")
         interfaceManager.LaunchNavigator()
 
@@ -243,8 +241,6 @@ Partial Public Class F_Lieferschein
                 ShowErrorMessageBox(result)
                 Return
             End If
-
-            If Not stations Is Nothing Then Dim antwort As Integer = stations.Length
         End If
 
     End Sub

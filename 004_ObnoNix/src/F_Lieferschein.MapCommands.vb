@@ -19,11 +19,11 @@ Partial Public Class F_Lieferschein
         Dim strY As String
         Dim w84X As String
         Dim w84Y As String
-        Dim Folder As Integer = 0
+        Dim PlacemarkCount As Integer = 0
         Dim Header As String = ""
 
         ' FileMode.Create empties any earlier googleEarth.kml, and the stream is closed again
-        ' before writing. The append at 175 therefore starts from an empty file and does not add
+        ' before writing. The append at the end therefore starts from an empty file and does not add
         ' to the last export. The path is relative to the current working directory.
         Dim oTextStream As New FileStream("googleEarth.kml", FileMode.Create)
 
@@ -34,7 +34,7 @@ Partial Public Class F_Lieferschein
         xmlSB.AppendLine("<?xml version=""1.0"" encoding=""UTF-8""?>")
         xmlSB.AppendLine("<kml xmlns=""http://earth.google.com/kml/2.1"">")
         xmlSB.AppendLine("<Document>")
-        ' The style ids ylw, grn and red are referenced by the styleUrl entries built at 113.
+        ' The style ids ylw, grn and red are referenced by the styleUrl entries built in the loop below.
         ' Renaming one here means changing it there too.
         Header = "<Style id='ylw'>" & vbCr _
             & "<IconStyle>" & vbCr _
@@ -64,19 +64,19 @@ Partial Public Class F_Lieferschein
         xmlSB.AppendLine("<name>midetorNetLogistik</name>")
 
         ' The DISPOSITION table must exist in myDataSet. An empty table writes a file with no
-        ' placemarks, so nothing is opened at 177.
+        ' placemarks, so nothing is opened at the end.
         For k = 0 To myDataSet.Tables("DISPOSITION").Rows.Count - 1
 
             If myDataSet.Tables("DISPOSITION").Rows(k).Item("PID").ToString <> "0" Then
 
-                ' A null coordinate becomes 0. The zero test at 98 then drops the row.
+                ' A null coordinate becomes 0. The zero test below then drops the row.
                 strX = IIf(IsDBNull(myDataSet.Tables("DISPOSITION").Rows(k).Item("KOORDINATE_X")), 0, myDataSet.Tables("DISPOSITION").Rows(k).Item("KOORDINATE_X"))
                 strY = IIf(IsDBNull(myDataSet.Tables("DISPOSITION").Rows(k).Item("KOORDINATE_Y")), 0, myDataSet.Tables("DISPOSITION").Rows(k).Item("KOORDINATE_Y"))
                 'kommastellen trennzeichen abfrage
                 Select Case Mid(Format(0, "0.0"), 2, 1)
                     ' Format(0, "0.0") gives "0.0" or "0,0" depending on the current culture, so
                     ' the second character is the decimal separator in use. Under a comma culture
-                    ' "8.25" becomes "8,25", so CDbl at 98 reads it in that culture.
+                    ' "8.25" becomes "8,25", so the CDbl test below reads it in that culture.
                     Case "."
                         strX = Replace(strX, ",", ".")
                         strY = Replace(strY, ",", ".")
@@ -89,7 +89,7 @@ Partial Public Class F_Lieferschein
                 w84X = Replace(strX, ",", ".")
                 w84Y = Replace(strY, ",", ".")
 
-                ' A null PID gives an empty string from ToString, so it passes the "0" test at 79.
+                ' A null PID gives an empty string from ToString, so it passes the "0" test above.
                 ' It is only dropped here.
                 If Not IsDBNull(myDataSet.Tables("DISPOSITION").Rows(k).Item("PID")) Then
                     If (myDataSet.Tables("DISPOSITION").Rows(k).Item("PID") <> 0) And (CDbl(w84X) <> 0) And (CDbl(w84Y) <> 0) Then
@@ -166,7 +166,7 @@ Partial Public Class F_Lieferschein
 
                         ' Counts the written placemarks. The file is opened only when this is
                         ' above zero.
-                        Folder += 1
+                        PlacemarkCount += 1
 
                         hg = ""
                         w84X = "0"
@@ -185,7 +185,7 @@ Partial Public Class F_Lieferschein
         My.Computer.FileSystem.WriteAllText("googleEarth.kml", xmlSB.ToString, True)
 
         ' Starting a .kml file name hands it to the program registered for that file type.
-        If File.Exists("googleEarth.kml") And Folder > 0 Then
+        If File.Exists("googleEarth.kml") And PlacemarkCount > 0 Then
             Dim myPro As New Process()
             myPro.StartInfo = C_Shell.OpenInfo("googleEarth.kml")
             myPro.StartInfo.WindowStyle = ProcessWindowStyle.Normal

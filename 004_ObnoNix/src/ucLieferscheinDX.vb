@@ -724,10 +724,6 @@ Public Class ucLieferscheinDX
         If result <> LBI_RESULT.LBI_OK Then
             Connected = False
             ShowErrorMessageBox(result)
-        Else
-            If stations IsNot Nothing Then
-                Dim n As Int32 = stations.Length
-            End If
         End If
     End Sub
 
