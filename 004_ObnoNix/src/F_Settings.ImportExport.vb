@@ -146,7 +146,7 @@ Partial Public Class F_Settings
                     Case Else
 
                 'mit "LocalName" in der Exportdatei Vergleichen
-                Dim current As XElement = xmlToExport.Element("DispTransSettings").Elements.Where(Function(LOGIBALL) LOGIBALL.Name.LocalName = strLocalName).FirstOrDefault
+                Dim current As XElement = xmlToExport.Element("DispTransSettings").Elements.Where(Function(el) el.Name.LocalName = strLocalName).FirstOrDefault
 
                 ' Only settings already present in the target are updated. Names found only in the
                 ' import file are dropped. Settings missing from the import file keep their local
@@ -210,7 +210,7 @@ Partial Public Class F_Settings
         customDragDropTarget = False
     End Sub
 
-    Private Sub recRich_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles recSubject.DragDrop
+    Private Sub recSubject_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles recSubject.DragDrop
         If Me.customDragDropTarget = True Then
             ' The text goes in at the caret, which DragOver moved under the mouse.
             Dim obj As String = CType(e.Data.GetData(System.Windows.Forms.DataFormats.StringFormat), String)
@@ -218,14 +218,14 @@ Partial Public Class F_Settings
         End If
     End Sub
 
-    Private Sub recRich_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles recSubject.DragEnter
+    Private Sub recSubject_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles recSubject.DragEnter
         ' Any string data is accepted here. Insertion still depends on customDragDropTarget.
         If (e.Data.GetDataPresent(System.Windows.Forms.DataFormats.StringFormat)) Then
             e.Effect = DragDropEffects.Copy
         End If
     End Sub
 
-    Private Sub recRich_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles recSubject.DragOver
+    Private Sub recSubject_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles recSubject.DragOver
         If Me.customDragDropTarget = True Then
             Dim point As Point = recSubject.PointToClient(MousePosition)
             ' GetPositionFromPoint expects document units, so the client pixel point is converted
@@ -480,7 +480,7 @@ Partial Public Class F_Settings
         End If
     End Sub
 
-    Private Sub uccAutoUpdate_ValueChanged() Handles uccAutoSync.ValueChanged
+    Private Sub uccAutoSync_ValueChanged() Handles uccAutoSync.ValueChanged
         'Lieferschein Zeit
         If uccAutoSync.ValueChecked = False Then uccAutoSyncLiefer.ValueChecked = False
         uccAutoSyncLiefer.ValueLock = (uccAutoSync.ValueChecked = False)

@@ -124,6 +124,6 @@ Partial Public Class F_Settings
         uccAutoSyncLiefer.ValueChecked = If(My.Settings.SyncNLUpload = "1", True, False)
         ucnAustoSyncInterval.Value = My.Settings.SyncNLInterval
 
-        uccAutoUpdate_ValueChanged()
+        uccAutoSync_ValueChanged()
     End Sub
 End Class

@@ -385,10 +385,10 @@ Partial Public Class F_Settings
                     ' Checked protocol values are joined with ";". Values 1 and 2 checked give
                     ' "1;2", and none checked gives "0".
                     For i As Integer = 0 To ccbSSLTLSProtokol.Properties.Items.Count - 1
-                        Dim p_test As Integer = ccbSSLTLSProtokol.Properties.Items.Item(i).Value
+                        Dim protocolValue As Integer = ccbSSLTLSProtokol.Properties.Items.Item(i).Value
 
                         If ccbSSLTLSProtokol.Properties.Items.Item(i).CheckState = CheckState.Checked Then
-                            valSSL += IIf(valSSL = "", "", ";") & p_test
+                            valSSL += IIf(valSSL = "", "", ";") & protocolValue
                         End If
                     Next
                     If valSSL = "" Then valSSL = "0"

@@ -74,45 +74,42 @@ Public Class ucSettings
     End Sub
 
     Private Function FillMapDetail() As String
-        Dim strCount As String = ""
-        Dim mls As String = strCount
+        Dim strFields As String = ""
         With My.Settings
             ' Settings hold "True" as text. Each chosen field gets the "1" marker GetDetail
             ' expects, in this fixed order.
             If .SwissMapField0 = "True" Then
-                strCount = strCount + "PID1|"
+                strFields = strFields + "PID1|"
             End If
             If .SwissMapField1 = "True" Then
-                strCount = strCount + "Los1|"
+                strFields = strFields + "Los1|"
             End If
             If .SwissMapField2 = "True" Then
-                strCount = strCount + "PNr1|"
+                strFields = strFields + "PNr1|"
             End If
             If .SwissMapField3 = "True" Then
-                strCount = strCount + "Liste1|"
+                strFields = strFields + "Liste1|"
             End If
             If .SwissMapField4 = "True" Then
-                strCount = strCount + "Rest1|"
+                strFields = strFields + "Rest1|"
             End If
             If .SwissMapField5 = "True" Then
-                strCount = strCount + "HA1|"
+                strFields = strFields + "HA1|"
             End If
 
             If .SwissMapField6 = "True" Then
-                strCount = strCount + "HS1|"
+                strFields = strFields + "HS1|"
             End If
 
             If .SwissMapField7 = "True" Then
-                strCount = strCount + "Länge1|"
+                strFields = strFields + "Länge1|"
             End If
             If .SwissMapField8 = "True" Then
-                strCount = strCount + "Anliefernummer1|"
+                strFields = strFields + "Anliefernummer1|"
             End If
 
-
-            mls = strCount
         End With
-        Return mls
+        Return strFields
 
     End Function
 
@@ -123,20 +120,20 @@ Public Class ucSettings
     ''' </summary>
     Private Shared Function GetDetail(ByVal text As String) As String
         Dim strResult As String = ""
-        Dim strCount As String = ""
+        Dim strNames As String = ""
         If text <> "" Then
 
             Dim strList() As String = Split(text, "|")
 
             For i = 0 To strList.Count - 1
                 If Right(strList(i), 1) = "1" Then
-                    strCount = strCount + Left(strList(i), strList(i).Length - 1) + ","
+                    strNames = strNames + Left(strList(i), strList(i).Length - 1) + ","
                 End If
             Next
-            If strCount = "" Then Return strResult
-            strCount = strCount.Substring(0, strCount.Length - 1)
+            If strNames = "" Then Return strResult
+            strNames = strNames.Substring(0, strNames.Length - 1)
 
-            Dim output() As String = strCount.Split(",")
+            Dim output() As String = strNames.Split(",")
             Dim partOutput As String = String.Empty
             For Each part As String In output
                 partOutput += String.Format("• {0}" & vbNewLine, part.Trim())
