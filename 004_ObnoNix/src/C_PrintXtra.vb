@@ -16,12 +16,12 @@ Public Class C_PrintXtra
 
         If Orientation = 1 Then CompLink.Landscape = True Else CompLink.Landscape = False
 
-        Dim currentCulture__1 As String = System.Threading.Thread.CurrentThread.CurrentUICulture.ToString()
+        Dim currentCulture As String = System.Threading.Thread.CurrentThread.CurrentUICulture.ToString()
         With CType(CompLink.PageHeaderFooter, PageHeaderFooter)
-            If currentCulture__1.Contains("de") Then
+            If currentCulture.Contains("de") Then
                 .Header.Content.AddRange(New String() {"", Caption, "[Druckdatum]"})
                 .Footer.Content.AddRange(New String() {"", "", "[Seite # von #]"})
-            ElseIf currentCulture__1.Contains("en") Then
+            ElseIf currentCulture.Contains("en") Then
                 .Header.Content.AddRange(New String() {"", Caption, "[Date Printed]"})
                 .Footer.Content.AddRange(New String() {"", "", "[Page # of Pages #]"})
             Else
@@ -34,7 +34,7 @@ Public Class C_PrintXtra
 
         CompLink.CreateDocument()
         Dim tool = New DevExpress.XtraPrinting.Links.LinkPrintTool(CompLink)
-        CType(tool.PreviewRibbonForm, DevExpress.XtraBars.Ribbon.RibbonForm).AllowFormGlass = DevExpress.Utils.DefaultBoolean.True
+        tool.PreviewRibbonForm.AllowFormGlass = DevExpress.Utils.DefaultBoolean.True
         tool.PreviewRibbonForm.RibbonControl.RibbonStyle = DevExpress.XtraBars.Ribbon.RibbonControlStyle.Office2010
         tool.PreviewRibbonForm.RibbonControl.ShowPageHeadersMode = DevExpress.XtraBars.Ribbon.ShowPageHeadersMode.Show
         tool.PreviewRibbonForm.RibbonControl.ToolbarLocation = DevExpress.XtraBars.Ribbon.RibbonQuickAccessToolbarLocation.Hidden

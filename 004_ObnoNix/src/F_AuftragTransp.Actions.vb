@@ -210,7 +210,7 @@ Partial Public Class F_AuftragTransp
         bolMultiLine = False
         LockFiedls()
         RefreshGrid()
-        If gvTransport.DataRowCount = 0 Then gvLieferschein_FocusedRowChanged(gvTransport, Nothing)
+        If gvTransport.DataRowCount = 0 Then gvTransport_FocusedRowChanged(gvTransport, Nothing)
         EnableButtons(True)
     End Sub
 

@@ -14,7 +14,7 @@ Partial Public Class F_AuftragTransp
     ''' A negative handle means no data row is focused, so every field and the disposition state are
     ''' cleared.
     ''' </summary>
-    Private Sub gvLieferschein_FocusedRowChanged(sender As Object, e As DevExpress.XtraGrid.Views.Base.FocusedRowChangedEventArgs) Handles gvTransport.FocusedRowChanged
+    Private Sub gvTransport_FocusedRowChanged(sender As Object, e As DevExpress.XtraGrid.Views.Base.FocusedRowChangedEventArgs) Handles gvTransport.FocusedRowChanged
         If gvTransport.FocusedRowHandle < 0 Then
             uctLieferschein.Value = ""
             uctLieferschein.Tag = ""
@@ -123,7 +123,7 @@ Partial Public Class F_AuftragTransp
 
     End Sub
 
-    Private Sub ucnKubatur_LostFocus(sender As Object, e As EventArgs) Handles ucnKubatur.Leave
+    Private Sub ucnKubatur_Leave(sender As Object, e As EventArgs) Handles ucnKubatur.Leave
     End Sub
 
     Private Sub ucnKubatur_ValueChanged() Handles ucnKubatur.ValueChanged
@@ -254,7 +254,7 @@ Partial Public Class F_AuftragTransp
     End Sub
 
 
-    Private Sub F_Transport_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub F_AuftragTransp_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         C_Position.SaveFormDX(Me, {gcTransport})
     End Sub
 
@@ -321,7 +321,7 @@ Partial Public Class F_AuftragTransp
         End If
     End Sub
 
-    Private Sub F_Transport_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub F_AuftragTransp_Shown(sender As Object, e As EventArgs) Handles Me.Shown
 
     End Sub
 
@@ -337,7 +337,7 @@ Partial Public Class F_AuftragTransp
         End If
     End Sub
 
-    Private Sub F_Transport_Resize(sender As Object, e As EventArgs) Handles Me.Resize
+    Private Sub F_AuftragTransp_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         ' Below 600 pixels of form height the ribbon is collapsed to leave room for the grid and
         ' editors.
         If Size.Height < 600 Then
@@ -434,7 +434,7 @@ Partial Public Class F_AuftragTransp
     End Function
 
     ''' <summary>
-    ''' SaveFormDX runs here and also in F_Transport_FormClosing.
+    ''' SaveFormDX runs here and also in F_AuftragTransp_FormClosing.
     ''' </summary>
     Private Sub F_AuftragTransp_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         C_Position.SaveFormDX(Me, {gcTransport})

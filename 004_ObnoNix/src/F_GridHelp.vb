@@ -13,7 +13,6 @@ Public Class F_GridHelp
   Private CheckBox As Boolean = False
 
   Public Function Run(ByRef _ID As String, ByVal _dt As DataTable, _caption As String, _multiSel As Boolean, _Typ As String) As Boolean
-    Dim bolRet As Boolean = False
     ID = _ID
     dt = _dt
     MultiSel = _multiSel
@@ -115,8 +114,7 @@ Public Class F_GridHelp
     ' The result is passed back through the ByRef argument: one ID, or a comma separated list in
     ' multi-select.
     _ID = ID
-    bolRet = Me.bolHelp
-    Return bolRet
+    Return Me.bolHelp
   End Function
 
   Private Sub RefreshGrid()
@@ -331,7 +329,7 @@ Public Class F_GridHelp
     End If
   End Sub
 
-  Private Sub gvMain_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles gvHelp.DoubleClick
+  Private Sub gvHelp_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles gvHelp.DoubleClick
     'Wenn -1 zurück gegeben wird wurde auf keine Zeile geklickt. 
     If gvHelp.FocusedRowHandle >= 0 Then 'sonst kann man auf keinen fall aus der Maske kommen
       'Wird der Doppelkick im single Choice Modus ausgeführt so ist die aktuell markierte Zeile zu markieren.

@@ -14,8 +14,8 @@ Public Class F_TransDoc
     ''' 0x8000 is WM_APP. The graph notification message is therefore 32768 + 1 = 32769, inside the
     ''' application-private range.
     ''' </summary>
-    Dim D As Integer = Convert.ToInt32("0X8000", 16)
-    Public WM_GRAPHNOTIFY As Integer = D + 1
+    Dim WM_APP As Integer = Convert.ToInt32("0X8000", 16)
+    Public WM_GRAPHNOTIFY As Integer = WM_APP + 1
     Dim VideoWindow As IVideoWindow = Nothing
     Dim MediaControl As IMediaControl = Nothing
     Dim MediaEventEx As IMediaEventEx = Nothing
@@ -228,7 +228,7 @@ Public Class F_TransDoc
         Call EnableButtons(True)
     End Sub
 
-    Private Sub bbiNew_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbiStart.ItemClick
+    Private Sub bbiStart_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbiStart.ItemClick
         ' Clip keeps the video area unscaled, and selecting a grid row switches back to Squeeze.
         peFoto.Properties.SizeMode = DevExpress.XtraEditors.Controls.PictureSizeMode.Clip
 
@@ -324,7 +324,7 @@ Public Class F_TransDoc
     ''' Returns False on any failure, so the caller leaves the buttons in idle mode.
     ''' </summary>
     Private Function CaptureVideo() As Boolean
-        Dim hr As Boolean = True
+        Dim bolOK As Boolean = True
         Dim cam As IBaseFilter = Nothing
 
         ' Get the interfaces
@@ -363,12 +363,12 @@ Public Class F_TransDoc
             DsError.ThrowExceptionForHR(Me.MediaControl.Run())
             CurrentState = PlayState.Running
         Catch ex As Exception
-            hr = False
+            bolOK = False
             C_MssgBox.ucMssgBox("Ein nicht behebbarer Fehler ist aufgetreten." & vbNewLine & vbNewLine & ex.ToString, C_MssgBox.ucMssgBoxTyp.Fehler, "", "")
             Call EnableButtons(True)
 
         End Try
-        Return hr
+        Return bolOK
 
     End Function
     ''' <summary>
@@ -638,7 +638,7 @@ Public Class F_TransDoc
     ''' Minimizing stops the preview and restoring to Normal restarts it. Maximized leaves the state
     ''' as it is.
     ''' </summary>
-    Private Sub Form1_Resize(sender As Object, e As EventArgs) Handles Me.Resize
+    Private Sub F_TransDoc_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         If Me.WindowState = FormWindowState.Minimized Then
             ChangePreviewState(False)
         ElseIf Me.WindowState = FormWindowState.Normal Then
@@ -743,7 +743,7 @@ Public Class F_TransDoc
             Dim bytes(CInt(fStream.Length) - 1) As Byte
             fStream.Read(bytes, 0, fStream.Length)
             fStream.Close()
-            base64String = Convert.ToBase64String(bytes).ToString
+            base64String = Convert.ToBase64String(bytes)
         End If
 
         Return base64String
@@ -817,8 +817,8 @@ Public Class F_TransDoc
             Dim maxLength As Integer = 0
             Dim maxBitCount As Integer = 0
             Dim vidFilter As IBaseFilter = Nothing
-            Dim hr As IFilterGraph2 = TryCast(New FilterGraph(), IFilterGraph2) ' Now get the filter to get max supported resolution
-            hr.AddSourceFilterForMoniker(vidDev.Mon, Nothing, vidDev.Name, vidFilter)
+            Dim filterGraph2 As IFilterGraph2 = TryCast(New FilterGraph(), IFilterGraph2) ' Now get the filter to get max supported resolution
+            filterGraph2.AddSourceFilterForMoniker(vidDev.Mon, Nothing, vidDev.Name, vidFilter)
             Dim capturePinOfVideoDevice As IPin = DsFindPin.ByCategory(vidFilter, PinCategory.Capture, 0)
             Dim AllResolution As List(Of Point) = New List(Of Point)()
             Dim vih As New VideoInfoHeader()
