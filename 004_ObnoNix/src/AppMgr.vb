@@ -146,14 +146,14 @@ Class AppMgr
             If c_DeviceDetector.getScalingFactor() > 1.5 Then
                 Dim fsize As Single = DevExpress.XtraEditors.WindowsFormsSettings.DefaultFont.Size
                 Dim fName As String = DevExpress.XtraEditors.WindowsFormsSettings.DefaultFont.Name
-                fsize = CSng(fsize * c_DeviceDetector.getScalingFactor())
+                fsize = fsize * c_DeviceDetector.getScalingFactor()
                 DevExpress.XtraEditors.WindowsFormsSettings.DefaultFont = New Font(fName, fsize)
             End If
         End If
 
         ' Command() returns the whole argument string, which is handed unchanged to the main
         ' window.
-        Dim strCmdArg As String = Command().ToString
+        Dim strCmdArg As String = Command()
 
         '-------------------------------------
         'Neue Prozess Instanz erzeugen / Wenn mehrere Parameter von der Kommandozeile ausgewertet werden

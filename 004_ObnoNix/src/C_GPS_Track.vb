@@ -176,7 +176,7 @@ Public Class C_GPS_Track
     If Not CheckInternetConnection() Then
       UploadGPSTracking = 0
     Else
-      Dim strJsonTrack As String = ""
+      Dim strXmlTrack As String = ""
       'Daten laden
       Dim xmlGPSData As List(Of XElement)
       If IO.File.Exists(gpsXML_File) Then
@@ -190,13 +190,13 @@ Public Class C_GPS_Track
           xmlGPSUploadData = tmpGPSData
           ' The whole buffer document is sent, root and DATA wrapper included, not just the
           ' GPS_TRACK elements.
-          strJsonTrack = xmlDoc.ToString
+          strXmlTrack = xmlDoc.ToString
           'Collection löschen
           xmlDoc.Descendants.Elements("GPS_TRACK").Remove()
           xmlDoc.Save(gpsXML_File)
         End If
       End If
-      If strJsonTrack <> "" Then
+      If strXmlTrack <> "" Then
         'Call MIDETOR Net Serve
         Dim wcfClient As ServiceClient = Nothing
         Try
@@ -204,7 +204,7 @@ Public Class C_GPS_Track
           Dim serviceUri As Uri = New Uri(serviceAddress)
           Dim serviceEndpoint = New EndpointAddress(serviceUri)
           wcfClient = New ServiceClient("BasicHttpBinding_IService", serviceEndpoint)
-          Dim strReturn As String = wcfClient.UploadGPSTracking(My.Settings.Benutzer, My.Settings.Passwort, strJsonTrack)
+          Dim strReturn As String = wcfClient.UploadGPSTracking(My.Settings.Benutzer, My.Settings.Passwort, strXmlTrack)
           Dim strMessage As String = If(strReturn = "", "OK", strReturn)
           If strMessage <> "OK" Then
             ucMssgBox("MidetorNetServiceWcf - Fehler" & vbNewLine &

@@ -12,7 +12,6 @@ Public Class C_MssgBox
     End Enum
     Public Shared Function ucMssgBox(ByVal text As String, Optional ByVal Typ As ucMssgBoxTyp = ucMssgBoxTyp.OKOnly, Optional ByVal Title As String = "", Optional ByVal FilePath As String = "") As MsgBoxResult
         ' German text and width 160 apply to every caller.
-        Dim tmp As MsgBoxResult = IxreTro.ucMssgBox.ucMssgBox(text, Title, Typ, "DE", FilePath, 160)
-        Return tmp
+        Return IxreTro.ucMssgBox.ucMssgBox(text, Title, Typ, "DE", FilePath, 160)
     End Function
 End Class

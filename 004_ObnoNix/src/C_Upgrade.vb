@@ -12,7 +12,7 @@ Public Class C_Upgrade
         Dim OnlineVersion As String = ""
         Dim PackageName As String
         LocalVersion = Replace(Assembly.GetExecutingAssembly().GetName().Version.ToString, ".", "")
-        PackageName = Assembly.GetExecutingAssembly().GetName().Name.ToString
+        PackageName = Assembly.GetExecutingAssembly().GetName().Name
 
         Try
             Dim myServiceAddress As String = My.Settings.Service
@@ -38,7 +38,7 @@ Public Class C_Upgrade
         Dim data As Byte() = New Byte() {}
         Dim err As String = ""
         Dim NewVersion As String = Version
-        PackageName = Assembly.GetExecutingAssembly().GetName().Name.ToString
+        PackageName = Assembly.GetExecutingAssembly().GetName().Name
 
         Try
             Dim myServiceAddress As String = My.Settings.Service

@@ -24,7 +24,7 @@ Public Class F_Login
                 SplashScreenManager.CloseForm(False)
             Catch ex As Exception
                 SplashScreenManager.CloseForm(False)
-                ucMssgBox("Übertragungsfehler: Service-Disp_Trans " & vbCrLf & ex.Message.ToString, ucMssgBoxTyp.Fehler, "", "")
+                ucMssgBox("Übertragungsfehler: Service-Disp_Trans " & vbCrLf & ex.Message, ucMssgBoxTyp.Fehler, "", "")
             End Try
 
             If lngRes Then

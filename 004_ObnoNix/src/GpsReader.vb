@@ -132,7 +132,7 @@ Public Class GPSReader
     ''' giving 6000.
     ''' </summary>
     Private Function GetAccurancyByHDOP(strHDOP As String)
-        Dim HDOP As Decimal = CDec(PelviRio.c_format.to_decimal(strHDOP))
+        Dim HDOP As Decimal = PelviRio.c_format.to_decimal(strHDOP)
         If HDOP = 0 Then
             HDOP = 1000
         End If
@@ -143,7 +143,7 @@ Public Class GPSReader
     '''  Vráti signal strenght od locného cez horsie (1 - 3), inak 99
     ''' </summary>
     Private Function GetSignalStrengthByHDOP(strHDOP As String)
-        Dim HDOP As Decimal = CDec(PelviRio.c_format.to_decimal(strHDOP))
+        Dim HDOP As Decimal = PelviRio.c_format.to_decimal(strHDOP)
         If HDOP = 0 Then
             HDOP = 1000
         End If
@@ -203,7 +203,7 @@ Public Class GPSReader
                 ' ************************** prečítaj si port X sec. ak čítaš GPS body >
 
                 Do While dateBegin.AddSeconds(readInterwalSeconds) > Now()
-                    StrTempData = If(rdDevice Is Nothing, sp.ReadLine, rdDevice.ReadLine).ToString()
+                    StrTempData = If(rdDevice Is Nothing, sp.ReadLine, rdDevice.ReadLine)
                     If StrTempData.Contains("GPGGA") Then
                         ' ReadLine drops the line break, so sentences are joined back to back. The
                         ' leading "$" of each sentence is what the Split below separates on.
@@ -259,9 +259,9 @@ Public Class GPSReader
                             ' Default HDOP 50 maps to accuracy 300 and signal class 99, so a pair
                             ' without a usable GSA value is never chosen.
                             Dim strHDOP = "50"
-                            Dim strLat, strLong As Decimal
-                            strLat = 0
-                            strLong = 0
+                            Dim decLat, decLong As Decimal
+                            decLat = 0
+                            decLong = 0
                             Dim strGGRow As String = CorrectGpsRowsArray(c2)(0)
                             Dim strGSRow As String = CorrectGpsRowsArray(c2)(1)
                             Dim strRow() = strGGRow.Split(",")
@@ -284,7 +284,7 @@ Public Class GPSReader
                                 strDesGPS = Right(strVerGPS, 2)   ' Oddelit Minuty od Degrees  ... od "3138" vrat 38
                                 strVerGPS = Left(Right(strVerGPS, 4), 2)                           ' Oddelit stupne od Minut ako 31 ak sme strDesGPS nahncad rozdelili na  Minutes a desatinnu cast ...
                                 '
-                                strLat = CDec(C_Help.ConvertStringToDecimal(strVerGPS) + (C_Help.ConvertStringToDecimal(strDesGPS & "," & strDesU) / 60.0))     ' Formula na prepocet decimal degrees *DD*  "31.38..... "   
+                                decLat = CDec(C_Help.ConvertStringToDecimal(strVerGPS) + (C_Help.ConvertStringToDecimal(strDesGPS & "," & strDesU) / 60.0))     ' Formula na prepocet decimal degrees *DD*  "31.38..... "   
                                 ' *************************** Zemepisna dlzka  Longitude   ************************************************
                                 ' *** Zemepisná dĺžka sa vyjadruje v rozsahu  0–180 stupňov východne (E)  alebo západne (W) od Greenwich meridianu
                                 strVerGPS = "0000" & strRow(4) '  "01644.1280504"
@@ -299,7 +299,7 @@ Public Class GPSReader
                                 strDesGPS = Right(strVerGPS, 2)   ' Oddelit Minuty od Degrees  ... z "1644" vrat 44
                                 strVerGPS = Left(Right(strVerGPS, 4), 2)                           ' Oddelit stupne od Minut ako 16 ak sme strDesGPS nahncad rozdelili na  Minutes a desatinnu cast ...
                                 '
-                                strLong = CDec(C_Help.ConvertStringToDecimal(strVerGPS) + (C_Help.ConvertStringToDecimal(strDesGPS & "," & strDesU) / 60.0))     ' Formula na prepocet decimal degrees *DD*
+                                decLong = CDec(C_Help.ConvertStringToDecimal(strVerGPS) + (C_Help.ConvertStringToDecimal(strDesGPS & "," & strDesU) / 60.0))     ' Formula na prepocet decimal degrees *DD*
                                 '
                                 Dim strNrOfSattelites As String = strRow(7)
                                 Dim strFixStatus As String = strRow(6)    ' GPS Fix indicates 0 = Invalid, 1 = Valid SPS, 2 = Valid DGPS, 3 = Valid PPS.
@@ -315,7 +315,7 @@ Public Class GPSReader
                                 strHDOP = strHDopSplit(strHDopSplit.Count - 2)
                             End If
 
-                            Dim PositionResult As GpsDataPort = New GpsDataPort(New GMap.NET.PointLatLng(Convert.ToDouble(strLat), Convert.ToDouble(strLong)), GetAccurancyByHDOP(strHDOP))
+                            Dim PositionResult As GpsDataPort = New GpsDataPort(New GMap.NET.PointLatLng(Convert.ToDouble(decLat), Convert.ToDouble(decLong)), GetAccurancyByHDOP(strHDOP))
                             Dim SignalStrength As Object = GetSignalStrengthByHDOP(strHDOP)
                             ' A class-1 reading ends the search at once. Otherwise the first
                             ' reading of the best class 2 or 3 is kept, because a tie does not
