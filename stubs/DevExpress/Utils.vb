@@ -298,8 +298,7 @@ Namespace DevExpress.Utils.Menu
             RaiseEvent Click(Me, EventArgs.Empty)
         End Sub
         Friend Overridable Function ToItem() As ToolStripItem
-            Dim t As New ToolStripMenuItem(Caption, Image, Sub() PerformClick()) With {.Enabled = Enabled}
-            Return t
+            Return New ToolStripMenuItem(Caption, Image, Sub() PerformClick()) With {.Enabled = Enabled}
         End Function
     End Class
 

@@ -964,7 +964,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Public Overrides Sub RestoreLayoutFromStream(stream As Stream)
             For Each e In XElement.Load(stream).Elements("Column")
-                Dim c = Columns(CStr(e.@Field))
+                Dim c = Columns(e.@Field)
                 If c Is Nothing Then Continue For
                 c.VisibleIndex = CInt(e.@Index) : c.Width = CInt(e.@Width) : c.Visible = CBool(e.@Visible)
             Next

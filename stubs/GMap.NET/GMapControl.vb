@@ -222,7 +222,7 @@ Namespace GMap.NET.WindowsForms
             Return True
         End Function
 
-        ''' <summary>Finding a place by its name needs a geocoding server; the stand-in has none, so the position stays.</summary>
+        ''' <summary>Finds the place through the map's geocoding provider (the places file) and centres on it when found.</summary>
         Public Function SetPositionByKeywords(keys As String) As GeoCoderStatusCode
             Dim status As GeoCoderStatusCode = GeoCoderStatusCode.Unknow
             Dim gp As GeocodingProvider = TryCast(MapProvider, GeocodingProvider)
