@@ -217,6 +217,9 @@ Public Class C_MailClient
                         Catch ex As Exception
                             AddErrorMsg("Fehler: " & vbNewLine & vbNewLine & ex.ToString)
                             RaiseEvent OnEmailSended(_mailData, False, ex.Message)
+                        Finally
+                            mMail.Dispose()
+                            Client.Dispose()
                         End Try
                     End If 'send
                 End If
