@@ -39,7 +39,7 @@ Public Class C_WebMail
 
 
             ' autorisation SMTP
-            Dim smtp As New SmtpClient
+            Using smtp As New SmtpClient
             Dim Credentials As New NetworkCredential With {.UserName = _userName, .Password = _password}
             smtp.UseDefaultCredentials = False
             smtp.Credentials = Credentials
@@ -47,7 +47,7 @@ Public Class C_WebMail
             smtp.Port = _port
 
             ' creation du mail
-            Dim Msg As New MailMessage With {.From = adressFrom}
+            Using Msg As New MailMessage With {.From = adressFrom}
 
             ' ajout du destinataire
             Dim strDest() As String = Split(pAdressTo, ";")
@@ -86,6 +86,8 @@ Public Class C_WebMail
 
             ' envoi
             smtp.Send(Msg)
+            End Using
+            End Using
         Catch ex As SmtpException
             sErreur = "Smtp exception: " & ex.ToString
         Catch ex As Exception
