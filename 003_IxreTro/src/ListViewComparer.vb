@@ -87,9 +87,10 @@ Public Class ListViewComparer
 
 
 		' Compare the two items as date
-		If DateTime.TryParse(str1, dt1) Then
-			' Both values must parse as dates, using the current culture; otherwise try
-			' numbers, then text.
+		If Not (Double.TryParse(str1, Globalization.NumberStyles.Float, Nothing, lng1) AndAlso Double.TryParse(str2, Globalization.NumberStyles.Float, Nothing, lng2)) AndAlso DateTime.TryParse(str1, dt1) Then
+			' Both values must parse as dates, using the current culture, and not both as
+			' numbers without group separators (de-DE reads "15.03.2024" as a date but "1,5" as a
+			' number); otherwise try numbers, then text.
 			If DateTime.TryParse(str2, dt2) Then
 				Return dt1.CompareTo(dt2) * nSortOrder
 			End If

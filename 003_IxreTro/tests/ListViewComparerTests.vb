@@ -22,6 +22,10 @@ Public Class ListViewComparerTests
             Assert.Equal("100 10 9", Sorted(SortOrder.Descending, "100", "9", "10"))
             Assert.Equal("a B c", Sorted(SortOrder.Ascending, "c", "B", "a"))
             Assert.Equal("9 10 x", Sorted(SortOrder.Ascending, "x", "9", "10"))
+            ' Under de-DE short decimals such as 1,5 also parse as dates (1 May); dates there also parse as grouped numbers.
+            Thread.CurrentThread.CurrentCulture = New CultureInfo("de-DE")
+            Assert.Equal("1,12 1,5", Sorted(SortOrder.Ascending, "1,5", "1,12"))
+            Assert.Equal("15.03.2024 01.04.2024", Sorted(SortOrder.Ascending, "01.04.2024", "15.03.2024"))
         Finally
             Thread.CurrentThread.CurrentCulture = old
         End Try
