@@ -51,8 +51,11 @@ Public Class MessageBoxForm
             '  ja,nein
             _Typ = MsgBoxTyp.Sicher
             picInfomation.Image = Drawing.SystemIcons.Exclamation.ToBitmap()
-            _ActiveButton = IIf(Microsoft.VisualBasic.Left$(Microsoft.VisualBasic.Right$(TypBinary, 9), 1) = "1", 1, 2)
-            _ActiveButton = 1
+            If Microsoft.VisualBasic.Left$(Microsoft.VisualBasic.Right$(TypBinary.PadLeft(9, "0"c), 9), 1) = "1" Then
+                _ActiveButton = 1
+            ElseIf _ActiveButton = 0 Then
+                _ActiveButton = 2
+            End If
             ' FirstButton is the form's CancelButton, so Esc answers "Nein" in a Yes/No box.
             FirstButton.Text = "Nein"
             SecondButton.Visible = True
