@@ -278,8 +278,9 @@ Public Class ucGridHelp
             ' Int32.MinValue is the grid's invalid row handle, returned when no key matches. The
             ' old selection is cleared only once, at the first match, so a key list without any
             ' match keeps it.
-            row = gvHelp.LocateByDisplayText(0, gvHelp.Columns(0), ids(arcount))
-            If row <> Int32.MinValue Then
+            Dim located As Integer = gvHelp.LocateByDisplayText(0, gvHelp.Columns(0), ids(arcount))
+            If located <> Int32.MinValue Then
+                row = located
                 If bInit = False Then
                     bInit = True
                     'Alle selektierten löschen...
@@ -458,6 +459,7 @@ Public Class ucGridHelp
     End Sub
 
     Public Sub InitData(findFilterColumns As List(Of DevExpress.XtraEditors.Controls.ImageComboBoxItem))
+        cbFindFilterColumns.Properties.Items.Clear()
         cbFindFilterColumns.Properties.Items.AddRange(findFilterColumns)
         updateValues = True
         icbFindPanelBehavior.EditValue = gvHelp.OptionsFind.Behavior
