@@ -169,7 +169,12 @@ Class AppMgr
             Dim p As Process
             For Each p In pros1
                 If p.Id <> currentPro1.Id Then
-                    If p.MainModule.FileName = currentPro1.MainModule.FileName Then
+                    Dim sameFile As Boolean = False
+                    Try
+                        sameFile = (p.MainModule.FileName = currentPro1.MainModule.FileName)
+                    Catch ex As Exception
+                    End Try
+                    If sameFile Then
                         Try
                             p.Kill()
                         Catch ex As Exception
