@@ -33,7 +33,8 @@ Public Class C_Layout
 
     ''' <summary>
     ''' Nested containers are searched before the caller compares its own children, and because
-    ''' RequiredCheck is ByRef, a False from any level stops all deeper searches. Within one level,
+    ''' RequiredCheck is ByRef, a False from any level stops all deeper searches and the callers'
+    ''' own reports, so only one message is shown. Within one level,
     ''' the empty required field with the lowest TabIndex wins and gets the message and focus.
     ''' </summary>
     Private Shared Sub RequiredCheckRecursive(ByRef RequiredCheck As Boolean, ByVal errCode As String, ByVal ctrlCol As Windows.Forms.Control.ControlCollection)
@@ -107,7 +108,7 @@ Public Class C_Layout
                 End Select
             Next
             'fehlerausgabe
-            If Not IsNothing(m_Control) Then
+            If RequiredCheck AndAlso Not IsNothing(m_Control) Then
                 C_MssgBox.ucMssgBox("Feld ist pflicht. " & IIf(m_ErrMessage = "", "", String.Format("  [{0}]", m_ErrMessage)), C_MssgBox.ucMssgBoxTyp.Fehler, "", "")
                 m_Control.Focus()
                 RequiredCheck = False
@@ -298,6 +299,8 @@ Public Class C_Layout
         ' The image is drawn 4 pixels short on each axis, which leaves an empty strip along the
         ' right and bottom edges.
         g.DrawImage(oBitmap, 0, 0, (nBitmap.Width - 4), (nBitmap.Height - 4))
+        g.Dispose()
+        oBitmap.Dispose()
         Return nBitmap
     End Function
 End Class
