@@ -76,6 +76,8 @@ Public Class C_PrintXtra
 
                 strOut = strPath + "\Export.pdf"
                 plc.PrintingSystemBase.ExportToPdf(strOut)
+                plc.Dispose()
+                ps.Dispose()
             Case "bbiExportToRTF"
                 strOut = strPath + "\Export.rtf"
                 gv.ExportToRtf(strOut)
