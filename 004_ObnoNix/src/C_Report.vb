@@ -8,8 +8,8 @@ Public Class C_Report
 
     ''' <summary>
     ''' Returns False when the folder or the old file cannot be handled, or when either required
-    ''' table is missing. True only means InitReportXML ran. It writes no file when no transport
-    ''' matches.
+    ''' table is missing. True only when InitReportXML wrote the file, which it does not when no
+    ''' transport matches.
     ''' </summary>
     Public Shared Function CreateReportXML(LieferNr As String) As Boolean
         Dim blnReturn As Boolean = False
@@ -33,7 +33,7 @@ Public Class C_Report
         ' Both tables are required, because InitReportXML reads them without checking.
         If Not theDs Is Nothing AndAlso (theDs.Tables.Contains("DISPOSITION") And theDs.Tables.Contains("AUFTRAG_TRANSPORT")) Then
             Call InitReportXML(strXMLPath & "\repDispTrans.xml", LieferNr, theDs)
-            blnReturn = True
+            blnReturn = IO.File.Exists(strXMLPath & "\repDispTrans.xml")
         End If
         Return blnReturn
     End Function
