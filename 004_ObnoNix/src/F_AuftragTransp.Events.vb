@@ -206,7 +206,7 @@ Partial Public Class F_AuftragTransp
         Dim dMengeNow As Decimal = 0
         If bbiNeu.Tag <> "NEW" AndAlso gvTransport.Columns("TRANS_GUID") IsNot Nothing AndAlso gvTransport.FocusedRowHandle >= 0 Then
             Dim strGUID As String = gvTransport.GetDataRow(gvTransport.FocusedRowHandle)("TRANS_GUID")
-            dMengeNow = gvTransport.GetDataRow(gvTransport.FocusedRowHandle)("TRANS_KUBATUR")
+            If Not IsDBNull(gvTransport.GetDataRow(gvTransport.FocusedRowHandle)("TRANS_KUBATUR")) Then dMengeNow = gvTransport.GetDataRow(gvTransport.FocusedRowHandle)("TRANS_KUBATUR")
         End If
         Dim DmengeDB As Decimal = 0
         Dim addRows() As DataRow = ds.Tables("DISPOSITION").Select("ID=" & ID_DISP)

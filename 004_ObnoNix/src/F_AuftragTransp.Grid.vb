@@ -222,9 +222,9 @@ Partial Public Class F_AuftragTransp
         ' DataRowCount counts only the rows the view shows, so an active filter also narrows the
         ' total.
         For ii = 0 To gvTransport.DataRowCount - 1
-            ' Every TRANS_KUBATUR must hold a number. An empty or DBNull value turns into "" and
-            ' makes CDbl throw.
-            decSum += CDbl(gvTransport.GetDataRow(ii)("TRANS_KUBATUR").ToString)
+            ' An empty or DBNull TRANS_KUBATUR turns into "" and adds nothing to the total.
+            Dim sKubatur As String = gvTransport.GetDataRow(ii)("TRANS_KUBATUR").ToString
+            If sKubatur <> "" Then decSum += CDbl(sKubatur)
         Next
         ' For transported quantities of 12.5 and 7.25, the title ends with "(Menge: 19.75)", using
         ' the decimal separator of the current culture.

@@ -308,5 +308,13 @@ Public Class TransportTests
               End Function)
         Assert.False(CBool(auswahl))
         Assert.Equal("10", ids)
+        ' a stored entry without a quantity: the note still opens, the entry counts 0
+        SavedNote()
+        Dim ds = Local()
+        ds.Tables("AUFTRAG_TRANSPORT").Select("LIEFERSCHEIN_NR = '120'")(0)("KUBATUR") = DBNull.Value
+        C_DataSet.SaveDs(C_DataSet.DataFile, ds)
+        Dim title As String = ""
+        Note("120", "", Sub(f) title = f.Text)
+        Assert.Contains("(Menge: 0,00)", title)
     End Sub
 End Class
