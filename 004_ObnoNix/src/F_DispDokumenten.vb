@@ -73,7 +73,7 @@ Public Class F_DispDokumenten
                     Dim SOURCE_POL() As DataRow = ds.Tables.Item("POLTER_DOKUMENTE").Select("ID =" & strKeyDoc)
                     If SOURCE_POL.Count > 0 Then
                         Try
-                            If SOURCE_POL(0).Item("DOKUMENT_FILE") Is Nothing Then
+                            If SOURCE_POL(0).IsNull("DOKUMENT_FILE") Then
                                 Exit Sub
                             End If
                             If System.IO.Directory.Exists(C_Help.GetDruckDirectory) = False Then
@@ -124,7 +124,7 @@ Public Class F_DispDokumenten
                     Dim SOURCE_POL() As DataRow = ds.Tables.Item("DISPOSITION_DOKUMENTE").Select("ID =" & strKeyDoc)
                     If SOURCE_POL.Count > 0 Then
                         Try
-                            If SOURCE_POL(0).Item("DOKUMENT_FILE") Is Nothing Then
+                            If SOURCE_POL(0).IsNull("DOKUMENT_FILE") Then
                                 Exit Sub
                             End If
                             If System.IO.Directory.Exists(C_Help.GetDruckDirectory) = False Then

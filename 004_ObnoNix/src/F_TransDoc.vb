@@ -276,7 +276,7 @@ Public Class F_TransDoc
             Dim dRows() As DataRow = dS.Tables("TRANSPORT_DOKUMENTE").Select("GUID ='" & Replace(strGuid, "'", "''") & "'")
             If dRows.Count > 0 Then
                 Try
-                    If dRows(0)("DOKUMENT_FILE") Is Nothing Then Exit Sub
+                    If dRows(0).IsNull("DOKUMENT_FILE") Then Exit Sub
                     ' The stored name becomes the file name under the default path. An existing
                     ' file of that name is overwritten before the shell opens it with its
                     ' associated program.
