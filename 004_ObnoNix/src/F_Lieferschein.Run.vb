@@ -108,9 +108,7 @@ Partial Public Class F_Lieferschein
         Call EnableButtons(True)
 
         ' Every GPS update passes only the horizontal accuracy on to the signal display.
-        AddHandler GPSReader.Instance.GpsDataChanged, Sub(gpsData As GpsData)
-                                                          SetSignalStrangeByHAccurancy(gpsData.GpsAccuracy)
-                                                      End Sub
+        AddHandler GPSReader.Instance.GpsDataChanged, AddressOf OnGpsDataChanged
 
         ' AutoSync is in seconds, so 30 gives a 30000 ms interval. Zero or less turns auto sync
         ' off.
@@ -121,6 +119,11 @@ Partial Public Class F_Lieferschein
         End If
 
         MyBase.ShowDialog()
+        RemoveHandler GPSReader.Instance.GpsDataChanged, AddressOf OnGpsDataChanged
+    End Sub
+
+    Private Sub OnGpsDataChanged(gpsData As GpsData)
+        SetSignalStrangeByHAccurancy(gpsData.GpsAccuracy)
     End Sub
 
     Private Sub SynchronizeData_Tick(sender As Object, e As EventArgs)
