@@ -45,9 +45,9 @@ Partial Public Class F_Lieferschein
             ' and not "0"; the arrays are cut to these rows below.
             If CBool(dtTemp.Rows(i).Item("AUSWAHL")) = True AndAlso Not dtTemp.Rows(i).Item("PID").ToString = "0" AndAlso (dtTemp.Rows(i).Item("KOORDINATE_X").ToString() <> "" And dtTemp.Rows(i).Item("KOORDINATE_X").ToString() <> "0" And dtTemp.Rows(i).Item("KOORDINATE_Y").ToString() <> "" And dtTemp.Rows(i).Item("KOORDINATE_Y").ToString() <> "0") Then
                 ' A value pair with no decimal separator is read as integer grid values and goes
-                ' through CH1903_WGS84; any comma or dot in both values takes the decimal branch
+                ' through CH1903_WGS84; any comma or dot in either value takes the decimal branch
                 ' instead.
-                If (InStr(dtTemp.Rows(i).Item("KOORDINATE_X").ToString(), ",") = 0 Or InStr(dtTemp.Rows(i).Item("KOORDINATE_Y").ToString(), ",") = 0) And (InStr(dtTemp.Rows(i).Item("KOORDINATE_X").ToString(), ".") = 0 Or InStr(dtTemp.Rows(i).Item("KOORDINATE_Y").ToString(), ".") = 0) Then
+                If (InStr(dtTemp.Rows(i).Item("KOORDINATE_X").ToString(), ",") = 0 And InStr(dtTemp.Rows(i).Item("KOORDINATE_Y").ToString(), ",") = 0) And (InStr(dtTemp.Rows(i).Item("KOORDINATE_X").ToString(), ".") = 0 And InStr(dtTemp.Rows(i).Item("KOORDINATE_Y").ToString(), ".") = 0) Then
                     Dim intX As Integer = dtTemp.Rows(i).Item("KOORDINATE_X")
                     Dim intY As Integer = dtTemp.Rows(i).Item("KOORDINATE_Y")
                     CH1903_WGS84(intX, intY, x, y)

@@ -97,7 +97,7 @@ Partial Public Class F_Lieferschein
                         ' When neither value has a decimal separator, the coordinates are taken as
                         ' CH1903 grid values rather than degrees. They are converted, and the
                         ' converted values are expected back in w84X and w84Y.
-                        If ((InStr(myDataSet.Tables("DISPOSITION").Rows(k)("KOORDINATE_X").ToString, ",") = 0) Or (InStr(myDataSet.Tables("DISPOSITION").Rows(k)("KOORDINATE_Y").ToString, ",") = 0)) And ((InStr(myDataSet.Tables("DISPOSITION").Rows(k)("KOORDINATE_X").ToString, ".") = 0) Or (InStr(myDataSet.Tables("DISPOSITION").Rows(k)("KOORDINATE_Y").ToString, ".") = 0)) And (myDataSet.Tables("DISPOSITION").Rows(k)("KOORDINATE_X").ToString <> "") And (myDataSet.Tables("DISPOSITION").Rows(k)("KOORDINATE_Y").ToString <> "") Then
+                        If ((InStr(myDataSet.Tables("DISPOSITION").Rows(k)("KOORDINATE_X").ToString, ",") = 0) And (InStr(myDataSet.Tables("DISPOSITION").Rows(k)("KOORDINATE_Y").ToString, ",") = 0)) And ((InStr(myDataSet.Tables("DISPOSITION").Rows(k)("KOORDINATE_X").ToString, ".") = 0) And (InStr(myDataSet.Tables("DISPOSITION").Rows(k)("KOORDINATE_Y").ToString, ".") = 0)) And (myDataSet.Tables("DISPOSITION").Rows(k)("KOORDINATE_X").ToString <> "") And (myDataSet.Tables("DISPOSITION").Rows(k)("KOORDINATE_Y").ToString <> "") Then
                             Dim InputX As Integer = myDataSet.Tables("DISPOSITION").Rows(k)("KOORDINATE_X")
                             Dim InputY As Integer = myDataSet.Tables("DISPOSITION").Rows(k)("KOORDINATE_Y")
 
@@ -306,11 +306,11 @@ Partial Public Class F_Lieferschein
                 Call Connect()
             Else
                 Try
-                    ' AppActivate throws when no window has this exact title. The catch then runs
-                    ' this handler again from the start, including the data hand-over.
+                    ' AppActivate throws when no window has this exact title. The catch then shows
+                    ' a message.
                     AppActivate("LOGIBALL Business Navigator")
                 Catch ex As Exception
-                    bbiLogiball.PerformClick()
+                    Call C_MssgBox.ucMssgBox("Logiball Navigator konnte nicht aktiviert werden.", C_MssgBox.ucMssgBoxTyp.Info, "", "")
                 End Try
             End If
 

@@ -297,11 +297,10 @@ Public Class ucLieferscheinDX
                 Connect()
             Else
                 Try
-                    ' If no window with this title can be activated, the whole handler runs again
-                    ' through PerformClick.
+                    ' If no window with this title can be activated, a message says so.
                     AppActivate("LOGIBALL Business Navigator")
                 Catch ex As Exception
-                    bbiLogiball.PerformClick()
+                    C_MssgBox.ucMssgBox("Logiball Navigator konnte nicht aktiviert werden.", C_MssgBox.ucMssgBoxTyp.Info, "", "")
                 End Try
 
 
@@ -421,10 +420,10 @@ Public Class ucLieferscheinDX
                     ' A placemark needs a non-zero PID and both coordinates non-zero. Rows that
                     ' fail this add nothing and do not count toward MyMarkerCount.
                     If myDataSet.Tables("DISPOSITION").Rows(i).Item("PID") <> 0 And OutLatitude <> 0 And OutLongitude <> 0 Then
-                        ' Same split as in FindKoordinate: a pair is read as decimal numbers only
-                        ' when both values contain a comma, or both contain a dot. Any other pair
-                        ' is converted with C_Maps.CH1903_WGS84.
-                        If ((InStr(myDataSet.Tables("DISPOSITION").Rows(i).Item("KOORDINATE_X").ToString, ",") = 0 Or InStr(myDataSet.Tables("DISPOSITION").Rows(i).Item("KOORDINATE_Y").ToString, ",") = 0) And (InStr(myDataSet.Tables("DISPOSITION").Rows(i).Item("KOORDINATE_X").ToString, ".") = 0 Or InStr(myDataSet.Tables("DISPOSITION").Rows(i).Item("KOORDINATE_Y").ToString, ".") = 0)) And myDataSet.Tables("DISPOSITION").Rows(i).Item("KOORDINATE_X").ToString <> "" And myDataSet.Tables("DISPOSITION").Rows(i).Item("KOORDINATE_Y").ToString <> "" Then
+                        ' Same split as in FindKoordinate: a pair is converted with
+                        ' C_Maps.CH1903_WGS84 only when neither value contains a comma or a dot.
+                        ' Any other pair is read as decimal numbers.
+                        If ((InStr(myDataSet.Tables("DISPOSITION").Rows(i).Item("KOORDINATE_X").ToString, ",") = 0 And InStr(myDataSet.Tables("DISPOSITION").Rows(i).Item("KOORDINATE_Y").ToString, ",") = 0) And (InStr(myDataSet.Tables("DISPOSITION").Rows(i).Item("KOORDINATE_X").ToString, ".") = 0 And InStr(myDataSet.Tables("DISPOSITION").Rows(i).Item("KOORDINATE_Y").ToString, ".") = 0)) And myDataSet.Tables("DISPOSITION").Rows(i).Item("KOORDINATE_X").ToString <> "" And myDataSet.Tables("DISPOSITION").Rows(i).Item("KOORDINATE_Y").ToString <> "" Then
                             Dim MyNORD As Integer = CInt(myDataSet.Tables("DISPOSITION").Rows(i).Item("KOORDINATE_X"))
                             Dim MyOST As Integer = CInt(myDataSet.Tables("DISPOSITION").Rows(i).Item("KOORDINATE_Y"))
                             Dim MyLAT As Double = CDbl(OutLatitude)
@@ -544,7 +543,7 @@ Public Class ucLieferscheinDX
         For iRows = 0 To MyTable.Rows.Count - 1
             If CBool(MyTable.Rows(iRows).Item("AUSWAHL")) = True Then
                 If MyTable.Rows(iRows).Item("KOORDINATE_X").ToString <> "" And MyTable.Rows(iRows).Item("KOORDINATE_X").ToString <> "0" And (MyTable.Rows(iRows).Item("KOORDINATE_Y").ToString <> "" And (MyTable.Rows(iRows).Item("KOORDINATE_Y").ToString <> "0")) Then
-                    If ((InStr(MyTable.Rows(iRows).Item("KOORDINATE_X").ToString, ",") = 0 Or InStr(MyTable.Rows(iRows).Item("KOORDINATE_Y").ToString, ",") = 0) And (InStr(MyTable.Rows(iRows).Item("KOORDINATE_X").ToString, ".") = 0 Or InStr(MyTable.Rows(iRows).Item("KOORDINATE_Y").ToString, ".") = 0)) Then
+                    If ((InStr(MyTable.Rows(iRows).Item("KOORDINATE_X").ToString, ",") = 0 And InStr(MyTable.Rows(iRows).Item("KOORDINATE_Y").ToString, ",") = 0) And (InStr(MyTable.Rows(iRows).Item("KOORDINATE_X").ToString, ".") = 0 And InStr(MyTable.Rows(iRows).Item("KOORDINATE_Y").ToString, ".") = 0)) Then
                         C_Maps.CH1903_WGS84(CInt(MyTable.Rows(iRows).Item("KOORDINATE_X")), CInt(MyTable.Rows(iRows).Item("KOORDINATE_Y")), Nord, Ost)
                     Else
                         Nord = CDbl(Replace(MyTable.Rows(iRows).Item("KOORDINATE_X").ToString, ".", ","))
@@ -865,11 +864,11 @@ Public Class ucLieferscheinDX
             If CBool(MyTable.Rows(iRows).Item("AUSWAHL")) = True Then
                 If MyTable.Rows(iRows).Item("KOORDINATE_X").ToString <> "" And MyTable.Rows(iRows).Item("KOORDINATE_X").ToString <> "0" And (MyTable.Rows(iRows).Item("KOORDINATE_Y").ToString <> "" And (MyTable.Rows(iRows).Item("KOORDINATE_Y").ToString <> "0")) Then
 
-                    ' Only a pair where both values contain a comma, or both contain a dot, is
-                    ' read as decimal numbers. Any other pair is cast to Integer and passed
-                    ' through C_Maps.CH1903_WGS84. For example, "612345"/"267890" goes through the
+                    ' Only a pair where neither value contains a comma or a dot is cast to
+                    ' Integer and passed through C_Maps.CH1903_WGS84. Any other pair is read as
+                    ' decimal numbers. For example, "612345"/"267890" goes through the
                     ' conversion, and "47.1"/"8.2" does not.
-                    If ((InStr(MyTable.Rows(iRows).Item("KOORDINATE_X").ToString, ",") = 0 Or InStr(MyTable.Rows(iRows).Item("KOORDINATE_Y").ToString, ",") = 0) And (InStr(MyTable.Rows(iRows).Item("KOORDINATE_X").ToString, ".") = 0 Or InStr(MyTable.Rows(iRows).Item("KOORDINATE_Y").ToString, ".") = 0)) Then
+                    If ((InStr(MyTable.Rows(iRows).Item("KOORDINATE_X").ToString, ",") = 0 And InStr(MyTable.Rows(iRows).Item("KOORDINATE_Y").ToString, ",") = 0) And (InStr(MyTable.Rows(iRows).Item("KOORDINATE_X").ToString, ".") = 0 And InStr(MyTable.Rows(iRows).Item("KOORDINATE_Y").ToString, ".") = 0)) Then
                         C_Maps.CH1903_WGS84(CInt(MyTable.Rows(iRows).Item("KOORDINATE_X")), CInt(MyTable.Rows(iRows).Item("KOORDINATE_Y")), Nord, Ost)
                         Nord = CDbl(Replace(CStr(Nord), ".", ","))
                         Ost = CDbl(Replace(CStr(Ost), ".", ","))

@@ -64,7 +64,7 @@ Public Module Stand
         ds.Tables.Add(t) : ds.Tables.Add(d)
         For i = 0 To n - 1
             Dim pid = {4, 9, 15, 21, 30}(i)
-            Dim xy = {"8.5", "47.3", "600000", "200000", "", "", "8.25", "47.05", "9,1", "46,8"}
+            Dim xy = {"8.5", "47.3", "600000", "200000", "", "", "8", "47.05", "9,1", "46,8"}
             Dim r = t.NewRow
             For Each c In "ID_WEBFIRMA_OWNER=1 POLTERNUMMER=P LISTE=L1 LOS=1 AUFTRAG=A7 HA=Fi GKL=2b STKL=L2 STK=12 LANGE=4 KUBATUR=20 REST_KUBATUR=20 EINHEIT=fm ORT=Wald WALDORT=Hang BAHNHOF=Bhf FARBE=Blue DIREKTION=00 GESPRITZT=false ADR_WALDTELEFON=0711 V_SWNAME=SaegeV ZERTIFIZIERUNG=PEFC".Split(" "c)
                 r(c.Split("="c)(0)) = c.Split("="c)(1)
@@ -396,6 +396,10 @@ Public Class LieferscheinTests
         ' Swiss Map not where the settings say: a message.
         Dim seen = List(Sub(f) Click(f, "bbiSwissMap"), setup:=Sub() S("SwissMap") = swiss & ".missing")
         Assert.Contains("nicht installiert", String.Join(" ", seen))
+        ' pile 21 in degrees on a whole degree (8) is not taken for Swiss grid values
+        List(Sub(f) Click(f, "bbiGoogleEarth"), setup:=Sub() ServiceData(4))
+        Dim c21 = Xml.Linq.XDocument.Load("googleEarth.kml").Descendants.Where(Function(e) e.Name.LocalName = "coordinates").Last.Value
+        Assert.StartsWith("8,47.05", c21)
     End Sub
 
     <Fact> Public Sub PilesOnTheMapWithMarkerClickAndTooltips()
