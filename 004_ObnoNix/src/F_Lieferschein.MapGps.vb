@@ -359,10 +359,10 @@ Partial Public Class F_Lieferschein
         ' through unchanged and ends up as bar 10, or 0 above 5000.
         Select Case value
             Case 0 To 50 : SetSignalStrange("1")
-            Case 51 To 80 : SetSignalStrange("2")
-            Case 81 To 150 : SetSignalStrange("5")
-            Case 151 To 300 : SetSignalStrange("10")
-            Case 301 To 500 : SetSignalStrange("20")
+            Case 50 To 80 : SetSignalStrange("2")
+            Case 80 To 150 : SetSignalStrange("5")
+            Case 150 To 300 : SetSignalStrange("10")
+            Case 300 To 500 : SetSignalStrange("20")
             Case Else : SetSignalStrange(value)
         End Select
     End Sub
