@@ -192,7 +192,7 @@ Partial Public Class F_Settings
                                     ' SEND_MAIL is "1" only when a template path is set and the
                                     ' box is checked. Without a template path the row gets 0
                                     ' whatever the box says.
-                                    var_row(0)("SEND_MAIL") = If(gvSWMail.GetDataRow(i)("TEMPLATE_PATH").ToString <> "", If(Not CBool(gvSWMail.GetDataRow(i)("SEND_MAIL")), "0", "1"), 0)
+                                    var_row(0)("SEND_MAIL") = If(gvSWMail.GetDataRow(i)("TEMPLATE_PATH").ToString <> "", If(IsDBNull(gvSWMail.GetDataRow(i)("SEND_MAIL")) OrElse Not CBool(gvSWMail.GetDataRow(i)("SEND_MAIL")), "0", "1"), 0)
                                 End If
                             Next
                         End With
