@@ -114,7 +114,13 @@ Partial Public Class F_Settings
             Dim strFileToExport As String = C_Settings.strSettingPath() 'Exportdatei / Zieldatei
 
             Dim xmlToExport As XDocument = XDocument.Load(strFileToExport) ' Exportdatei / Zieldatei
-            Dim xmlToImport As XDocument = XDocument.Load(strFileToImport)  'Importdatei
+            Dim xmlToImport As XDocument  'Importdatei
+            Try
+                xmlToImport = XDocument.Load(strFileToImport)
+            Catch ex As Exception
+                C_MssgBox.ucMssgBox("Ungültige Einstellungen xml-Datei.", C_MssgBox.ucMssgBoxTyp.Fehler, "", "")
+                Exit Sub
+            End Try
 
             Dim elementsExport As IEnumerable(Of XElement) = xmlToExport.Elements(XName.Get("DispTransSettings"))
             Dim elementsImport As IEnumerable(Of XElement) = xmlToImport.Elements(XName.Get("DispTransSettings"))
@@ -257,8 +263,9 @@ Partial Public Class F_Settings
         ElseIf e.KeyCode = Keys.Tab Then
             e.Handled = True
         Else
-            If recSubject.Text.Length > 150 Then
-                e.Handled = False
+            ' Past 150 characters only keys that delete, move the caret or use Ctrl go through.
+            If recSubject.Text.Length > 150 AndAlso e.KeyCode <> Keys.Back AndAlso e.KeyCode <> Keys.Delete AndAlso Not e.Control AndAlso (e.KeyCode < Keys.PageUp OrElse e.KeyCode > Keys.Down) Then
+                e.SuppressKeyPress = True
             End If
         End If
     End Sub
