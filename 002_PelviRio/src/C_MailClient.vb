@@ -201,10 +201,6 @@ Public Class C_MailClient
                             If MailEmlFilePath <> "" Then
                                 SaveMsgFile(mMail, MailEmlFilePath, False)
                             End If
-                            ' Disposing the message also disposes its attachments and alternate
-                            ' views, including the MailBodyView of _mailData.
-                            mMail.Dispose()
-                            Client.Dispose()
                             rc = True
                             RaiseEvent OnEmailSended(_mailData, True, "")
 
@@ -218,6 +214,8 @@ Public Class C_MailClient
                             AddErrorMsg("Fehler: " & vbNewLine & vbNewLine & ex.ToString)
                             RaiseEvent OnEmailSended(_mailData, False, ex.Message)
                         Finally
+                            ' Disposing the message also disposes its attachments and alternate
+                            ' views, including the MailBodyView of _mailData.
                             mMail.Dispose()
                             Client.Dispose()
                         End Try
