@@ -114,6 +114,7 @@ Public Class c_format
         Dim valueBracket As Integer
         Dim valueEqual As Boolean
         Dim isSET As Boolean
+        Dim valueQuote As Boolean
 
         Result = ""
         fldSQL = ""
@@ -126,11 +127,13 @@ Public Class c_format
             If Mid(p_strSQL, cnt, 5) = " SET " Then
                 isSET = True
             End If
-            If isSET = True Then
-                If Mid(p_strSQL, cnt, 1) = "=" Then
+            ' Inside a quoted value "=", "(", ")" and "," are text, and the value ends only at a quote.
+            valueQuote = valueEqual And Left(Mid(fldSQL, 2).Trim(), 1) = "'"
+            If isSET = True And Not valueQuote Then
+                If Mid(p_strSQL, cnt, 1) = "=" And valueBracket = 0 Then
                     valueEqual = True
-                    ' Capture restarts at each "=", so the "=" itself is the first captured
-                    ' character and is dropped again by Mid(fldSQL, 2).
+                    ' Capture restarts at each "=" outside a quoted or bracketed value, so the "="
+                    ' itself is the first captured character and is dropped again by Mid(fldSQL, 2).
                     fldSQL = ""
                 ElseIf Mid(p_strSQL, cnt, 1) = "(" Then
                     valueBracket = valueBracket + 1
@@ -141,7 +144,7 @@ Public Class c_format
             If valueEqual = True Then
                 fldSQL = fldSQL & Mid(p_strSQL, cnt, 1)
                 'update value is caught, if next is ',' it mean that value inside bracket
-                If valueBracket = 0 And ((Mid(p_strSQL, cnt + 1).Trim() = "") Or (Mid(Mid(p_strSQL, cnt + 1).Trim(), 1, 1) = ",") Or (Mid(Mid(p_strSQL, cnt + 1).Trim().ToUpper(), 1, 6) = "WHERE ") Or (Mid(Mid(p_strSQL, cnt + 1).Trim().ToUpper(), 1, 5) = "FROM ")) Then
+                If valueBracket = 0 And (Not valueQuote Or Mid(p_strSQL, cnt, 1) = "'") And ((Mid(p_strSQL, cnt + 1).Trim() = "") Or (Mid(Mid(p_strSQL, cnt + 1).Trim(), 1, 1) = ",") Or (Mid(Mid(p_strSQL, cnt + 1).Trim().ToUpper(), 1, 6) = "WHERE ") Or (Mid(Mid(p_strSQL, cnt + 1).Trim().ToUpper(), 1, 5) = "FROM ")) Then
                     ' Captured text is rewritten as " = value" instead of being copied through.
                     valueSQL = Mid(fldSQL, 2).Trim()
                     If valueSQL = "" Or valueSQL = "''" Then

@@ -159,6 +159,12 @@ Public Class PelviRioTests
         Dim sql = "UPDATE Polter SET Name='O'Brien', Menge=1.5, Info='' WHERE ID=3"
         c_format.to_sqlUpdate(sql)
         Assert.Equal("UPDATE Polter SET Name = 'O''Brien', Menge = 1.5, Info = NULL WHERE ID=3", Replace(sql, "  ", " "))
+        sql = "UPDATE Polter SET Adresse='Weg 1, Bern', Info='a=b' WHERE ID=3"
+        c_format.to_sqlUpdate(sql)
+        Assert.Equal("UPDATE Polter SET Adresse = 'Weg 1, Bern', Info = 'a=b' WHERE ID=3", Replace(sql, "  ", " "))
+        sql = "UPDATE Polter SET Menge=(SELECT MAX(M) FROM T WHERE ID=2) WHERE ID=3"
+        c_format.to_sqlUpdate(sql)
+        Assert.Equal("UPDATE Polter SET Menge = (SELECT MAX(M) FROM T WHERE ID=2) WHERE ID=3", Replace(sql, "  ", " "))
     End Sub
 
     Public Class Truck
