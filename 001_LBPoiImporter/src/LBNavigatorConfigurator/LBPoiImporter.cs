@@ -216,10 +216,15 @@ namespace LBNavigatorConfigurator {
                             elementsError++;
                         }
 
-                        // Only name and userData are freed here, and this happens after each
-                        // record whether parsing succeeded or not.
+                        // The record's strings are freed after each record, whether parsing
+                        // succeeded or not.
                         Marshal.FreeHGlobal(poi.name);
                         Marshal.FreeHGlobal(poi.userData);
+                        Marshal.FreeHGlobal(poi.categoryName);
+                        Marshal.FreeHGlobal(poi.label);
+                        Marshal.FreeHGlobal(poi.actionText);
+                        Marshal.FreeHGlobal(poi.tel1);
+                        Marshal.FreeHGlobal(poi.tel2);
                     }
                 }
             }
