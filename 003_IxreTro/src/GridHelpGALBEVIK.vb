@@ -194,7 +194,7 @@ Public Class GridHelpGALBEVIK
     End Sub
 
     Private Sub ListView1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ListView1.KeyDown
-        If e.KeyCode = Keys.Delete Then lFind.Text = ""
+        If e.KeyCode = Keys.Delete Then lFind.Text = "" : ListView1.Items.Clear() : FillListViewWithOriginalData()
     End Sub
     Private Function IsItemValid(item As ListViewItem, value As String) As Boolean
         For Each item2 As ListViewItem.ListViewSubItem In item.SubItems

@@ -11,12 +11,16 @@ Public Class LookupTests
         Dim gh As New GridHelp With {.ValueMultiselect = False}
         WhenShown(Of GridHelp)(Sub(f)
                                    seen = f.ListView1.SelectedItems(0).Tag & "|" & f.ListView1.Columns(0).Text
+                                   ' Delete clears the filter and shows every row again
+                                   CallPrivate(f, "SelectLOV_Fendario", New KeyPressEventArgs("B"c))
+                                   CallPrivate(f.ListView1, "OnKeyDown", New KeyEventArgs(Keys.Delete))
+                                   seen &= "|" & f.lFind.Text & "|" & Items(f)
                                    For Each c In "GAM" : CallPrivate(f, "SelectLOV_Fendario", New KeyPressEventArgs(c)) : Next
                                    seen &= "|" & Items(f)
                                    f.bOK.PerformClick()
                                End Sub)
         Assert.True(gh.Run("DE", "Lager", 2, Table(), "", 0, 0, 200, 800, 0, 0, 140))
-        Assert.Equal("2|Kurztext|Gamma", seen)
+        Assert.Equal("2|Kurztext||Alpha,Beta,Gamma|Gamma", seen)
         Assert.Equal("3|Gamma|dritter", gh.ValueID & "|" & gh.Value & "|" & gh.ValueLong)
         Assert.Matches("^\d+;\d+;-?\d+;-?\d+;\d+;\d+$", gh.ValueModel)
     End Sub
