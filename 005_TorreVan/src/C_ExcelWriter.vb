@@ -344,6 +344,8 @@ Partial Public Class C_ExcelWriter
             End With
         Next
         For r = 0 To dgv.Rows.Count - 1
+            ' The empty row for adding new rows has no bound item and is not exported.
+            If dgv.Rows(r).IsNewRow Then Continue For
             Dim drow As DataRow = dt.NewRow
             For c = 0 To dt.Columns.Count - 1
                 ' Values come from each row's bound DataRowView, so the export follows the grid's

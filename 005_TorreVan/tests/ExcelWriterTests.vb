@@ -27,7 +27,7 @@ Public Class ExcelWriterTests
         Dim x As New C_ExcelWriter(F("out.xlsx")), msg As String = ""
         Assert.True(x.RunExport(msg, "Holz & Co", dt, New ArrayList(), New ArrayList()), msg)
         x.SaveSheet()
-        Dim dgv As New Windows.Forms.DataGridView With {.BindingContext = New Windows.Forms.BindingContext(), .AllowUserToAddRows = False}
+        Dim dgv As New Windows.Forms.DataGridView With {.BindingContext = New Windows.Forms.BindingContext()}
         dgv.DataSource = New Windows.Forms.BindingSource With {.DataSource = dt}
         dgv.Columns("Menge").DefaultCellStyle.Format = "N3"
         dgv.Columns("Datum").DefaultCellStyle.Format = "d"
