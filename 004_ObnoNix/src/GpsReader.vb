@@ -285,6 +285,7 @@ Public Class GPSReader
                                 strVerGPS = Left(Right(strVerGPS, 4), 2)                           ' Oddelit stupne od Minut ako 31 ak sme strDesGPS nahncad rozdelili na  Minutes a desatinnu cast ...
                                 '
                                 decLat = CDec(C_Help.ConvertStringToDecimal(strVerGPS) + (C_Help.ConvertStringToDecimal(strDesGPS & "," & strDesU) / 60.0))     ' Formula na prepocet decimal degrees *DD*  "31.38..... "   
+                                If strRow(3) = "S" Then decLat = -decLat
                                 ' *************************** Zemepisna dlzka  Longitude   ************************************************
                                 ' *** Zemepisná dĺžka sa vyjadruje v rozsahu  0–180 stupňov východne (E)  alebo západne (W) od Greenwich meridianu
                                 strVerGPS = "0000" & strRow(4) '  "01644.1280504"
@@ -294,12 +295,13 @@ Public Class GPSReader
                                 Else
                                     strDesU = 0
                                 End If
-                                ' Same split for longitude. "01644.1280504" gives 16 degrees plus
-                                ' 44.1280504/60, about 16.735468.
+                                ' Same split for longitude, whose degrees take three digits (dddmm).
+                                ' "01644.1280504" gives 16 degrees plus 44.1280504/60, about 16.735468.
                                 strDesGPS = Right(strVerGPS, 2)   ' Oddelit Minuty od Degrees  ... z "1644" vrat 44
-                                strVerGPS = Left(Right(strVerGPS, 4), 2)                           ' Oddelit stupne od Minut ako 16 ak sme strDesGPS nahncad rozdelili na  Minutes a desatinnu cast ...
+                                strVerGPS = Left(Right(strVerGPS, 5), 3)                           ' Oddelit stupne od Minut ako 16 ak sme strDesGPS nahncad rozdelili na  Minutes a desatinnu cast ...
                                 '
                                 decLong = CDec(C_Help.ConvertStringToDecimal(strVerGPS) + (C_Help.ConvertStringToDecimal(strDesGPS & "," & strDesU) / 60.0))     ' Formula na prepocet decimal degrees *DD*
+                                If strRow(5) = "W" Then decLong = -decLong
                                 '
                                 Dim strNrOfSattelites As String = strRow(7)
                                 Dim strFixStatus As String = strRow(6)    ' GPS Fix indicates 0 = Invalid, 1 = Valid SPS, 2 = Valid DGPS, 3 = Valid PPS.
