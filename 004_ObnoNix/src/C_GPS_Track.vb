@@ -18,6 +18,8 @@ Public Class C_GPS_Track
   Dim syncInterwal As Integer = 600 'Sekunden, min. 60
   Dim xmlGPSUploadData As List(Of XElement) = New List(Of XElement)
   Dim strGuid As String = ""
+  ' The buffer file is read and written by the readings (a pool thread), the upload (the worker) and the UI thread.
+  ReadOnly gpsFileLock As New Object
 
   Public ReadOnly Property IsTrackingGps As Boolean
     Get
@@ -48,17 +50,19 @@ Public Class C_GPS_Track
     ' Readings taken by the upload attempt are written back, so a start while offline loses
     ' nothing.
     If iAnzRet <> 1 Then
-      If Not IO.File.Exists(gpsXML_File) Then
-        Dim xmlDocg As New XDocument
-        C_XML.CreateXMLHead(xmlDocg, gpsXML_File, "ObnoNix", "GPS_DATA", "GPS_TRACKING", String.Empty, Replace(Reflection.Assembly.GetExecutingAssembly().GetName().Version.ToString(), ".", ""))
-      End If
-      Dim xmlDoc As XDocument = XDocument.Load(gpsXML_File)
-      Dim xmlGPSData As IEnumerable(Of XElement) = (xmlDoc.Elements("GPS_DATA").Elements("DATA").Select(Function(POSITION) POSITION))
-      Dim xmlAktGPS As Integer = xmlGPSUploadData.Count - 1
-      For i As Integer = 0 To xmlAktGPS
-        xmlGPSData.ElementAtOrDefault(0).Add(xmlGPSUploadData(i))
-      Next
-      xmlDoc.Save(gpsXML_File)
+      SyncLock gpsFileLock
+        If Not IO.File.Exists(gpsXML_File) Then
+          Dim xmlDocg As New XDocument
+          C_XML.CreateXMLHead(xmlDocg, gpsXML_File, "ObnoNix", "GPS_DATA", "GPS_TRACKING", String.Empty, Replace(Reflection.Assembly.GetExecutingAssembly().GetName().Version.ToString(), ".", ""))
+        End If
+        Dim xmlDoc As XDocument = XDocument.Load(gpsXML_File)
+        Dim xmlGPSData As IEnumerable(Of XElement) = (xmlDoc.Elements("GPS_DATA").Elements("DATA").Select(Function(POSITION) POSITION))
+        Dim xmlAktGPS As Integer = xmlGPSUploadData.Count - 1
+        For i As Integer = 0 To xmlAktGPS
+          xmlGPSData.ElementAtOrDefault(0).Add(xmlGPSUploadData(i))
+        Next
+        xmlDoc.Save(gpsXML_File)
+      End SyncLock
       xmlGPSUploadData = New List(Of XElement)
     End If
 
@@ -148,17 +152,19 @@ Public Class C_GPS_Track
         If iAnzRet <> 1 Then
           'Daten In Uppload zurück schreiben xmlGPSUploadData
           Dim x As Integer = xmlGPSUploadData.Count
-          If Not IO.File.Exists(gpsXML_File) Then
-            Dim xmlDocg As New XDocument
-            C_XML.CreateXMLHead(xmlDocg, gpsXML_File, "ObnoNix", "GPS_DATA", "GPS_TRACKING", String.Empty, Replace(Reflection.Assembly.GetExecutingAssembly().GetName().Version.ToString(), ".", ""))
-          End If
-          Dim xmlDoc As XDocument = XDocument.Load(gpsXML_File)
-          Dim xmlGPSData As IEnumerable(Of XElement) = (xmlDoc.Elements("GPS_DATA").Elements("DATA").Select(Function(POSITION) POSITION))
-          Dim xmlAktGPS As Integer = xmlGPSUploadData.Count - 1
-          For i As Integer = 0 To xmlAktGPS
-            xmlGPSData.ElementAtOrDefault(0).Add(xmlGPSUploadData(i))
-          Next
-          xmlDoc.Save(gpsXML_File)
+          SyncLock gpsFileLock
+            If Not IO.File.Exists(gpsXML_File) Then
+              Dim xmlDocg As New XDocument
+              C_XML.CreateXMLHead(xmlDocg, gpsXML_File, "ObnoNix", "GPS_DATA", "GPS_TRACKING", String.Empty, Replace(Reflection.Assembly.GetExecutingAssembly().GetName().Version.ToString(), ".", ""))
+            End If
+            Dim xmlDoc As XDocument = XDocument.Load(gpsXML_File)
+            Dim xmlGPSData As IEnumerable(Of XElement) = (xmlDoc.Elements("GPS_DATA").Elements("DATA").Select(Function(POSITION) POSITION))
+            Dim xmlAktGPS As Integer = xmlGPSUploadData.Count - 1
+            For i As Integer = 0 To xmlAktGPS
+              xmlGPSData.ElementAtOrDefault(0).Add(xmlGPSUploadData(i))
+            Next
+            xmlDoc.Save(gpsXML_File)
+          End SyncLock
         End If
         If iAnzRet >= 0 Then
           syncTimer.Start()
@@ -179,23 +185,25 @@ Public Class C_GPS_Track
       Dim strXmlTrack As String = ""
       'Daten laden
       Dim xmlGPSData As List(Of XElement)
-      If IO.File.Exists(gpsXML_File) Then
-        Dim xmlDoc As XDocument = XDocument.Load(gpsXML_File)
-        ' The buffer is emptied on disk before the service call, and the taken readings are held
-        ' in xmlGPSUploadData. If the result is not 1, the caller writes them back into the
-        ' buffer.
-        Dim tmpGPSData = (From t In xmlDoc.Descendants.Elements("GPS_TRACK") Select t).ToList
-        If tmpGPSData.Count > 0 Then
-          'Wieder neu scheiben wenn was schief läuft?
-          xmlGPSUploadData = tmpGPSData
-          ' The whole buffer document is sent, root and DATA wrapper included, not just the
-          ' GPS_TRACK elements.
-          strXmlTrack = xmlDoc.ToString
-          'Collection löschen
-          xmlDoc.Descendants.Elements("GPS_TRACK").Remove()
-          xmlDoc.Save(gpsXML_File)
+      SyncLock gpsFileLock
+        If IO.File.Exists(gpsXML_File) Then
+          Dim xmlDoc As XDocument = XDocument.Load(gpsXML_File)
+          ' The buffer is emptied on disk before the service call, and the taken readings are held
+          ' in xmlGPSUploadData. If the result is not 1, the caller writes them back into the
+          ' buffer.
+          Dim tmpGPSData = (From t In xmlDoc.Descendants.Elements("GPS_TRACK") Select t).ToList
+          If tmpGPSData.Count > 0 Then
+            'Wieder neu scheiben wenn was schief läuft?
+            xmlGPSUploadData = tmpGPSData
+            ' The whole buffer document is sent, root and DATA wrapper included, not just the
+            ' GPS_TRACK elements.
+            strXmlTrack = xmlDoc.ToString
+            'Collection löschen
+            xmlDoc.Descendants.Elements("GPS_TRACK").Remove()
+            xmlDoc.Save(gpsXML_File)
+          End If
         End If
-      End If
+      End SyncLock
       If strXmlTrack <> "" Then
         'Call MIDETOR Net Serve
         Dim wcfClient As ServiceClient = Nothing
@@ -279,30 +287,32 @@ Public Class C_GPS_Track
 
   Private Sub WriteGPSTrackLog(ByVal gpsInfo As GpsData)
     If gpsInfo.IsValid Then
-      If Not IO.File.Exists(gpsXML_File) Then
-        Dim xmlDocg As New XDocument
-        C_XML.CreateXMLHead(xmlDocg, gpsXML_File, "ObnoNix", "GPS_DATA", "GPS_TRACKING", String.Empty, Replace(Reflection.Assembly.GetExecutingAssembly().GetName().Version.ToString(), ".", ""))
-      End If
-      ' Each reading loads and saves the whole buffer file.
-      Dim xmlDoc As XDocument = XDocument.Load(gpsXML_File)
-      Dim xmlGPSData As XElement = (xmlDoc.Elements("GPS_DATA").Elements("DATA").Select(Function(POSITION) POSITION)).ElementAtOrDefault(0)
-      Dim xmlGpsTrackNode As New XElement("GPS_TRACK")
-      xmlGpsTrackNode.Add(New XElement("GUID", strGuid))
-      xmlGpsTrackNode.Add(New XElement("GUID_DETAIL", Guid.NewGuid.ToString))
-      ' X holds longitude and Y holds latitude.
-      xmlGpsTrackNode.Add(New XElement("COORD_X", gpsInfo.GpsPosition.Lng))
-      xmlGpsTrackNode.Add(New XElement("COORD_Y", gpsInfo.GpsPosition.Lat))
-      xmlGpsTrackNode.Add(New XElement("SIGNAL", gpsInfo.GpsSignalQuality))
-      xmlGpsTrackNode.Add(New XElement("GPS_SOURCE", gpsInfo.GPSsource))
-      ' Local time in the pattern yyyyMMdd_HHmmss.
-      xmlGpsTrackNode.Add(New XElement("DATUM", DateTime.Now.ToString("yyyyMMdd_HHmmss")))
-      xmlGpsTrackNode.Add(New XElement("USERNAME", My.Settings.Benutzer))
-      xmlGpsTrackNode.Add(New XElement("PSW", My.Settings.Passwort))
-      xmlGpsTrackNode.Add(New XElement("LOCAL_USERNAME", C_SharedData.FahrerLocalName))
-      xmlGpsTrackNode.Add(New XElement("LKW_NR", My.Settings.LKWNR))
-      xmlGpsTrackNode.Add(New XElement("DEVICE_NAME", Environment.MachineName))
-      xmlGPSData.Add(xmlGpsTrackNode)
-      xmlDoc.Save(gpsXML_File)
+      SyncLock gpsFileLock
+        If Not IO.File.Exists(gpsXML_File) Then
+          Dim xmlDocg As New XDocument
+          C_XML.CreateXMLHead(xmlDocg, gpsXML_File, "ObnoNix", "GPS_DATA", "GPS_TRACKING", String.Empty, Replace(Reflection.Assembly.GetExecutingAssembly().GetName().Version.ToString(), ".", ""))
+        End If
+        ' Each reading loads and saves the whole buffer file, under the lock the upload takes too.
+        Dim xmlDoc As XDocument = XDocument.Load(gpsXML_File)
+        Dim xmlGPSData As XElement = (xmlDoc.Elements("GPS_DATA").Elements("DATA").Select(Function(POSITION) POSITION)).ElementAtOrDefault(0)
+        Dim xmlGpsTrackNode As New XElement("GPS_TRACK")
+        xmlGpsTrackNode.Add(New XElement("GUID", strGuid))
+        xmlGpsTrackNode.Add(New XElement("GUID_DETAIL", Guid.NewGuid.ToString))
+        ' X holds longitude and Y holds latitude.
+        xmlGpsTrackNode.Add(New XElement("COORD_X", gpsInfo.GpsPosition.Lng))
+        xmlGpsTrackNode.Add(New XElement("COORD_Y", gpsInfo.GpsPosition.Lat))
+        xmlGpsTrackNode.Add(New XElement("SIGNAL", gpsInfo.GpsSignalQuality))
+        xmlGpsTrackNode.Add(New XElement("GPS_SOURCE", gpsInfo.GPSsource))
+        ' Local time in the pattern yyyyMMdd_HHmmss.
+        xmlGpsTrackNode.Add(New XElement("DATUM", DateTime.Now.ToString("yyyyMMdd_HHmmss")))
+        xmlGpsTrackNode.Add(New XElement("USERNAME", My.Settings.Benutzer))
+        xmlGpsTrackNode.Add(New XElement("PSW", String.Empty))
+        xmlGpsTrackNode.Add(New XElement("LOCAL_USERNAME", C_SharedData.FahrerLocalName))
+        xmlGpsTrackNode.Add(New XElement("LKW_NR", My.Settings.LKWNR))
+        xmlGpsTrackNode.Add(New XElement("DEVICE_NAME", Environment.MachineName))
+        xmlGPSData.Add(xmlGpsTrackNode)
+        xmlDoc.Save(gpsXML_File)
+      End SyncLock
     Else
       ' Invalid readings go only to the error log and are never uploaded.
       gps.WriteErrLog("GPSLOG", String.Format("Invalid GPS Lat: {0} Lng: {1} Signal {2}", gpsInfo.GpsPosition.Lat, gpsInfo.GpsPosition.Lng, gpsInfo.GpsSignalQuality))
