@@ -86,6 +86,10 @@ Partial Public Class F_Lieferschein
                 If ObjListTemp.Rows(i)("KOORDINATE_Y").ToString <> "" Then
                     ObjList.Rows(i)("KOORDINATE_Y") = CDec(Replace(ObjListTemp.Rows(i)("KOORDINATE_Y"), ".", ","))
                 End If
+                ' The forest store's coordinates are Decimal too, so they are read the same way.
+                For Each strCol In {"WALDLAGER_KOORDINATE_X", "WALDLAGER_KOORDINATE_Y"}
+                    If ObjListTemp.Columns.Contains(strCol) AndAlso ObjListTemp.Rows(i)(strCol).ToString <> "" Then ObjList.Rows(i)(strCol) = CDec(Replace(ObjListTemp.Rows(i)(strCol), ".", ","))
+                Next
                 ' 0 is stored as False, so every pile starts unchecked.
                 ObjList.Rows(i)("AUSWAHL") = 0
             Next
