@@ -209,7 +209,7 @@ Partial Public Class F_AuftragTransp
             If Not IsDBNull(gvTransport.GetDataRow(gvTransport.FocusedRowHandle)("TRANS_KUBATUR")) Then dMengeNow = gvTransport.GetDataRow(gvTransport.FocusedRowHandle)("TRANS_KUBATUR")
         End If
         Dim DmengeDB As Decimal = 0
-        Dim addRows() As DataRow = ds.Tables("DISPOSITION").Select("ID=" & ID_DISP)
+        Dim addRows() As DataRow = ds.Tables("DISPOSITION").Select("ID=" & CInt("0" & ID_DISP))
         If addRows.Length > 0 Then
             ' A non-numeric or missing REST_KUBATUR counts as 0.
             DmengeDB = IIf(IsNumeric(addRows(0)("REST_KUBATUR")), addRows(0)("REST_KUBATUR"), 0)

@@ -392,7 +392,7 @@ Public Class F_GridHelp
           Next
         Next
       End If
-      ds.Tables("AUFTRAG_TRANSPORT").AcceptChanges()
+      ds.Tables("AUFTRAG_TRANSPORT")?.AcceptChanges()
       ' The file is written whenever ID is not empty, even if no row matched.
       Call SaveDs(Application.StartupPath.ToString & "\Data_DispTrans.xml", ds)
     End If

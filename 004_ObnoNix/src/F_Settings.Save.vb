@@ -247,20 +247,22 @@ Partial Public Class F_Settings
                         End With
                 End Select
 
-                ' The nine SwissMapField settings are read from rows 0 to 8 of gvDetail, so that
-                ' grid needs at least nine rows whenever the map is not Logiball.
+                ' The nine SwissMapField settings are read from rows 0 to 8 of the map's own detail
+                ' grid (gvDetailTop50 for Top50, else gvDetail), as for the stored data row below, so
+                ' that grid needs at least nine rows whenever the map is not Logiball.
                 If Map <> "Logiball" Then
+                    Dim gvMapDetail As DevExpress.XtraGrid.Views.Grid.GridView = If(Map = "Top50", gvDetailTop50, gvDetail)
                     With My.Settings
                         ''SwissMap
-                        .SwissMapField0 = gvDetail.GetDataRow(0)(0).ToString
-                        .SwissMapField1 = gvDetail.GetDataRow(1)(0).ToString
-                        .SwissMapField2 = gvDetail.GetDataRow(2)(0).ToString
-                        .SwissMapField3 = gvDetail.GetDataRow(3)(0).ToString
-                        .SwissMapField4 = gvDetail.GetDataRow(4)(0).ToString
-                        .SwissMapField5 = gvDetail.GetDataRow(5)(0).ToString
-                        .SwissMapField6 = gvDetail.GetDataRow(6)(0).ToString
-                        .SwissMapField7 = gvDetail.GetDataRow(7)(0).ToString
-                        .SwissMapField8 = gvDetail.GetDataRow(8)(0).ToString
+                        .SwissMapField0 = gvMapDetail.GetDataRow(0)(0).ToString
+                        .SwissMapField1 = gvMapDetail.GetDataRow(1)(0).ToString
+                        .SwissMapField2 = gvMapDetail.GetDataRow(2)(0).ToString
+                        .SwissMapField3 = gvMapDetail.GetDataRow(3)(0).ToString
+                        .SwissMapField4 = gvMapDetail.GetDataRow(4)(0).ToString
+                        .SwissMapField5 = gvMapDetail.GetDataRow(5)(0).ToString
+                        .SwissMapField6 = gvMapDetail.GetDataRow(6)(0).ToString
+                        .SwissMapField7 = gvMapDetail.GetDataRow(7)(0).ToString
+                        .SwissMapField8 = gvMapDetail.GetDataRow(8)(0).ToString
                     End With
                 End If
 

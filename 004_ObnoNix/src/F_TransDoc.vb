@@ -569,7 +569,7 @@ Public Class F_TransDoc
     Sub ResizeVideoWindow()
         If Me.VideoWindow IsNot Nothing Then
             'Resize the video preview window to match owner window size
-            Me.VideoWindow.SetWindowPosition(0, 0, Me.Width, Me.ClientSize.Height)
+            Me.VideoWindow.SetWindowPosition(0, 0, Me.peFoto.ClientSize.Width, Me.peFoto.ClientSize.Height)
         End If
     End Sub
 

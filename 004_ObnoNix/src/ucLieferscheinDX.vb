@@ -918,10 +918,10 @@ Public Class ucLieferscheinDX
                 End If
             End If
         Next
-        ' More than one ticked row and no zoom target: fit all markers of "MyOverlay" in view and
-        ' stop. No ticked row: fall back to a fixed centre at zoom 7. Otherwise centre on the
-        ' stored target at zoom 15.
-        If SelIndex > 1 And bolZoom = False And MyArray(0).ToString = "" Then
+        ' Ticked rows but no zoom target (none asked for, or the target has no position): fit all
+        ' markers of "MyOverlay" in view and stop. No ticked row: fall back to a fixed centre at
+        ' zoom 7. Otherwise centre on the stored target at zoom 15.
+        If SelIndex > 0 And MyArray(0).ToString = "" Then
             gmcGMap.ZoomAndCenterMarkers("MyOverlay") ' alle Marker einstellen
             Exit Sub
         ElseIf SelIndex = 0 Then

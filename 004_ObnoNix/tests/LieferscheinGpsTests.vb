@@ -52,6 +52,17 @@ Public Class LieferscheinGpsTests
             S("GPSPort") = ""
             stopFeed()
         End Try
+        ' south and west, a longitude of three digits
+        stopFeed = Receiver(dev & "0", "3352.200,S,15112.600,W")
+        Try
+            S("GPSPort") = dev & "0"
+            Dim d = NewReader().ReadFromGPSPort()
+            Assert.Equal(-33.87, d.GpsPosition.Lat, 4)
+            Assert.Equal(-151.21, d.GpsPosition.Lng, 4)
+        Finally
+            S("GPSPort") = ""
+            stopFeed()
+        End Try
         ' No port and no location device: no source for tracking.
         Environment.SetEnvironmentVariable("OBNONIX_GPS_FILE", Nothing)
         Assert.False(NewReader().AllowReadGPS)
@@ -146,6 +157,7 @@ Public Class LieferscheinGpsTests
         Dim p = up.Descendants("GPS_TRACK").First
         Assert.Equal("GPSSENSOR", p.Element("GPS_SOURCE").Value)
         Assert.Equal("fahrer", p.Element("USERNAME").Value)
+        Assert.Equal("", p.Element("PSW").Value)   ' the password goes with the call, not into the buffer
         Assert.StartsWith("47.", p.Element("COORD_Y").Value.Replace(",", "."))
         Assert.Empty(XDocument.Load(buffer).Descendants("GPS_TRACK"))
         ' Readings of unknown quality are no valid track points.

@@ -176,10 +176,16 @@ Public Class LieferscheinTests
                      CallM(f, "gvLieferschein_RowStyle", gv, e)
                      colours(CInt(gv.GetDataRow(h)("PID"))) = e.Appearance.BackColor
                  Next
-             End Sub)
+             End Sub, setup:=Sub()
+                                 Dim svc As New DataSet, file = Path.Combine(SvcData, "Disp_Trans.xml")
+                                 svc.ReadXml(file, XmlReadMode.ReadSchema)
+                                 svc.Tables("DISPOSITION").Rows(0)("WALDLAGER_KOORDINATE_Y") = "47.31"
+                                 svc.WriteXml(file, XmlWriteMode.WriteSchema)
+                             End Sub)
         Assert.Equal({4, 9, 15}, dt.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("PID"))).ToArray)
         Assert.Equal({True, False, False}, dt.Rows.Cast(Of DataRow).Select(Function(r) CBool(r("IST_ANHANG"))).ToArray)
         Assert.Equal(47.3D, dt.Select("PID = 4")(0)("KOORDINATE_Y"))
+        Assert.Equal(47.31D, dt.Select("PID = 4")(0)("WALDLAGER_KOORDINATE_Y"))
         Assert.Equal(Color.Salmon, colours(4))     ' BIS passed
         Assert.NotEqual(Color.Salmon, colours(9))  ' BIS ahead
         Assert.Equal(Color.Salmon, colours(15))    ' no date, urgent
@@ -461,6 +467,15 @@ Public Class LieferscheinTests
              End Sub, setup:=Sub() S("GMap") = "OpenStreetMap")
         Assert.Equal({"4,9,15", "", "15"}, ticks)
         Assert.Equal({True, False}, green)
+        ' the Disposition page zooms to a pile without a position: no marker, the map stays
+        Dim markers As Integer = -1
+        DispoPage(Sub(uc, v)
+                      Click(uc, "bbiGmap")
+                      M(uc, "gvLieferschein").FocusedRowHandle = 2
+                      Click(uc, "bbiPolterZoom")
+                      markers = CType(M(uc, "MyOverlay"), GMap.NET.WindowsForms.GMapOverlay).Markers.Count
+                  End Sub, Sub() S("GMap") = "OpenStreetMap")
+        Assert.Equal(0, markers)
     End Sub
 
     <Fact> Public Sub TileCacheOfTheMarkedAreaInServerAndCacheModeOnly()

@@ -234,12 +234,15 @@ Public Class TransportTests
         Dim img = Path.Combine(Path.GetTempPath, "obnonix-foto-" & Guid.NewGuid.ToString("N") & ".png")
         Using b As New Bitmap(8, 8) : b.Save(img, Imaging.ImageFormat.Png) : End Using
         Dim counts As New List(Of Integer)
+        Dim video As Boolean
         Note("120", "", Sub(f) Click(f, "bbiCamera"),
              Function(o)
                  If TypeOf o Is F_TransDoc Then
                      ' a photo of the camera stand-in's picture
                      Click(o, "bbiStart")
                      WaitFor(Function() False, 1)
+                     Dim pe As Control = M(o, "peFoto")
+                     video = pe.Controls(0).Bounds = pe.ClientRectangle   ' the preview fills the picture box
                      Click(o, "bbiSave")
                      Click(o, "bbiAdd")
                      counts.Add(M(o, "gvDoc").DataRowCount)
@@ -257,11 +260,12 @@ Public Class TransportTests
                  Return "keep"
              End Function)
         Assert.Equal({2, 1}, counts.ToArray)
+        Assert.True(video)
         Assert.True(File.Exists(C_Help.GetDefaultPath & Path.GetFileName(img)))
         File.Delete(C_Help.GetDefaultPath & Path.GetFileName(img)) : File.Delete(img)
         Dim foto = Directory.GetFiles(Application.StartupPath, "LieferNr_120_*.png").Single
         Using b As New Bitmap(foto)
-            Assert.Equal(Color.SteelBlue.ToArgb, b.GetPixel(b.Width \ 2, 20).ToArgb)
+            Assert.Equal(Color.SteelBlue.ToArgb, b.GetPixel(b.Width \ 2, b.Height \ 2).ToArgb)
         End Using
         File.Delete(foto)
         Assert.Equal({"120", Path.GetFileName(foto)}, Local().Tables("TRANSPORT_DOKUMENTE").Rows.Cast(Of DataRow).Select(Function(r) r("LIEFER_NR") & "|" & r("DOKUMENT")).Single.Split("|"c))
@@ -292,6 +296,13 @@ Public Class TransportTests
                            rest = M(f, "ucnRest").Value
                        End Sub, culture:="de-DE")
         Assert.Equal("17,50", rest)
+        ' a note without a pile: nothing is left for it
+        Note("", "", Sub(f)
+                         M(f, "ucnKubatur").Value = "3"
+                         CallM(f, "ucnKubatur_ValueChanged")
+                         rest = M(f, "ucnRest").Value
+                     End Sub)
+        Assert.Equal("0,00", rest)
         ' rows with ID 0 are not ticked in the chooser
         Dim dt As New DataTable
         dt.Columns.Add("ID") : dt.Rows.Add("0") : dt.Rows.Add("10")
@@ -316,5 +327,16 @@ Public Class TransportTests
         Dim title As String = ""
         Note("120", "", Sub(f) title = f.Text)
         Assert.Contains("(Menge: 0,00)", title)
+        ' no data file: a note chosen with "finished" on still closes the chooser
+        File.Delete(C_DataSet.DataFile) : S("LieferscheinFertig") = "1"
+        dt.Columns.Add("TRANS_FERTIG", GetType(Boolean))
+        RunUi(Sub() Call New F_GridHelp().Run(ids, dt, "Lieferschein", True, "LIEFER"),
+              Function(o)
+                  Dim gv = M(o, "gvHelp")
+                  CallM(o, "gvHelp_CellValueChanging", gv, New DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs(0, gv.Columns("AUSWAHL"), False))
+                  Click(o, "bbiOK")
+                  Return "keep"
+              End Function)
+        Assert.Equal("10", ids)
     End Sub
 End Class
